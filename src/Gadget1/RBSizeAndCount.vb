@@ -1,0 +1,45 @@
+Imports System.Runtime.InteropServices
+Namespace Gadget1
+Module RBSizeAndCount
+    <DllImport("shell32.dll", EntryPoint:="SHQueryRecycleBin")> _
+    Public Function SHQueryRecycleBin(ByVal pszRootPath As String, ByRef pSHQueryRBInfo As SHQUERYRBINFO) As Integer
+    End Function
+    Private shrb As New SHQUERYRBINFO
+    Public sz As Long
+    Public cn As Long
+    Sub Main()
+        Form1.ActivateRecyChecker = "STOP"
+        RBSC.CalculateRecycleSize()
+    End Sub
+
+    Structure SHQUERYRBINFO
+        Public cbSize As Integer
+        Public i64Size As Long
+        Public i64NumItems As Long
+    End Structure
+
+    Class RBSC
+
+        <STAThread()> _
+        Public Shared Sub CalculateRecycleSize()
+            ' The call needs cbSize set first. GetType here names RBSC's nested structure, so keep
+            ' its fields identical to the module one shrb uses.
+            shrb.cbSize = Marshal.SizeOf(GetType(SHQUERYRBINFO))
+            ' An empty root path covers all drives.
+            SHQueryRecycleBin(String.Empty, shrb)
+
+            sz = shrb.i64Size
+            cn = shrb.i64NumItems
+
+            Form1.GetRecyCountCheck(sz, cn)
+        End Sub
+
+        Structure SHQUERYRBINFO
+            Public cbSize As Integer
+            Public i64Size As Long
+            Public i64NumItems As Long
+        End Structure
+
+    End Class
+End Module
+End Namespace

@@ -1,0 +1,16 @@
+Imports System.Drawing.Drawing2D
+
+Namespace Gadget1
+Public Class RoundButton
+    Inherits Button
+
+    Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+        Dim gP As New GraphicsPath
+        gP.AddEllipse(0, 0, Me.ClientSize.Width, Me.ClientSize.Height)
+        ' CLIPS DRAWING AND CLICKS TO THE ELLIPSE, RESET EACH PAINT
+        Me.Region = New Region(gP)
+        MyBase.OnPaint(e)
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,16 @@
+Namespace W8_Sidebar
+Public Class RoundButton
+    Inherits Button
+
+    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+        Dim grPath As New System.Drawing.Drawing2D.GraphicsPath()
+        grPath.AddEllipse(0, 0, ClientSize.Width, ClientSize.Height)
+
+        ' Clips the button to an ellipse filling the client area, recomputed on every paint.
+        Region = New Region(grPath)
+        MyBase.OnPaint(e)
+    End Sub
+
+
+End Class
+End Namespace

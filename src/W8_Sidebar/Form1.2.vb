@@ -2,6 +2,7 @@ Namespace W8_Sidebar
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    Dim __show_traffic As Boolean
     Friend Property ShowTraffic As Boolean
         Get
             Return __show_traffic
@@ -16,6 +17,8 @@ Partial Public Class Form1
             __show_traffic = value
         End Set
     End Property
+    Dim __fullLimited As String
+    Friend IsNetTrafficLimited As Boolean
     Friend Property FullLimitedTraffic As String
         Get
             Return __fullLimited
@@ -54,6 +57,7 @@ Partial Public Class Form1
             __fullLimited = value
         End Set
     End Property
+    Dim __limitedAdapter As String
     Friend Property LimitedAdapter As String
         Get
             Return __limitedAdapter
@@ -62,11 +66,13 @@ Partial Public Class Form1
             __limitedAdapter = value
         End Set
     End Property
+    Friend __reallongLimit As Long
     Friend ReadOnly Property LongLimited As Long
         Get
             Return CLng(__reallongLimit)
         End Get
     End Property
+    Dim __warntraffic As String
     Friend Property TrafficLimit As String
         Get
             Return __warntraffic
@@ -75,6 +81,7 @@ Partial Public Class Form1
             __warntraffic = value
         End Set
     End Property
+    Dim __valuetraffic As String
     Friend ReadOnly Property LongMonthTraffic As Long
         Get
             ' The stored text must be numeric. CLng throws on any other non-empty text.
@@ -116,7 +123,7 @@ Partial Public Class Form1
             _adaptersOldTraffic = value
         End Set
     End Property
-    Dim _selAdapOldTraffic As Long
+    Friend _selAdapOldTraffic As Long
     Public ReadOnly Property SelectedInterfaceOldTraffic As Long
         Get
             Return _selAdapOldTraffic
@@ -342,6 +349,7 @@ Partial Public Class Form1
         End Set
     End Property
 
+    Shared __SidebarRectangleAndLines As Color
     Public Shared Property SidebarRectangleAndLines As Color
         Get
             ' Color compared with Nothing tests for Color.Empty, so assigning Color.Empty brings
@@ -358,6 +366,7 @@ Partial Public Class Form1
             Form1.Invalidate()
         End Set
     End Property
+    Shared __SidebarBack As Color
     Public Shared Property SidebarBack As Color
         Get
             If __SidebarBack <> Nothing Then
@@ -372,6 +381,7 @@ Partial Public Class Form1
         End Set
     End Property
 
+    Public temperature__Pan As PanelTemperature
     Public Sub AddPanelTemperature()
         ' Adds the panel only while the port holds at most one control. The CPU port below must be
         ' completely empty instead.
@@ -382,6 +392,7 @@ Partial Public Class Form1
         End If
     End Sub
 
+    Public pan_CPU As PanelCPU
     Public Sub AddPanelCPU()
         If Not PortPanelCPU.Controls.Count > 0 Then
             pan_CPU = New PanelCPU(True, __cpuCoreColor, __ramFREEBarColor, __ramUSEDBarColor)
@@ -390,6 +401,7 @@ Partial Public Class Form1
         End If
     End Sub
 
+    Public perfInfo_Pan As PanelSideInfoPerform
     Private Sub AddPanelPerformanceInfo()
         If Not PortPanelPerformance.Controls.Count > 1 Then
             perfInfo_Pan = New PanelSideInfoPerform()
@@ -397,6 +409,7 @@ Partial Public Class Form1
             PortPanelPerformance.CreateControl()
         End If
     End Sub
+    Public net__PNLK As PanelInternetSpeed
     Public Sub StopPanelNetSpeed()
         If net__PNLK IsNot Nothing Then
             net__PNLK.StopDownUpNetTimers()
@@ -421,6 +434,7 @@ Partial Public Class Form1
         End If
     End Sub
 
+    Public power__Pan As PanelPowerCommand
     Public Sub TryCallPanelPowerRestoreTimers()
         If power__Pan IsNot Nothing Then
             power__Pan.RestoreTimers()
@@ -808,7 +822,7 @@ Partial Public Class Form1
         ComputerInforms = Nothing
     End Sub
 
-    Dim fsw__created As Boolean
+    Friend fsw__created As Boolean
 
     Private Sub FirstFormLoad()
         TimerFirstWStart.Stop()
@@ -890,7 +904,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Dim EraseToRecy As String = ""
+    Friend EraseToRecy As String = ""
     Dim rbchecker As Long = 0
 
     Private Sub EndOfSecondWait()
@@ -898,12 +912,12 @@ Partial Public Class Form1
         AfterFirstFormLoad()
     End Sub
 
-    Dim __drvBarColor As Color
-    Dim __cpuCoreColor As Color
-    Dim __ramFREEBarColor As Color
-    Dim __ramUSEDBarColor As Color
-    Dim LastAdaptersTraffic As New List(Of String())
-    Dim _adaptersOldTraffic As New List(Of String())
+    Friend __drvBarColor As Color
+    Friend __cpuCoreColor As Color
+    Friend __ramFREEBarColor As Color
+    Friend __ramUSEDBarColor As Color
+    Friend LastAdaptersTraffic As New List(Of String())
+    Friend _adaptersOldTraffic As New List(Of String())
     Dim _adaptersInterfaces As New List(Of System.Net.NetworkInformation.NetworkInterface)
     Public Sub AfterFirstFormLoad()
         TimerSecondSWait.Stop()
@@ -970,7 +984,10 @@ Partial Public Class Form1
         StartRecyWatchers(True)
     End Sub
 
-    Dim screenWidth As Integer
+    Friend screenWidth As Integer
+    Friend screenHeight As Integer
+    Friend got__location As Boolean
+    Friend partpan__cpusize As Integer
     Dim whatLeftUp As Integer = 0
     Dim monitorLimit As Integer = 5
 
@@ -999,7 +1016,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Dim refresh__usrSettings As Decimal = 0
+    Friend refresh__usrSettings As Decimal = 0
 
     Private Sub mypos()
 

@@ -228,6 +228,7 @@ Partial Public Class Form1
         RestartW8Sidebar()
     End Sub
 
+    Dim threadRefresher As Thread
     Private Sub StartRefrshCntThrd()
         threadRefresher = New Thread(AddressOf SetRFRCNTBack)
         threadRefresher.IsBackground = True
@@ -304,6 +305,7 @@ Partial Public Class Form1
         PanelAllDrives.Controls.Clear()
         Return True
     End Function
+    Dim pd As PanelDrive
     Public Sub FirstCheckOfDrives()
         If CleanOldListsAndPDrives() = False Then Exit Sub
         watchersChecker = 0
@@ -552,6 +554,9 @@ Partial Public Class Form1
     Private Sub SetJunkToolTip()
         ToolTip1.SetToolTip(PictureBoxCleaner, MoreThenSixHundredJunkFiles)
     End Sub
+    Dim muchToManyJUNK As String = "More than 1000 junk files." & vbNewLine & "Automatic detection is paused."
+    Dim tooManyJUNK As String = "More than 600 junk files." & vbNewLine & "Automatic detection is paused."
+    Dim disabledForUpdates As String = "Windows updates pending." & vbNewLine & "Automatic detection is paused."
     Function MoreThenSixHundredJunkFiles() As String
         Dim m__dgvhch As Boolean = True
         Dim fin As String = "Junk Files" & vbNewLine & GarbSize
@@ -618,6 +623,7 @@ Partial Public Class Form1
     Sub HourlyUpdateCheckStart()
         CheckNewVersion.ReFinalizeUpdate()
     End Sub
+    Shared _cUpDat As Boolean
     Friend Shared Property mStartTimerUpdateFounded As Boolean
         Get
             Return _cUpDat
@@ -626,6 +632,7 @@ Partial Public Class Form1
             _cUpDat = m__cUpDat
         End Set
     End Property
+    Dim __newupdateControl As Integer
     Private Sub SidebarUpdateFound()
         __newupdateControl += 1
         ' The fifth call stops the update timer and opens the About tab. The counter resets so a

@@ -170,6 +170,7 @@ Partial Public Class Form1
 
     End Function
 
+    Dim only_first As Boolean
     Public Sub ReadRecJunk()
         ' The list is cleared on every call, but the load below runs only once, because only_first
         ' is never reset here.
@@ -242,6 +243,7 @@ Partial Public Class Form1
         ThreadPool.QueueUserWorkItem(AddressOf ShowGarbJunk)
     End Sub
 
+    Dim GetValidPaths As Thread
     Public Sub ShowGarbJunk()
         ' An empty list starts no refill thread, so EndCountJunk does not run and the watchers
         ' stay stopped.
@@ -394,6 +396,7 @@ Partial Public Class Form1
         CheckRecycle()
     End Sub
 
+    Dim CleanList As Thread
     Public Sub TryStartMainSterg()
 
         If mBKKDgvRowsCount > 0 Then

@@ -335,7 +335,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub GoToHomepageToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GoToHomepageToolStripMenuItem.Click
-        WebMain("https://homepage.example/home/?ref=task")
+        LaunchMyWebSite.WebMain("https://homepage.example/home/?ref=task")
     End Sub
 
     Private Sub SettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SettingsToolStripMenuItem.Click
@@ -595,7 +595,7 @@ Partial Public Class Form1
 
         If Not String.IsNullOrWhiteSpace(WEBToOpenAtAwake) Then
             Try
-                WebMain(WEBToOpenAtAwake)
+                LaunchMyWebSite.WebMain(WEBToOpenAtAwake)
 
             Catch ex As Exception
 
@@ -856,7 +856,7 @@ Partial Public Class Form1
         ' closing.
         FSWOnCreatedOnDeletion.ClassInvokerStoper = 7
         StartRecyWatchers(False)
-        DoWriteGarbage()
+        JunkFromMain.DoWriteGarbage()
 
         ' Only timers registered in components are stopped here. PostponeTimerForWake is created
         ' without a container and is stopped in JustRemoveWakeUpBGWHandlers instead.

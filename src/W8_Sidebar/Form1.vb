@@ -52,6 +52,8 @@ Partial Public Class Form1
     ''' Value of the Win32 WM_QUERYENDSESSION message.
     ''' </summary>
     Private Shared WM_QUERYENDSESSION As Integer = &H11
+    Private Const WM_NCLBUTTONDOWN As Integer = &HA1
+    Private Const WM_NCHITTEST As Integer = &H84
     Public Shared systemShutdown As Boolean = False
     ''' <summary>
     ''' These paths repeat the "W8 Sidebar" folder name as a literal, so changing newDir or thePath
@@ -113,6 +115,7 @@ Partial Public Class Form1
     Public Shared ActivateRecyChecker As String = ""
     Public Shared GozCount As Long = 0
     Public Shared gzjunk As Long = 0
+    Public Shared clninttemp, clnhist, clncooki, clnerr, clnwinlog, clnwinupdat, clntmp, clnclipb, clnrecbin, clnforevtorec As Boolean
 
     Public Property fswWorkingChecker As Boolean
 
@@ -136,6 +139,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' True means detection is on, and the menu item then offers the opposite action.
     ''' </summary>
+    Friend _disabledDetectionByUser As Boolean
     Friend Property AutomaticJunkFilesDetection As Boolean
         Get
             Return _disabledDetectionByUser
@@ -154,6 +158,7 @@ Partial Public Class Form1
     ''' Existing drive panels are recoloured only while the drives panel is shown. Errors while
     ''' recolouring are swallowed, so the value is still stored.
     ''' </summary>
+    Dim EditedDrivesColors As String
     Friend Property DrivesProgressBarColor As Color
         Get
             Return __drvBarColor
@@ -179,6 +184,7 @@ Partial Public Class Form1
     ''' Like the drive colour, this reaches existing drive panels only while the drives panel is
     ''' shown, but unlike it, it is not written to any Edited* string here.
     ''' </summary>
+    Friend _xshowusedspace As Boolean
     Friend Property ShowDrivesUsedSpace As Boolean
         Get
             Return _xshowusedspace
@@ -201,6 +207,7 @@ Partial Public Class Form1
     ''' pan_CPU is used without a Nothing check, so it must exist before this or the other CPU and
     ''' RAM colour setters run.
     ''' </summary>
+    Dim EditedCoreColors As String
     Friend Property CPUCoreProgressBarColor As Color
         Get
             Return __cpuCoreColor
@@ -212,6 +219,7 @@ Partial Public Class Form1
         End Set
     End Property
 
+    Dim EditedFreeRamCoreColors As String
     Friend Property RamProgressBarFREEColor As Color
         Get
             Return __ramFREEBarColor
@@ -223,6 +231,7 @@ Partial Public Class Form1
         End Set
     End Property
 
+    Dim EditedUsedRamCoreColors As String
     Friend Property RamUSEDProgressBarColor As Color
         Get
             Return __ramUSEDBarColor
@@ -237,6 +246,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' This also needs pan_CPU to exist before it is set.
     ''' </summary>
+    Friend __show_freeram As Boolean
     Friend Property ShowFreeRAM As Boolean
         Get
             Return __show_freeram
@@ -251,6 +261,7 @@ Partial Public Class Form1
     ''' The temperatures panel gets the new unit only while it is visible. Otherwise only the stored
     ''' value changes.
     ''' </summary>
+    Friend _xshowFahrenheit As Boolean
     Friend Property ShowFahrenheit As Boolean
         Get
             Return _xshowFahrenheit
@@ -267,6 +278,7 @@ Partial Public Class Form1
     ''' Temperatures are available only to an administrator. For any other user, reading this
     ''' property also hides the panel and always returns False, whatever was stored.
     ''' </summary>
+    Dim __showTempsPanel As Boolean
     Friend Property ShowTemperaturesPanel As Boolean
         Get
             If IsAdministrator() Then
@@ -315,6 +327,7 @@ Partial Public Class Form1
     ''' colour and used-space setters use this flag to decide whether to touch existing drive
     ''' panels.
     ''' </summary>
+    Dim __showDrivesPanel As Boolean
     Friend Property ShowDrivesPanel As Boolean
         Get
             Return __showDrivesPanel
@@ -329,6 +342,7 @@ Partial Public Class Form1
     ''' The Add routine runs on every assignment of True, including repeated ones, and nothing is
     ''' removed when the value is False.
     ''' </summary>
+    Dim __showNetPanel As Boolean
     Friend Property ShowNetPanel As Boolean
         Get
             Return __showNetPanel
@@ -346,6 +360,7 @@ Partial Public Class Form1
     ''' Same pattern as the network panel: it is shown first, then the Add routine runs on each
     ''' True.
     ''' </summary>
+    Dim __showAutoShutDownPanel As Boolean
     Friend Property ShowAutoShutDownPanel As Boolean
         Get
             Return __showAutoShutDownPanel
@@ -362,6 +377,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same pattern: the Add routine runs on each True, and the panel is only hidden on False.
     ''' </summary>
+    Dim __showReminderPanel As Boolean
     Friend Property ShowReminderPanel As Boolean
         Get
             Return __showReminderPanel
@@ -378,6 +394,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same pattern: the Add routine runs on each True, and the panel is only hidden on False.
     ''' </summary>
+    Dim __showPerformancePanel As Boolean
     Friend Property ShowPerformancePanel As Boolean
         Get
             Return __showPerformancePanel

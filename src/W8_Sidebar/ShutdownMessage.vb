@@ -1,0 +1,42 @@
+Namespace W8_Sidebar
+''' <summary>
+''' The warning shown for the last 30 seconds before an automatic shutdown: PanelPowerCommand
+''' writes the countdown to LabelCouNTDown and the action and its time to LblTNow on every tick.
+''' </summary>
+Public Class ShutdownMessage
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabelCouNTDown As System.Windows.Forms.Label
+    Friend WithEvents LblTNow As System.Windows.Forms.Label
+
+    Sub New()
+        Me.LabelCouNTDown = New System.Windows.Forms.Label()
+        Me.LblTNow = New System.Windows.Forms.Label()
+        Me.SuspendLayout()
+        Me.LblTNow.Dock = System.Windows.Forms.DockStyle.Top
+        Me.LblTNow.Size = New System.Drawing.Size(220, 24)
+        Me.LblTNow.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.LabelCouNTDown.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LabelCouNTDown.Font = New System.Drawing.Font("Segoe UI", 18.0!)
+        Me.LabelCouNTDown.ForeColor = System.Drawing.Color.DarkOrange
+        Me.LabelCouNTDown.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.LabelCouNTDown.Text = "00:00:30"
+        Me.Controls.Add(Me.LabelCouNTDown)
+        Me.Controls.Add(Me.LblTNow)
+        Me.BackColor = System.Drawing.Color.Black
+        Me.ForeColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(220, 80)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.TopMost = True
+        Me.Name = "ShutdownMessage"
+        Me.ResumeLayout(False)
+    End Sub
+
+    Private Sub LabelCouNTDown_Click(sender As Object, e As EventArgs) Handles LabelCouNTDown.Click
+        Me.Close()
+    End Sub
+
+End Class
+End Namespace

@@ -856,7 +856,7 @@ Partial Public Class Form1
         ' closing.
         FSWOnCreatedOnDeletion.ClassInvokerStoper = 7
         StartRecyWatchers(False)
-        DoWriteGarbage()
+        JunkFromMain.DoWriteGarbage()
 
         ' Only timers registered in components are stopped here. PostponeTimerForWake is created
         ' without a container and is stopped in JustRemoveWakeUpBGWHandlers instead.

@@ -1137,7 +1137,7 @@ Partial Public Class PanelMainSearcher
    Private Sub CleanUsedMemory()
       GC.Collect()
       Try
-         Dim memCleaner As New clearMemory
+         Dim memCleaner As New clsMemory
          memCleaner = Nothing
       Catch ex As Exception
       End Try

@@ -173,9 +173,41 @@ Partial Public Class W8_Main_Info
         End Sub
     End Class
 
+    Public NotInheritable Class _BACK_UP_Search
+        Private Sub New()
+        End Sub
+        Public NotInheritable Class BackgDLG
+            Private Sub New()
+            End Sub
+            ''' <summary>
+            ''' Runs on a pool thread once a drive has been searched; state is the form. A found
+            ''' backup is restored. Otherwise the drive is counted on the form's thread, and the
+            ''' last drive reports that no backup was found.
+            ''' </summary>
+            Public Shared Sub DROPALL(ByVal state As Object)
+                Dim frm As W8_Main_Info = DirectCast(state, W8_Main_Info)
+                If RESTORE_FOUND Then
+                    frm.BackUpSearchResult()
+                Else
+                    Try
+                        frm.Invoke(New MethodInvoker(AddressOf frm.CheckLastThread))
+                    Catch ex As Exception
+                    End Try
+                End If
+            End Sub
+        End Class
+    End Class
+
     Public NotInheritable Class VerifyNetThread
         Private Sub New()
 
+        End Sub
+        ''' <summary>
+        ''' Checks on a background thread whether the internet can be reached; the About tab then
+        ''' shows the result.
+        ''' </summary>
+        Public Shared Sub Main()
+            W8_Main_Info.TryToSeeIfABTNetAvailable()
         End Sub
     End Class
 

@@ -115,11 +115,7 @@ Partial Public Class W8_Main_Info
         Dim shortc As IWshRuntimeLibrary.WshShortcut
         Try
 
-            Dim t As Type
-            ' The COM class behind the WshShell interface, created at run time from its CLSID.
-            Dim UUID As System.Guid = New Guid("72C24DD5-D70A-438B-8A42-98424B88AFB8")
-            t = Type.GetTypeFromCLSID(UUID)
-            Shell = Activator.CreateInstance(t)
+            Shell = New IWshRuntimeLibrary.WshShell
             shortc = Shell.CreateShortcut(startupPath)
 
             shortc.TargetPath = myecxe
@@ -294,11 +290,8 @@ Partial Public Class W8_Main_Info
             If IO.File.Exists(iconPath) Then
                 Dim Shell As IWshRuntimeLibrary.WshShell
                 Dim shortcut As IWshRuntimeLibrary.WshShortcut
-                Dim UUID As System.Guid = New Guid("72C24DD5-D70A-438B-8A42-98424B88AFB8")
 
-                Dim t As Type
-                t = Type.GetTypeFromCLSID(UUID)
-                Shell = Activator.CreateInstance(t)
+                Shell = New IWshRuntimeLibrary.WshShell
                 shortcut = Shell.CreateShortcut(startupPath)
                 shortcut.TargetPath = _path + "\W8 Sidebar\StartAdmin.vbs"
                 shortcut.IconLocation = iconPath
@@ -696,7 +689,7 @@ Partial Public Class W8_Main_Info
     Private Sub GO_FOUND_DIRS(ByVal _dir As String)
         SearchForBackUp.LookForBackUp(_dir)
         ' DROPALL is queued once for each drive searched.
-        Threading.ThreadPool.QueueUserWorkItem(New Threading.WaitCallback(AddressOf _BACK_UP_Search.BackgDLG.DROPALL))
+        Threading.ThreadPool.QueueUserWorkItem(New Threading.WaitCallback(AddressOf _BACK_UP_Search.BackgDLG.DROPALL), Me)
     End Sub
 
 

@@ -3,6 +3,30 @@ Imports System.Runtime.InteropServices
 Imports System.Security
 
 Namespace TaskScheduler
+    <ComImport, Guid("BAE54997-48B1-4CBE-9965-D6BE263EBEA4"), TypeIdentifier>
+    Public Interface IAction
+        <DispId(1)>
+        Property Id As String
+        <DispId(2)>
+        ReadOnly Property Type As _TASK_ACTION_TYPE
+    End Interface
+
+    <ComImport, Guid("02820E19-7B98-4ED2-B2E8-FDCCCEFF619B"), TypeIdentifier>
+    Public Interface IActionCollection
+        Inherits IEnumerable
+        <DispId(1)>
+        ReadOnly Property Count As Integer
+        ''' <summary>
+        ''' The index starts at 1, not 0.
+        ''' </summary>
+        <DispId(0)>
+        Default ReadOnly Property Item(<[In]> index As Integer) As IAction
+        <DispId(2)>
+        Property XmlText As String
+        <DispId(3)>
+        Function Create(<[In]> [Type] As _TASK_ACTION_TYPE) As IAction
+    End Interface
+
     ''' <summary>
     ''' Each GUID and DispId must match the Task Scheduler type library; a wrong one fails only at
     ''' run time.

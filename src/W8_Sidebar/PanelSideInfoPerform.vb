@@ -20,6 +20,24 @@ Public Class PanelSideInfoPerform
     ''' ======================================================
     '   WINDOWS API
     ''' ======================================================
+    Public Sub New()
+        InitializeComponent()
+        SetMyColors()
+        prCreateDelayedThread()
+    End Sub
+
+    ''' <summary>
+    ''' Reads the boot time, then starts the one-second uptime display. Without WMI the boot time is
+    ''' taken from the milliseconds the system has been running.
+    ''' </summary>
+    Private Sub prCheckEnabledTask()
+        Try
+            GetMachineLastBootTime()
+        Catch ex As Exception
+            mMachineBootTime = GetDateAsLongDate(Date.Now.AddMilliseconds(-Environment.TickCount))
+        End Try
+        TimerSpin.Start()
+    End Sub
     Private Sub prCreateDelayedThread()
         Dim stater As New System.Threading.ThreadStart(
             Sub()

@@ -1,6 +1,7 @@
 Imports System.Threading
 Imports System.Windows.Forms
 Imports Microsoft.Win32
+Imports W8_Sidebar.TryGetWMIdata
 
 Namespace W8_Sidebar
 ''' <summary>
@@ -206,6 +207,14 @@ Module MySysInfos
         ' This sits outside the Try, so it runs even when a cleanup step throws.
         GC.Collect()
 
+    End Sub
+
+    ''' <summary>
+    ''' Collects the category buttons and sets up the list that the WMI queries fill.
+    ''' </summary>
+    Private Sub MYLoading()
+        ButtonsListFill()
+        ConstructLSTVrt()
     End Sub
 
     Private Sub ButtonsListFill()

@@ -325,5 +325,19 @@ Partial Public Class PanelMainCleaner
         Threading.ThreadPool.QueueUserWorkItem(AddressOf SearchDone)
     End Sub
 
+    Private Sub AddRotRegRowToView(a As String, b As String, c As String)
+        wd(a, b, c)
+    End Sub
+
+    ''' <summary>
+    ''' Counts the HKCR search as finished, on the UI thread.
+    ''' </summary>
+    Private Sub SearchDone(ByVal state As Object)
+        Try
+            Me.Invoke(New AllSchDoneClbck(AddressOf klC))
+        Catch ex As Exception
+        End Try
+    End Sub
+
 End Class
 End Namespace

@@ -289,6 +289,20 @@ Partial Public Class PanelMainCleaner
         ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf CatchSubKeys))
     End Sub
 
+    Private Sub Add(a As String, b As String, c As String)
+        wd(a, b, c)
+    End Sub
+
+    ''' <summary>
+    ''' Counts the HKLM search as finished, on the UI thread.
+    ''' </summary>
+    Private Sub CatchSubKeys(ByVal state As Object)
+        Try
+            Me.Invoke(New AllSchDoneClbck(AddressOf klD))
+        Catch ex As Exception
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Each of klA to klD adds one to FIXFIN and lets klk check for the finishing count.
     ''' </summary>

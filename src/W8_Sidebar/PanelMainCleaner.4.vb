@@ -797,6 +797,55 @@ Partial Public Class PanelMainCleaner
         LabelCLNstopwatch.Visible = Not PanCleanReg.Visible
         SPBar1.Visible = Not PanCleanReg.Visible
     End Sub
+    'Thread and callback entry points that hand on to the search, sort and transfer steps above
+    Private Sub bk()
+        StartSearchingForJunk()
+    End Sub
+    Private Sub bl(ByVal state As Object)
+        ConditionalRun()
+    End Sub
+    Private Sub bm(ByVal state As Object)
+        AllTempQit()
+    End Sub
+    Private Sub bn(ByVal state As Object)
+        TempIntQit()
+    End Sub
+    Private Sub bo(ByVal state As Object)
+        HistoQit()
+    End Sub
+    Private Sub bp(ByVal state As Object)
+        CokieQit()
+    End Sub
+    Private Sub bq(ByVal state As Object)
+        ErrQit()
+    End Sub
+    Private Sub br(ByVal state As Object)
+        WindowslogQit()
+    End Sub
+    Private Sub bs(ByVal state As Object)
+        DownWinUpdatQit()
+    End Sub
+    Private Sub bt(ByVal state As Object)
+        TempJFilQit()
+    End Sub
+    Private Sub bu()
+        SortingJunk()
+    End Sub
+    Private Sub bv(ByVal state As Object)
+        EndSortingJunk()
+    End Sub
+    Private Sub bx()
+        ShowingJResult()
+    End Sub
+    Private Sub bz()
+        EndOfRefill()
+    End Sub
+    Private Sub ca()
+        ExecuteBackgroundTransfer()
+    End Sub
+    Private Sub cb()
+        EndTransfer()
+    End Sub
 
 End Class
 End Namespace

@@ -341,5 +341,18 @@ Partial Public Class PanelMainCleaner
         LabelSearchReg.ForeColor = Color.White
         RemoveMouseEnterHandlers()
     End Sub
+    'One search thread per hive, each walking its hive for the shared query qwr
+    Private Sub cc()
+        SeaRegCUR(Registry.CurrentUser, qwr)
+    End Sub
+    Private Sub cd()
+        SeaRegUS(Registry.Users, qwr)
+    End Sub
+    Private Sub ce()
+        SeaRegROOT(Registry.ClassesRoot, qwr)
+    End Sub
+    Private Sub cf()
+        SeaRegLMCH(Registry.LocalMachine, qwr)
+    End Sub
 End Class
 End Namespace

@@ -415,5 +415,15 @@ Partial Public Class PanelMainCleaner
         ' whether the search finished or stopped early.
         ThreadPool.QueueUserWorkItem(AddressOf CleanMuiRut)
     End Sub
+
+    ''' <summary>
+    ''' Counts the HKCU search as finished, on the UI thread.
+    ''' </summary>
+    Private Sub CleanMuiRut(ByVal state As Object)
+        Try
+            Me.Invoke(New AllSchDoneClbck(AddressOf klA))
+        Catch ex As Exception
+        End Try
+    End Sub
 End Class
 End Namespace

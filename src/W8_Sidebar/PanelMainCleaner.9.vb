@@ -299,5 +299,15 @@ Partial Public Class PanelMainCleaner
 
     End Sub
 
+    ''' <summary>
+    ''' Counts the HKUS search as finished, on the UI thread.
+    ''' </summary>
+    Private Sub ch(ByVal state As Object)
+        Try
+            Me.Invoke(New AllSchDoneClbck(AddressOf klB))
+        Catch ex As Exception
+        End Try
+    End Sub
+
 End Class
 End Namespace

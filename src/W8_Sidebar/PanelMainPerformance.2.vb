@@ -137,6 +137,74 @@ Partial Public Class PanelMainPerformance
         If e.Button = Windows.Forms.MouseButtons.Left Then CheckIfWEIScore()
     End Sub
 
+    Private Sub OpenRegistryEditor()
+        Try
+            Process.Start("regedit").Dispose()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The check boxes first take the machine's current settings while __cbxFirstChecker is off, so
+    ''' nothing is written. Clicks after that apply each trick.
+    ''' </summary>
+    Private Sub OpenTricksPanel()
+        __cbxFirstChecker = False
+        Try
+            IsHibernateOn = (Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Control\Power", "HibernateEnabled", 0) = 1)
+            IsNotepadOn = Registry.ClassesRoot.OpenSubKey("*\shell\Open with Notepad") IsNot Nothing
+            IsOwnership = Registry.ClassesRoot.OpenSubKey("*\shell\runas") IsNot Nothing
+            IsNoInternetWith = (Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", "NoInternetOpenWith", 0) = 1)
+            IsUnloadDll = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\AlwaysUnloadDLL") IsNot Nothing
+            IsNtfsDisable = (Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Control\FileSystem", "NtfsDisable8dot3NameCreation", 0) = 1)
+        Catch ex As Exception
+        End Try
+        __cbxFirstChecker = True
+        PanelPerfTricks.Visible = True
+        LabelCmdTricks.Text = "Close Windows Tricks"
+        LabelCmdTricks.ForeColor = Color.Orange
+    End Sub
+
+    Private Sub CloseTricksPanel()
+        __cbxFirstChecker = False
+        PanelPerfTricks.Visible = False
+        LabelCmdTricks.Text = "Windows Tricks"
+        LabelCmdTricks.ForeColor = Color.White
+    End Sub
+
+    ''' <summary>
+    ''' Each click shows or hides the score panel, reading the scores again before it shows.
+    ''' </summary>
+    Private Sub CheckIfWEIScore()
+        If Not PanelPerfWEI.Visible Then GetWEI()
+        PanelPerfWEI.Visible = Not PanelPerfWEI.Visible
+    End Sub
+
+    ''' <summary>
+    ''' Shows the WinSPR scores of the newest formal WinSAT assessment, names on the left and
+    ''' values on the right. Without one, the panel reads "Not Available".
+    ''' </summary>
+    Private Sub GetWEI()
+        Dim wNames As String = ""
+        Dim wValues As String = ""
+        Try
+            Dim wDir As New DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.Windows) & "\Performance\WinSAT\DataStore")
+            Dim wFile As FileInfo = wDir.GetFiles("*Formal.Assessment*.xml").OrderBy(Function(f) f.LastWriteTime).Last
+            Dim wSpr As XElement = XDocument.Load(wFile.FullName).Root.Element("WinSPR")
+            For Each wItem As String() In {New String() {"Base Score", "SystemScore"}, New String() {"Processor", "CpuScore"}, New String() {"Memory", "MemoryScore"}, _
+                                           New String() {"Graphics", "GraphicsScore"}, New String() {"Gaming", "GamingScore"}, New String() {"Hard Disk", "DiskScore"}}
+                wNames &= wItem(0) & vbCrLf
+                wValues &= wSpr.Element(wItem(1)).Value & vbCrLf
+            Next
+        Catch ex As Exception
+            wNames = "WEI Score" & vbCrLf & "Not Available"
+            wValues = ""
+        End Try
+        LabelWEIData.Text = wNames
+        LabelWEIValue.Text = wValues
+    End Sub
+
 #Region "On Demand Features Region"
 
     Private Sub LblResetNotifyArea_MouseClick(sender As Object, e As MouseEventArgs) Handles LblResetNotifyArea.MouseClick
@@ -145,6 +213,44 @@ Partial Public Class PanelMainPerformance
 
     Private Sub LblClearEventsLogs_MouseClick(sender As Object, e As MouseEventArgs) Handles LblClearEventsLogs.MouseClick
         StopClearWindowsEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Removes the saved tray icon lists. Explorer rebuilds the notification area icons from
+    ''' scratch the next time it starts.
+    ''' </summary>
+    Private Sub ClearWindowsIconArea()
+        Try
+            Using trayKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Classes\Local Settings\Software\Microsoft\Windows\CurrentVersion\TrayNotify", True)
+                trayKey.DeleteValue("IconStreams", False)
+                trayKey.DeleteValue("PastIconsStream", False)
+            End Using
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Clears every event log on a background thread. A click while that thread still runs stops
+    ''' it instead.
+    ''' </summary>
+    Private Sub StopClearWindowsEvents()
+        If ClearEventsTHR IsNot Nothing AndAlso ClearEventsTHR.IsAlive Then
+            ClearEventsTHR.Abort()
+        Else
+            ClearEventsTHR = New Threading.Thread(Sub()
+                                                      Try
+                                                          For Each evLog As EventLog In EventLog.GetEventLogs()
+                                                              Try
+                                                                  evLog.Clear()
+                                                              Catch ex As Exception
+                                                              End Try
+                                                          Next
+                                                      Catch ex As Exception
+                                                      End Try
+                                                  End Sub)
+            ClearEventsTHR.IsBackground = True
+            ClearEventsTHR.Start()
+        End If
     End Sub
 
 #End Region
@@ -458,6 +564,70 @@ Partial Public Class PanelMainPerformance
     Private Sub CbxNtfsDisable_CheckedChanged(sender As Object, e As EventArgs) Handles CbxNtfsDisable.CheckedChanged
         IsNtfsDisable = CbxNtfsDisable.Checked
         If __cbxFirstChecker Then SetNtfsDisable()
+    End Sub
+
+    ''' <summary>
+    ''' Each trick below writes its setting when its box is checked and takes it back when the box is
+    ''' cleared. Most need the sidebar to run elevated; a refused write is ignored.
+    ''' </summary>
+    Private Sub EnableDisableHibernation()
+        Try
+            Dim psi As New ProcessStartInfo("powercfg.exe", If(IsHibernateOn, "/hibernate on", "/hibernate off"))
+            psi.WindowStyle = ProcessWindowStyle.Hidden
+            Process.Start(psi).Dispose()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub SetOpenWithNotepad()
+        Try
+            If IsNotepadOn Then
+                Registry.SetValue("HKEY_CLASSES_ROOT\*\shell\Open with Notepad\command", "", "notepad.exe %1")
+            Else
+                Registry.ClassesRoot.DeleteSubKeyTree("*\shell\Open with Notepad", False)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub SetOwnership()
+        Try
+            If IsOwnership Then
+                Registry.SetValue("HKEY_CLASSES_ROOT\*\shell\runas", "", "Take Ownership")
+                Registry.SetValue("HKEY_CLASSES_ROOT\*\shell\runas\command", "", "cmd.exe /c takeown /f ""%1"" && icacls ""%1"" /grant administrators:F")
+                Registry.SetValue("HKEY_CLASSES_ROOT\Directory\shell\runas", "", "Take Ownership")
+                Registry.SetValue("HKEY_CLASSES_ROOT\Directory\shell\runas\command", "", "cmd.exe /c takeown /f ""%1"" /r /d y && icacls ""%1"" /grant administrators:F /t")
+            Else
+                Registry.ClassesRoot.DeleteSubKeyTree("*\shell\runas", False)
+                Registry.ClassesRoot.DeleteSubKeyTree("Directory\shell\runas", False)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub SetNoInternetOpenWith()
+        Try
+            Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", "NoInternetOpenWith", If(IsNoInternetWith, 1, 0), RegistryValueKind.DWord)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub SetAlwaysUnloadDll()
+        Try
+            If IsUnloadDll Then
+                Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\AlwaysUnloadDLL", "", "1")
+            Else
+                Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\AlwaysUnloadDLL", False)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub SetNtfsDisable()
+        Try
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Control\FileSystem", "NtfsDisable8dot3NameCreation", If(IsNtfsDisable, 1, 0), RegistryValueKind.DWord)
+        Catch ex As Exception
+        End Try
     End Sub
 
 #End Region

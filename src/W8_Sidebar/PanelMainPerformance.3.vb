@@ -592,6 +592,114 @@ Partial Public Class PanelMainPerformance
 
     End Sub
 
+    ''' <summary>
+    ''' Runs on ProcRegDGV. Each process is added through Invoke with its file description, or by
+    ''' name alone when its module cannot be read, as for system processes and those of other users.
+    ''' </summary>
+    Private Sub ProcessBCKGR()
+        Try
+            For Each proc As Process In Process.GetProcesses()
+                Try
+                    Dim pDesc As String = proc.MainModule.FileVersionInfo.FileDescription
+                    DGVmPerformance.Invoke(New ProcessFullClbck(AddressOf DGVProcessFull), proc.ProcessName, pDesc)
+                Catch ex As Exception
+                    Try
+                        DGVmPerformance.Invoke(New ProcessMissingDescClbck(AddressOf DGVProcessMissingDesc), proc.ProcessName)
+                    Catch exc As Exception
+                    End Try
+                End Try
+            Next
+        Catch ex As Exception
+        End Try
+        Try
+            DGVmPerformance.Invoke(New SetDGVOrderCall(AddressOf SortDGVsByFirstColumn))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DGVProcessFull(ByVal aP As String, ByVal bP As String)
+        Try
+            DGVmPerformance.Rows.Add("", aP, bP)
+            LabelDisplayWhat.Text = "Running  Processes : " & DGVmPerformance.Rows.Count.ToString
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DGVProcessMissingDesc(ByVal aP As String)
+        DGVProcessFull(aP, "")
+    End Sub
+
+#End Region
+
+#Region "RUNNING SERVICES"
+
+    Private Sub SetDGVforServices()
+        CloseTricksPanel()
+        Try
+            DGVmPerformance.Rows.Clear()
+            LabelDisplayWhat.Text = "Running  Services : 0"
+            LabelInfoHelp.Text = "Right-click the service name to stop or start that service"
+            DGVmPerformance.Columns(3).Visible = True
+            DGVmPerformance.Columns(4).Visible = True
+            DGVmPerformance.Columns(5).Visible = True
+            DGVmPerformance.Columns(1).Width = 150
+            DGVmPerformance.Columns(1).HeaderText = "Service Name"
+            DGVmPerformance.Columns(2).Width = 230
+            DGVmPerformance.Columns(2).HeaderText = "Display Name"
+            DGVmPerformance.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+            DGVmPerformance.Columns(3).Width = 120
+            DGVmPerformance.Columns(3).HeaderText = "Service Type"
+            DGVmPerformance.Columns(4).Width = 80
+            DGVmPerformance.Columns(4).HeaderText = "Start Type"
+            DGVmPerformance.Columns(5).Width = 80
+            DGVmPerformance.Columns(5).HeaderText = "Status"
+            idx = 0
+            ServRegDGV = New Thread(AddressOf ServicesBCKGR)
+            ServRegDGV.IsBackground = True
+            ServRegDGV.Start()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs on ServRegDGV. Column 1 is the service name that the stop and start commands use, and
+    ''' column 5 the status that the right-click menu and the sort read. The running and total
+    ''' counts are kept in the shared counters.
+    ''' </summary>
+    Private Sub ServicesBCKGR()
+        Dim sRunning As Integer = 0
+        Dim sTotal As Integer = 0
+        Try
+            For Each serv As ServiceController In ServiceController.GetServices()
+                sTotal += 1
+                If serv.Status = ServiceControllerStatus.Running Then sRunning += 1
+                Try
+                    DGVmPerformance.Invoke(New ServClbck(AddressOf DGVServicesRow), serv.ServiceName, serv.DisplayName, serv.ServiceType.ToString, serv.StartType.ToString, serv.Status.ToString)
+                Catch ex As Exception
+                End Try
+                serv.Dispose()
+            Next
+        Catch ex As Exception
+        End Try
+        runningServicesCounter = sRunning
+        totalServicesCounter = sTotal
+        Try
+            DGVmPerformance.Invoke(New SetDGVOrderCall(Sub()
+                                                           DGVmPerformance.Sort(New ServicesRowComparer(SortOrder.Ascending))
+                                                           UnSelectDGVRows()
+                                                       End Sub))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DGVServicesRow(ByVal a As String, ByVal b As String, ByVal c As String, ByVal d As String, ByVal f As String)
+        Try
+            DGVmPerformance.Rows.Add("", a, b, c, d, f)
+            LabelDisplayWhat.Text = "Running  Services : " & DGVmPerformance.Rows.Count.ToString
+        Catch ex As Exception
+        End Try
+    End Sub
+
 #End Region
 
 End Class

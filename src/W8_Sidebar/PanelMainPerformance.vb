@@ -52,6 +52,21 @@ Partial Public Class PanelMainPerformance
     Public Shared totalServicesCounter As Integer = 0 ' the total no of services in the computer
     Public Shared runningServicesCounter As Integer = 0 ' the total services running
     Public Shared sRebootNameOrder As Integer = 0
+    Private Shared _frmCloseChecker As Boolean
+    Private Shared ClearEventsTHR As Thread
+    Private __cbxFirstChecker As Boolean
+    Private __warnCheck As Boolean
+    Private _xmLastShutDownCmd As String
+    Private _xmLastShutDownTime As String
+    Private _xmLastOpSysBootTime As String
+    Private _xmLastLogOnTime As String
+    Private _xmLastedShutDown As String
+    Private _xmLastedBoot As String
+    Private _xmLastedLogOn As String
+    Private _xmLastedRestart As String
+    Private _xmGetLogOnTime As Date
+    Private _xmGetBootTime As DateTime
+    Private _xmGetShutDownTime As DateTime
 
     '++++++++++++++++++++++++++++++++
     ' Preform after init task
@@ -182,6 +197,12 @@ Partial Public Class PanelMainPerformance
         GetWEI()
         SetDGVforStartUp()
         TimerProcServ.Start()
+    End Sub
+    Private Sub dd()
+        StartDelay()
+    End Sub
+    Private Sub de()
+        StartDelayedTask()
     End Sub
     Protected Property SetDGVBackColor As Color
         Get

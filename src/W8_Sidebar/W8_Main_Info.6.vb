@@ -277,6 +277,10 @@ Partial Public Class W8_Main_Info
         Return Not String.IsNullOrWhiteSpace(tksrt)
     End Function
 
+    Private Sub eb()
+        MEndOfGTIP()
+    End Sub
+
     Private Sub MEndOfGTIP()
         ' Empty or whitespace, including a failed parse, shows as "No Internet Access".
         If Not String.IsNullOrWhiteSpace(exPublicIP) Then

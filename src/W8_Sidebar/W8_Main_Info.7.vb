@@ -3,6 +3,7 @@ Imports System.Math
 Imports Microsoft.Win32
 Imports System.Web
 Imports W8_Sidebar.Form1
+Imports W8_Sidebar.TryGetWMIdata
 Imports System.Threading
 Imports System.ComponentModel
 Imports System.Management
@@ -56,7 +57,7 @@ Partial Public Class W8_Main_Info
         Catch ex As Exception
             Try
                 If Me.InvokeRequired Then
-                    Me.Invoke(New xTHRInvoker(AddressOf EndWork))
+                    Me.Invoke(New xTHRInvoker(Sub() EndWork(True)))
                 Else
                     EndWork(True)
                 End If

@@ -540,58 +540,58 @@ Partial Public Class W8_Main_Info
 
     Private Sub LblCPUPBColorChoose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LblCPUPBColorChoose.Click
         If ColorDialogSPBars.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            CPU_ProgressBar_USERCOLOR = ColorDialogSPBars.Color
+            Me(True) = ColorDialogSPBars.Color
         End If
     End Sub
     Private Sub LblCOREPBColorDEF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LblCOREPBColorDEF.Click
         ' The default colour is read from the SPBarCoreDef sample bar. The other default buttons
         ' likewise use their own sample bars.
-        CPU_ProgressBar_USERCOLOR = SPBarCoreDef.ProgressBarColor
+        Me(True) = SPBarCoreDef.ProgressBarColor
     End Sub
     Private Sub LblRAMPBColorFreeChoose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LblRAMPBColorFreeChoose.Click
         If ColorDialogSPBars.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            WRamProgressBarFREEColor = ColorDialogSPBars.Color
+            WRamProgressBarFREEColor(True) = ColorDialogSPBars.Color
         End If
     End Sub
     Private Sub LblRAMPBColorFreeDEF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LblRAMPBColorFreeDEF.Click
-        WRamProgressBarFREEColor = SPBarRFreeDef.ProgressBarColor
+        WRamProgressBarFREEColor(True) = SPBarRFreeDef.ProgressBarColor
     End Sub
     Private Sub LblRAMPBColorUsedChoose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LblRAMPBColorUsedChoose.Click
         If ColorDialogSPBars.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            WRamUSEDProgressBarColor = ColorDialogSPBars.Color
+            WRamUSEDProgressBarColor(True) = ColorDialogSPBars.Color
         End If
     End Sub
     Private Sub LblRAMPBColorUSEDEF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LblRAMPBColorUSEDEF.Click
-        WRamUSEDProgressBarColor = SPBarRUsedDef.ProgressBarColor
+        WRamUSEDProgressBarColor(True) = SPBarRUsedDef.ProgressBarColor
     End Sub
     Private Sub LblDrivesPBColorChoose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LblDrivesPBColorChoose.Click
         If ColorDialogSPBars.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            WDrivesProgressBarColor = ColorDialogSPBars.Color
+            WDrivesProgressBarColor(True) = ColorDialogSPBars.Color
         End If
     End Sub
     Private Sub LblDrivePBColorDEF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LblDrivePBColorDEF.Click
-        WDrivesProgressBarColor = SPBarDriveDef.ProgressBarColor
+        WDrivesProgressBarColor(True) = SPBarDriveDef.ProgressBarColor
     End Sub
     Private Sub CBXFreeRam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBXFreeRam.Click
         ' The Free and Used boxes share WShowFreeRAM, and each handler reads only its own box.
-        WShowFreeRAM = CBXFreeRam.Checked
+        WShowFreeRAM(True) = CBXFreeRam.Checked
     End Sub
     Private Sub CBXUsedRam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBXUsedRam.Click
-        WShowFreeRAM = Not CBXUsedRam.Checked
+        WShowFreeRAM(True) = Not CBXUsedRam.Checked
     End Sub
     Private Sub CBXTempCelsius_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBXTempCelsius.Click
-        WShowFahrenheit = Not CBXTempFahrenheit.Checked
+        WShowFahrenheit(True) = Not CBXTempFahrenheit.Checked
     End Sub
     Private Sub CBXTempFahrenheit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBXTempFahrenheit.Click
-        WShowFahrenheit = CBXTempFahrenheit.Checked
+        WShowFahrenheit(True) = CBXTempFahrenheit.Checked
     End Sub
     Private Sub CBXDriveFreeSpace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBXDriveFreeSpace.Click
         ' Ticking Free space sets WShowDrivesUsedSpace to False, and ticking Used space sets it to
         ' True.
-        WShowDrivesUsedSpace = Not CBXDriveFreeSpace.Checked
+        WShowDrivesUsedSpace(True) = Not CBXDriveFreeSpace.Checked
     End Sub
     Private Sub CBXDriveUsedSpace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBXDriveUsedSpace.Click
-        WShowDrivesUsedSpace = CBXDriveUsedSpace.Checked
+        WShowDrivesUsedSpace(True) = CBXDriveUsedSpace.Checked
     End Sub
 
     ''' <summary>

@@ -36,14 +36,14 @@ Public Class PanelCPU
         Me.LabelCPUTitle.Location = New System.Drawing.Point(3, 3)
         Me.LabelCPUTitle.Text = "CPU"
         Me.LabelCPUTotal.Location = New System.Drawing.Point(95, 3)
-        Me.LabelCPUTotal.Size = New System.Drawing.Size(52, 13)
+        Me.LabelCPUTotal.Size = New System.Drawing.Size(52, 16)
         Me.LabelCPUTotal.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.LabelCPUTotal.Text = "0%"
         Me.LabelRAMTitle.AutoSize = True
         Me.LabelRAMTitle.Location = New System.Drawing.Point(3, 68)
         Me.LabelRAMTitle.Text = "RAM"
         Me.LabelRAMValue.Location = New System.Drawing.Point(40, 68)
-        Me.LabelRAMValue.Size = New System.Drawing.Size(107, 13)
+        Me.LabelRAMValue.Size = New System.Drawing.Size(107, 16)
         Me.LabelRAMValue.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.SPBarRAM.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.SPBarRAM.Location = New System.Drawing.Point(5, 86)

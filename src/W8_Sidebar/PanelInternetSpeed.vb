@@ -315,12 +315,12 @@ Public Class PanelInternetSpeed
             xNetSpeedDown = New PerformanceCounter()
             xNetSpeedDown.CategoryName = "Network Interface"
             xNetSpeedDown.CounterName = "Bytes Received/sec"
-            xNetSpeedDown.InstanceName = NetDownInstanceName
+            xNetSpeedDown.InstanceName = If(NetDownInstanceName, String.Empty)
 
             xNetSpeedUp = New PerformanceCounter()
             xNetSpeedUp.CategoryName = "Network Interface"
             xNetSpeedUp.CounterName = "Bytes Sent/sec"
-            xNetSpeedUp.InstanceName = NetUpInstanceName
+            xNetSpeedUp.InstanceName = If(NetUpInstanceName, String.Empty)
 
         End If
 

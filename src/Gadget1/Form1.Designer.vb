@@ -1959,7 +1959,7 @@ Partial Class Form1
         '
         Me.PictureBox12.BackColor = System.Drawing.Color.Transparent
         Me.PictureBox12.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox12.Image = My.Resources.Resources.Refresh
+        Me.PictureBox12.Image = My.Resources.Resources.refreshb
         Me.PictureBox12.Location = New System.Drawing.Point(123, 3)
         Me.PictureBox12.MaximumSize = New System.Drawing.Size(23, 23)
         Me.PictureBox12.MinimumSize = New System.Drawing.Size(23, 23)

@@ -57,7 +57,7 @@ Partial Public Class Form1
     End Function
 
     Shared readValue As String = ""
-    Shared rVal As Integer = 0
+    Public Shared rVal As Integer = 0
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         FirstFormLoad()
     End Sub
@@ -134,7 +134,7 @@ Partial Public Class Form1
         TryMyFormLoad()
     End Sub
 
-    Shared garbclean As New ListBox
+    Public Shared garbclean As New ListBox
     Shared lstFolders As New ListBox
 
     Private Sub TryMyFormLoad()
@@ -556,13 +556,13 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Shared watchers As New List(Of IO.FileSystemWatcher)
-    Shared FSWList As New List(Of IO.FileSystemWatcher)
-    Shared SafeRemoveList As New List(Of FileSystemWatcher)
-    Shared RecyWatchers As New List(Of IO.FileSystemWatcher)
+    Public Shared watchers As New List(Of IO.FileSystemWatcher)
+    Public Shared FSWList As New List(Of IO.FileSystemWatcher)
+    Public Shared SafeRemoveList As New List(Of FileSystemWatcher)
+    Public Shared RecyWatchers As New List(Of IO.FileSystemWatcher)
 
-    Shared netfrmworkwatcherlist As New List(Of IO.FileSystemWatcher)
-    Shared maintargetdir As String = ""
+    Public Shared netfrmworkwatcherlist As New List(Of IO.FileSystemWatcher)
+    Public Shared maintargetdir As String = ""
     Shared allcheckedtask As New ListBox
 
     Shared nextshowdate As New Date
@@ -581,58 +581,58 @@ New DateTime
 
     Shared ininrdrives As Integer = 0
 
-    Shared clninttemp As New TextBox
-    Shared clnhist As New TextBox
-    Shared clncooki As New TextBox
-    Shared clnerr As New TextBox
-    Shared clnwinlog As New TextBox
-    Shared clnwinupdat As New TextBox
-    Shared clntmp As New TextBox
-    Shared clnclipb As New TextBox
-    Shared clnrecbin As New TextBox
-    Shared clnforevtorec As New TextBox
+    Public Shared clninttemp As New TextBox
+    Public Shared clnhist As New TextBox
+    Public Shared clncooki As New TextBox
+    Public Shared clnerr As New TextBox
+    Public Shared clnwinlog As New TextBox
+    Public Shared clnwinupdat As New TextBox
+    Public Shared clntmp As New TextBox
+    Public Shared clnclipb As New TextBox
+    Public Shared clnrecbin As New TextBox
+    Public Shared clnforevtorec As New TextBox
 
-    Shared TRANSFERKK As New TextBox
+    Public Shared TRANSFERKK As New TextBox
 
-    Shared PC1 As New System.Diagnostics.PerformanceCounter
-    Shared PC2 As New System.Diagnostics.PerformanceCounter
-    Shared PC3 As New System.Diagnostics.PerformanceCounter
-    Shared PC4 As New System.Diagnostics.PerformanceCounter
-    Shared PC5 As New System.Diagnostics.PerformanceCounter
-    Shared PC6 As New System.Diagnostics.PerformanceCounter
-    Shared PC7 As New System.Diagnostics.PerformanceCounter
-    Shared PC8 As New System.Diagnostics.PerformanceCounter
-    Shared PCTOT As New System.Diagnostics.PerformanceCounter
-    Shared PCMEM As New System.Diagnostics.PerformanceCounter
+    Public Shared PC1 As New System.Diagnostics.PerformanceCounter
+    Public Shared PC2 As New System.Diagnostics.PerformanceCounter
+    Public Shared PC3 As New System.Diagnostics.PerformanceCounter
+    Public Shared PC4 As New System.Diagnostics.PerformanceCounter
+    Public Shared PC5 As New System.Diagnostics.PerformanceCounter
+    Public Shared PC6 As New System.Diagnostics.PerformanceCounter
+    Public Shared PC7 As New System.Diagnostics.PerformanceCounter
+    Public Shared PC8 As New System.Diagnostics.PerformanceCounter
+    Public Shared PCTOT As New System.Diagnostics.PerformanceCounter
+    Public Shared PCMEM As New System.Diagnostics.PerformanceCounter
 
     Shared pb6max As Integer = 0
 
     Shared theDocDir As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
     Shared newDir As String = "W8 Sidebar"
-    Shared newRDir As String = "Reminder"
-    Shared thePath As String = Path.Combine(theDocDir, newDir)
+    Public Shared newRDir As String = "Reminder"
+    Public Shared thePath As String = Path.Combine(theDocDir, newDir)
 
 
     ''' <summary>
     ''' These paths are all under Documents\W8 Sidebar. sidebarpos holds the saved desktop position
     ''' read at start-up.
     ''' </summary>
-    Shared updts As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Updates"
+    Public Shared updts As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Updates"
     Shared sidebarpos As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Desktop Location.txt"
     Shared firstuse As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\App Update.txt"
-    Shared mytempor As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\TMPEXE.txt"
-    Shared searchclean As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Searcher"
-    Shared searclfile As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Searcher\Searcher.txt"
-    Shared tobecleaned As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Searcher\FilesToErase.txt"
-    Shared fulltobecleaned As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Searcher\FilesToBeErased.db"
-    Shared settincleaner As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Searcher\Cleaner Settings.txt"
-    Shared note As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Shutdown Settings"
+    Public Shared mytempor As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\TMPEXE.txt"
+    Public Shared searchclean As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Searcher"
+    Public Shared searclfile As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Searcher\Searcher.txt"
+    Public Shared tobecleaned As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Searcher\FilesToErase.txt"
+    Public Shared fulltobecleaned As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Searcher\FilesToBeErased.db"
+    Public Shared settincleaner As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Searcher\Cleaner Settings.txt"
+    Public Shared note As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Shutdown Settings"
 
-    Shared networkadap As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\NetAdapter Settings"
-    Shared setth As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Settings.txt"
-    Shared rfrsh As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Refresh.txt"
+    Public Shared networkadap As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\NetAdapter Settings"
+    Public Shared setth As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Settings.txt"
+    Public Shared rfrsh As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Refresh.txt"
     Shared myece As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\W8 Sidebar.exe"
-    Shared rsttim As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Restart.txt"
+    Public Shared rsttim As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Restart.txt"
     Shared mypath As String = Process.GetCurrentProcess().MainModule.FileName
     Shared myname As String = Diagnostics.Process.GetCurrentProcess().MainModule.ModuleName
     Shared startupPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Startup)
@@ -643,17 +643,17 @@ New DateTime
     Shared allcheckedtasktext As String
 
     Shared GarbSize As String = ""
-    Shared NumGarbSize As Long = 0
-    Shared GOZSZ As Long = 0
+    Public Shared NumGarbSize As Long = 0
+    Public Shared GOZSZ As Long = 0
     Shared RecySize As String = ""
 
     Shared TMTWKUP As New Date
     Shared TBXR As New TextBox
 
     Shared RestartTimCheckers As New TextBox
-    Shared ChangeLogStr As String = "https://downloads.example/Changelog%20v.3.5.txt?attredirects=0&d=1"
-    Shared DownLinkStr As String = "https://downloads.example/W8%20Sidebar.zip?attredirects=0"
-    Shared BKKDgv As New DataGridView
+    Public Shared ChangeLogStr As String = "https://downloads.example/Changelog%20v.3.5.txt?attredirects=0&d=1"
+    Public Shared DownLinkStr As String = "https://downloads.example/W8%20Sidebar.zip?attredirects=0"
+    Public Shared BKKDgv As New DataGridView
 
     Shared SH As New Shell32.Shell
     ''' <summary>
@@ -661,39 +661,39 @@ New DateTime
     ''' spans every drive.
     ''' </summary>
     Shared RecycleBin As Folder = SH.NameSpace(ShellSpecialFolderConstants.ssfBITBUCKET)
-    Shared operatingSystemVersion As Boolean = False
-    Shared CPUUsage As Integer = 0
-    Shared ListOfFixedWatchers As New List(Of FileSystemWatcher)
-    Shared gg As Integer = 0
+    Public Shared operatingSystemVersion As Boolean = False
+    Public Shared CPUUsage As Integer = 0
+    Public Shared ListOfFixedWatchers As New List(Of FileSystemWatcher)
+    Public Shared gg As Integer = 0
 
     Shared dltxt As String = "", uptxt As String = ""
     Shared ddl As Integer = 0, dul As Integer = 0 'datadownlink  'datauplink
-    Shared resdltxt As String = "", resuptxt As String = ""
-    Shared resddl As String = "", resdul As String = ""
+    Public Shared resdltxt As String = "", resuptxt As String = ""
+    Public Shared resddl As String = "", resdul As String = ""
 
     Shared ipv4 As String = ""
     Shared ConStatus As String = ""
     Shared nettadapt As String = ""
 
-    Shared FutureDate As DateTime
+    Public Shared FutureDate As DateTime
 
 
     Shared sgthour As String = ""
     Shared sgtmin As String = ""
-    Shared restime As String = ""
-    Shared sched As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Reminder"
-    Shared kfel As String = ""
+    Public Shared restime As String = ""
+    Public Shared sched As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\W8 Sidebar\Reminder"
+    Public Shared kfel As String = ""
 
-    Shared LSTSCHDTSK As New List(Of ListBox)
-    Shared torun As String = ""
-    Shared toweb As String = ""
-    Shared toplay As String = ""
+    Public Shared LSTSCHDTSK As New List(Of ListBox)
+    Public Shared torun As String = ""
+    Public Shared toweb As String = ""
+    Public Shared toplay As String = ""
     Shared taskName As String = ""
-    Shared waitingList As New List(Of String())
+    Public Shared waitingList As New List(Of String())
 
-    Shared ActivateRecyChecker As String = ""
-    Shared GozCount As Long = 0
-    Shared proviz As New List(Of String)
+    Public Shared ActivateRecyChecker As String = ""
+    Public Shared GozCount As Long = 0
+    Public Shared proviz As New List(Of String)
     Shared refillbackupjunk As New ListBox
 
     Shared BKKDGVCOUNT As Integer = 0
@@ -704,8 +704,8 @@ New DateTime
     Shared StergelaGoz As New TextBox
 
     Shared refreshcounter As Integer = 0
-    Shared CDDVDList As New ListBox
-    Shared ListBox1 As New ListBox
+    Public Shared CDDVDList As New ListBox
+    Public Shared ListBox1 As New ListBox
     Shared ListBox2 As New ListBox
     Shared FIwFSWTCH As Integer = 0
     Shared QWHPY As String = ""

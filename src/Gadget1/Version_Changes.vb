@@ -13,7 +13,13 @@ Public Class Version_Changes
     Private Const WM_NCLBUTTONDBLCLK = &HA3
 
     Public Class VerifyNetThread
-
+        ''' <summary>
+        ''' Checks on a background thread whether the internet can be reached; the form then shows
+        ''' the version result.
+        ''' </summary>
+        Public Shared Sub Main()
+            Version_Changes.TryToSeeIfNetAvailable()
+        End Sub
     End Class
 
     Public Shared NetAV As String

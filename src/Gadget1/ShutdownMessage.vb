@@ -1,0 +1,13 @@
+Namespace Gadget1
+''' <summary>
+''' The warning shown for the last 30 seconds before an automatic shutdown, restart, hibernation or
+''' sleep: Form1's Timer13 copies the countdown into Label2 while it is open.
+''' </summary>
+Public Class ShutdownMessage
+
+    Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.Click
+        Me.Close()
+    End Sub
+
+End Class
+End Namespace

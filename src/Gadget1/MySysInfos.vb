@@ -1,6 +1,7 @@
 Imports System.Management
 Imports System.Threading
 Imports System.Runtime.InteropServices
+Imports W8_Sidebar.TryGetWMIdata
 
 
 Namespace Gadget1
@@ -41,10 +42,11 @@ Public Class MySysInfos
     Public buttonList As New List(Of Button)
     ''' <summary>
     ''' These boxes are shared, so handlers added in MYLoading stay attached for the life of the
-    ''' process, and each MYLoading call adds one more.
+    ''' process, and each MYLoading call adds one more. They are the boxes TryGetWMIdata reports
+    ''' to, so its "OK" and errors reach LabelWait and errLbl.
     ''' </summary>
-    Public Shared myprobTxTbox As New TextBox
-    Public Shared errorTxTbox As New TextBox
+    Public Shared myprobTxTbox As TextBox = W8_Main_Info.myprobTxTbox
+    Public Shared errorTxTbox As TextBox = W8_Main_Info.errorTxTbox
     Private zRunLst As New List(Of ListView)
     Private thrdZlst As New List(Of Thread)
     Private runningThreadCounter As Integer

@@ -188,6 +188,64 @@ Partial Public Class ScheduleSettings
     End Sub
 
     ''' <summary>
+    ''' Test plays the chosen sound in a loop and turns into Stop, which ends it.
+    ''' </summary>
+    Private Sub Button6_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button6.Click
+        If Button6.Text = "Test" Then
+            Try
+                My.Computer.Audio.Play(TextBox4.Text, AudioPlayMode.BackgroundLoop)
+                Button6.Text = "Stop"
+                Button6.ForeColor = Color.Red
+            Catch ex As Exception
+            End Try
+        Else
+            My.Computer.Audio.Stop()
+            Button6.Text = "Test"
+            Button6.ForeColor = Color.Green
+        End If
+    End Sub
+
+    Private Sub Button6_EnabledChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Button6.EnabledChanged
+        Button6.ForeColor = If(Button6.Enabled, Color.Green, Color.Gray)
+    End Sub
+
+    ''' <summary>
+    ''' Test is offered only while the sound box names an existing file.
+    ''' </summary>
+    Private Sub TextBox4_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox4.TextChanged
+        Button6.Enabled = IO.File.Exists(TextBox4.Text)
+    End Sub
+
+    ''' <summary>
+    ''' Each X button empties the box beside it.
+    ''' </summary>
+    Private Sub ClearBox_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button5.Click, Button7.Click, Button8.Click
+        If sender Is Button5 Then TextBox1.Clear()
+        If sender Is Button7 Then TextBox2.Clear()
+        If sender Is Button8 Then TextBox4.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' The hour and minute boxes that GetRepeater reads are usable only while Repeat is checked.
+    ''' </summary>
+    Private Sub CheckBoxRepeat_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBoxRepeat.CheckedChanged
+        Panel8.Enabled = CheckBoxRepeat.Checked
+        CheckBoxRepeat.ForeColor = If(CheckBoxRepeat.Checked, Color.DeepSkyBlue, Color.Gray)
+    End Sub
+
+    Private Sub LabelHour_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelHour.Click, LabelMinute.Click
+        If sender Is LabelHour Then ComboBoxHour.DroppedDown = True Else ComboBoxMinute.DroppedDown = True
+    End Sub
+
+    ''' <summary>
+    ''' Hides the warning two seconds after it was shown.
+    ''' </summary>
+    Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer2.Tick
+        Label9.Visible = False
+        Timer2.Stop()
+    End Sub
+
+    ''' <summary>
     ''' Pads to two digits: 7 gives "07", 12 gives "12".
     ''' </summary>
     Public Shared Function formathm(ByVal num As Integer) As String
@@ -305,6 +363,59 @@ Partial Public Class ScheduleSettings
 
     End Sub
 
+
+    ''' <summary>
+    ''' Writes the task file that SearchSched reads back, one "key*value" line each: Frequency,
+    ''' Time, Run, Web, Label, Play, then Date (once), Day1-7 (weekly, "zDay1*Monday" when checked)
+    ''' or Month1-12 (monthly, "Month3*05-March-2024 14:30:00" when checked), and the Repeat line
+    ''' last. A new task (Scheduler.ovrwrite 1) gets the next free number, as "Task4-Enabled.txt";
+    ''' an edited one rewrites the file of EditedTask.
+    ''' </summary>
+    Private Sub WriteTask()
+        Dim rtime As String = formathm(DateTimePicker1.Value.Hour) & ":" & formathm(DateTimePicker1.Value.Minute)
+        Dim frq As String = If(CheckBox1.Checked, "Once", If(CheckBox2.Checked, "Every Day", If(CheckBox3.Checked, "Days of the Week", If(CheckBox4.Checked, "Monthly", ""))))
+        If frq = "" Then Exit Sub
+        SchedList.Items.Clear()
+        SchedList.Items.AddRange({"Frequency*" & frq, "Time*" & rtime, "Run*" & TextBox1.Text, "Web*" & TextBox2.Text, "Label*" & FormatingRTBText(), "Play*" & TextBox4.Text})
+        If CheckBox1.Checked Then SchedList.Items.Add("Date*" & DateTimePicker3.Value.ToString("dd-MMMM-yyyy"))
+        If CheckBox3.Checked Then
+            Dim days() As CheckBox = {CheckBox5, CheckBox6, CheckBox7, CheckBox8, CheckBox9, CheckBox10, CheckBox11}
+            For d As Integer = 0 To 6
+                SchedList.Items.Add(If(days(d).Checked, "zDay" & (d + 1) & "*" & days(d).Text, "Day" & (d + 1) & "*"))
+            Next
+        ElseIf CheckBox4.Checked Then
+            Dim months() As CheckBox = {CheckBox12, CheckBox13, CheckBox14, CheckBox15, CheckBox16, CheckBox17, CheckBox18, CheckBox19, CheckBox20, CheckBox21, CheckBox22, CheckBox23}
+            For m As Integer = 0 To 11
+                SchedList.Items.Add(If(months(m).Checked, "Month" & (m + 1) & "*" & formathm(DateTimePicker2.Value.Day) & "-" & months(m).Text & "-" & Now.ToString("yyyy") & " " & rtime & ":00", "Month" & (m + 1) & "*"))
+            Next
+        End If
+        SchedList.Items.Add(If(CheckBoxRepeat.Checked, GetRepeater(), "Repeat*00:00"))
+
+        Dim writeto As String = fol & "\" & EditedTask & ".txt"
+        If Scheduler.ovrwrite = 1 Or EditedTask = "" Then
+            ' The new number follows the highest one in use, so with Task3-Enabled and
+            ' Task7-Disabled present the new file is Task8-Enabled.txt.
+            NWLBL.Items.Clear()
+            awr.Clear()
+            For Each pth As String In My.Computer.FileSystem.GetFiles(fol)
+                NWLBL.Items.Add(IO.Path.GetFileNameWithoutExtension(pth))
+            Next
+            For Each nm As String In NWLBL.Items
+                If nm.StartsWith("Task") AndAlso IsNumeric(nm.Split("-"c)(0).Substring(4)) Then awr.Add(CInt(nm.Split("-"c)(0).Substring(4)))
+            Next
+            awr.Sort()
+            writeto = fol & "\Task" & If(awr.Count > 0, awr(awr.Count - 1) + 1, 1) & "-Enabled.txt"
+        End If
+        Using writer As New IO.StreamWriter(writeto, False)
+            For Each lne As String In SchedList.Items
+                writer.WriteLine(lne)
+            Next
+        End Using
+        EditedTask = ""
+        ' The tasks are read back at once, which refills the Scheduler grid and its timers.
+        Form1.CheckEnabledTask()
+        Button3.PerformClick()
+    End Sub
 
     ''' <summary>
     ''' A line is treated as full once it measures 240 pixels or more in Verdana 8.25pt.
@@ -679,9 +790,9 @@ Partial Public Class ScheduleSettings
 
     Private Function FormatingRTBText() As String
 
-        Dim First As String = GetFirstLine()
-        Dim Second As String = GetSecondLine()
-        Dim Third As String = GetThirdLine()
+        Dim First As String = GetFirstLine(RichTextBoxTaskLab)
+        Dim Second As String = GetSecondLine(RichTextBoxTaskLab)
+        Dim Third As String = GetThirdLine(RichTextBoxTaskLab)
         Dim Task As String = ""
 
         ' Non-blank lines are joined with single spaces. "Buy", "milk" and a blank third line give

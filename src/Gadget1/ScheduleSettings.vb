@@ -35,6 +35,10 @@ Partial Public Class ScheduleSettings
     Private Shared fol As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\W8 Sidebar\Reminder"
     Private Shared awr As New List(Of Integer)
     Private Shared NWLBL As New ListBox
+    ''' <summary>
+    ''' Line of the label box that holds the caret, as GetTCursY returns it.
+    ''' </summary>
+    Private RTBLineIdent As Integer
 
     Protected Overrides Sub WndProc(ByRef m As Message)
         ''Prevent maximizing with Doubleclick

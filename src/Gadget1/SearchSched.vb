@@ -200,7 +200,7 @@ Public Class SearchSched
             For Each pth As String In filList
                 Try
                     Dim userTName As String = Path.GetFileNameWithoutExtension(pth).Split(CChar("-"))(0)
-                    If userTName = taskName Then
+                    If userTName = taskName.Split(CChar("-"))(0) Then
                         My.Computer.FileSystem.DeleteFile(pth)
                     End If
                 Catch ex As Exception

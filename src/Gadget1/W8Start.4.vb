@@ -303,6 +303,20 @@ Partial Public Class W8Start
 
 
     ''' <summary>
+    ''' Arms a drag of the row under the pointer, which DGVFirstProg_MouseMove starts once the
+    ''' pointer leaves a drag-size square around this point. Outside any row nothing is armed.
+    ''' </summary>
+    Private Sub DGVFirstProg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DGVFirstProg.MouseDown
+        fromIndex = DGVFirstProg.HitTest(e.X, e.Y).RowIndex
+        If fromIndex >= 0 AndAlso e.Button = MouseButtons.Left Then
+            Dim dragSize As Size = SystemInformation.DragSize
+            dragRect = New Rectangle(New Point(e.X - dragSize.Width \ 2, e.Y - dragSize.Height \ 2), dragSize)
+        Else
+            dragRect = Rectangle.Empty
+        End If
+    End Sub
+
+    ''' <summary>
     ''' fromIndex must still hold the index of the row the drag started from, because it is not
     ''' recomputed here.
     ''' </summary>

@@ -43,6 +43,7 @@ Partial Class W8Start
         Me.LabelFreeDon = New System.Windows.Forms.Label()
         Me.LabelDonate = New System.Windows.Forms.Label()
         Me.LabelVelvaNo = New System.Windows.Forms.Label()
+        Me.LabelXEol = New System.Windows.Forms.Label()
         Me.Panel4 = New System.Windows.Forms.Panel()
         Me.ButtonSHTDOption = New System.Windows.Forms.Button()
         Me.LabelRegEdit = New System.Windows.Forms.Label()
@@ -432,6 +433,7 @@ Partial Class W8Start
         Me.Panel2.Controls.Add(Me.PanelDonation)
         Me.Panel2.Controls.Add(Me.LabelDonate)
         Me.Panel2.Controls.Add(Me.LabelVelvaNo)
+        Me.Panel2.Controls.Add(Me.LabelXEol)
         Me.Panel2.Controls.Add(Me.Panel4)
         Me.Panel2.Controls.Add(Me.LabelRegEdit)
         Me.Panel2.Controls.Add(Me.PictureBox3)
@@ -547,6 +549,18 @@ Partial Class W8Start
         Me.LabelVelvaNo.Size = New System.Drawing.Size(88, 14)
         Me.LabelVelvaNo.TabIndex = 22
         Me.LabelVelvaNo.Text = "Powered by VelvaNo"
+        '
+        'LabelXEol
+        '
+        Me.LabelXEol.AutoSize = True
+        Me.LabelXEol.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.LabelXEol.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelXEol.ForeColor = System.Drawing.Color.DeepSkyBlue
+        Me.LabelXEol.Location = New System.Drawing.Point(9, 614)
+        Me.LabelXEol.Name = "LabelXEol"
+        Me.LabelXEol.Size = New System.Drawing.Size(58, 13)
+        Me.LabelXEol.TabIndex = 25
+        Me.LabelXEol.Text = "Home page"
         '
         'Panel4
         '

@@ -721,8 +721,11 @@ Partial Public Class W8_Main_Info
 		trafficDetails = New GetAdaptersTrafficDetails()
 		trafficDetails = Nothing
 		' "explorer" gives the list views the Explorer visual style.
-		NativeMethods.SetWindowTheme(NetworkAdaptersPropsList.Handle, "explorer", Nothing)
-		NativeMethods.SetWindowTheme(NetworkAdaptersTrafficListView.Handle, "explorer", Nothing)
+		Try
+			NativeMethods.SetWindowTheme(NetworkAdaptersPropsList.Handle, "explorer", Nothing)
+			NativeMethods.SetWindowTheme(NetworkAdaptersTrafficListView.Handle, "explorer", Nothing)
+		Catch ex As Exception
+		End Try
 		nShowTraffic = Form1.ShowTraffic
 		nTrafficValue = ""
 		nTrafficValue = TXTforLimitTB()

@@ -135,7 +135,7 @@ Partial Public Class W8_Main_Info
     End Sub
 
     Public Function GetOwnVersion() As String
-        Dim exePath As String = Process.GetCurrentProcess().MainModule.FileName
+        Dim exePath As String = Application.ExecutablePath
         Dim ver As String = Version.Parse(FileVersionInfo.GetVersionInfo(exePath).FileVersion).ToString()
         Return ver
     End Function

@@ -107,7 +107,7 @@ Namespace Gadget1
         End Sub
 
         Private Sub TRCKBing()
-            Dim myurl4 As String = TryBingAvailability.SearchBing()
+            Dim myurl4 As String = Version_Changes.TryNetAvailability.SearchForBing()
             ThreadPool.QueueUserWorkItem(AddressOf EndAvailable)
         End Sub
 
@@ -133,7 +133,7 @@ Namespace Gadget1
         End Sub
 
         Private Sub FInReadLOGS()
-            Dim myurl3 As String = TrySrchRdLog.TryReadLog()
+            PGDW = Version_Changes.TrySearchReadLog.TryReadLog()
             ThreadPool.QueueUserWorkItem(AddressOf TransferLogs)
         End Sub
 

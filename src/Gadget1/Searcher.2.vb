@@ -124,11 +124,12 @@ Partial Public Class Searcher
 
     ''' <summary>
     ''' Column 0 is refilled with the 1-based row index on every paint, so the numbers follow the
-    ''' current sort order.
+    ''' current sort order. A number already right is left alone: setting a cell repaints it, and
+    ''' under Mono that repaint would come back here without end.
     ''' </summary>
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles DataGridView1.RowPrePaint
 
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(DataGridView1.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             DataGridView1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
 
@@ -373,6 +374,10 @@ Partial Public Class Searcher
 
     End Sub
 
+    Private Sub setcheck(ByVal oldfip As String, ByVal ccf As String, ByVal bmf As String)
+        PathToDBokStart(ccf, bmf, oldfip)
+    End Sub
+
     Private Sub PathToDBokStart(ByVal ccf As String, ByVal bmf As String, ByVal oldfip As String)
         ReadingDataBaseFiles.rdatbsebas(ccf, DATABASELIST)
 
@@ -380,6 +385,10 @@ Partial Public Class Searcher
 
         ThreadPool.QueueUserWorkItem(AddressOf READSLCHDB)
 
+    End Sub
+
+    Private Sub READSLCHDB(ByVal state As Object)
+        PathToDBokEnding()
     End Sub
 
     Private Sub PathToDBokEnding()
@@ -658,6 +667,13 @@ Partial Public Class Searcher
         SearchAndCreateDataBase.SCRDB(GH, VYL, TZ)
         ThreadPool.QueueUserWorkItem(AddressOf FILDBFILES)
 
+    End Sub
+
+    ''' <summary>
+    ''' One drive's scan has finished; COUNTDRIV merges the lists once every drive has reported.
+    ''' </summary>
+    Private Sub FILDBFILES(ByVal state As Object)
+        COUNTDRIV()
     End Sub
 
     Private Sub COUNTDRIV()

@@ -237,6 +237,36 @@ Partial Public Class Searcher
         Panel1.Select()
     End Sub
 
+    ''' <summary>
+    ''' The registry work's own pair, like SrchAddwMuseEnterHandlers but with its own target, so
+    ''' removing one pair never detaches the other's handlers. Captions are left as they are.
+    ''' </summary>
+    Private Sub AddwMouseEnterHandlers()
+        Dim regctrl As Control = Me.GetNextControl(Me, True)
+        Do Until regctrl Is Nothing
+            If regctrl.Name <> "DataGridView1" And regctrl.Name <> "Button2" And regctrl.Name <> "Button3" Then
+                AddHandler regctrl.MouseDown, AddressOf RegCtrl_MouseClick
+                AddHandler regctrl.MouseDoubleClick, AddressOf RegCtrl_MouseClick
+            End If
+            regctrl = Me.GetNextControl(regctrl, True)
+        Loop
+    End Sub
+
+    Private Sub RemoveMouseEnterHandlers()
+        Dim regctrl As Control = Me.GetNextControl(Me, True)
+        Do Until regctrl Is Nothing
+            If regctrl.Name <> "DataGridView1" And regctrl.Name <> "Button2" And regctrl.Name <> "Button3" Then
+                RemoveHandler regctrl.MouseDown, AddressOf RegCtrl_MouseClick
+                RemoveHandler regctrl.MouseDoubleClick, AddressOf RegCtrl_MouseClick
+            End If
+            regctrl = Me.GetNextControl(regctrl, True)
+        Loop
+    End Sub
+
+    Private Sub RegCtrl_MouseClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Panel1.Select()
+    End Sub
+
     <Security.Permissions.PermissionSet(Security.Permissions.SecurityAction.Demand, Name:="FullTrust")> _
     Public Sub StartSchAllTmp()
         Label12.Visible = True
@@ -525,7 +555,6 @@ Partial Public Class Searcher
         ThreadPool.QueueUserWorkItem(AddressOf EndSortingJunk)
     End Sub
 
-    Private Delegate Sub FILLBACKFLNN()
     ''' <summary>
     ''' This runs on a pool thread, so the result display is marshalled to the UI thread. It is
     ''' skipped while the form is hidden, and a failed Invoke is swallowed.

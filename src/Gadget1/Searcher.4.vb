@@ -190,8 +190,7 @@ Partial Public Class Searcher
                 ' Errors are caught per item, so an unreadable path is skipped and the loop goes
                 ' on. A path that is neither a file nor a folder is skipped silently.
                 Try
-                    Dim fo As Guid = New Guid("0D43FE01-F093-11CF-8940-00A0C9054228")
-                    Dim fileSystem As IWshRuntimeLibrary.FileSystemObject = CType(Activator.CreateInstance(Type.GetTypeFromCLSID(fo)), IWshRuntimeLibrary.FileSystemObject)
+                    Dim fileSystem As New IWshRuntimeLibrary.FileSystemObject
                     Dim fh = JunkList.Items(info)
 
                     If fileSystem.FileExists(fh) Then
@@ -593,6 +592,16 @@ Partial Public Class Searcher
 
         End If
     End Sub
+
+    ''' <summary>
+    ''' Strips at most one leading backslash.
+    ''' </summary>
+    Private Shared Function KeyStringBack(ByVal st As String) As String
+        If st.StartsWith("\") Then
+            Return st.Substring(1)
+        End If
+        Return st
+    End Function
 
     Private Sub CannotDelete(s As String)
 

@@ -18,7 +18,7 @@ Partial Public Class Searcher
 
     Dim objParentKey As RegistryKey
     Public Shared fqr As Long
-    Dim RegSearchTime As System.Diagnostics.Stopwatch
+    Dim RegSearchTime As New System.Diagnostics.Stopwatch
 
 
     ''' <summary>
@@ -83,6 +83,9 @@ Partial Public Class Searcher
             End If
         Next
         sw.Close()
+    End Sub
+    Private Sub Searcher_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        chgk()
     End Sub
     ''' <summary>
     ''' Unchecks every box first, so a box whose caption is not in the file ends up unchecked.
@@ -252,6 +255,17 @@ Partial Public Class Searcher
         Button5.ForeColor = Color.MediumSeaGreen
 
 
+    End Sub
+
+    Private Sub Timer8_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer8.Tick
+        Timer8.Stop()
+        Button10.Text = "BackUp"
+        Button10.ForeColor = Me.ForeColor
+    End Sub
+
+    Private Sub Timer9_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer9.Tick
+        Dim ts As TimeSpan = RegSearchTime.Elapsed
+        Label11.Text = String.Format("{0:00}:{1:00}:{2:00}:{3:00}", Math.Floor(ts.TotalHours), ts.Minutes, ts.Seconds, ts.Milliseconds)
     End Sub
 
     ''' <summary>

@@ -181,6 +181,167 @@ Partial Public Class Searcher
         End If
 
     End Sub
+    ''' <summary>
+    ''' Looks where removed programs leave registry entries behind. Each section has its own Try, so
+    ''' a missing key or denied access skips only that section. The grid is filled, and GTRegFill
+    ''' closes the search, only when it runs with the form shown (checkerwho 0).
+    ''' </summary>
+    Private Sub JunkRegFinder()
+        GetS()
+        ' File extensions Explorer remembers whose programs left no values behind and which no
+        ' class in HKEY_CLASSES_ROOT serves any more.
+        Try
+            Dim fileexts As String = "Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts"
+            Dim extkey As RegistryKey = Registry.CurrentUser.OpenSubKey(fileexts, False)
+            For Each ext As String In extkey.GetSubKeyNames
+                Dim extsub As RegistryKey = extkey.OpenSubKey(ext, False)
+                Dim counta As Integer = extsub.SubKeyCount
+                Dim countb As Integer = 0
+                For Each app As String In extsub.GetSubKeyNames
+                    Dim appkey As RegistryKey = extsub.OpenSubKey(app, False)
+                    countb = appkey.ValueCount * 2
+                    appkey.Close()
+                Next
+                countb = countb * 2
+                If countb <= counta AndAlso Not CompareFileExt(ext) AndAlso ext.StartsWith(".") Then
+                    JunkRegHit("HKCU: " + fileexts + "\" + ext, "Invalid", "Invalid")
+                End If
+                extsub.Close()
+            Next
+            extkey.Close()
+        Catch ex As Exception
+        End Try
+
+        CheckSoftReg(1, "Software\Classes\Local Settings\Software\Microsoft\Windows\Shell\MuiCache")
+        CheckSoftReg(1, "Software\Microsoft\Windows NT\CurrentVersion\AppCompatFlags\Compatibility Assistant\Persisted")
+        CheckSoftReg(2, "Local Settings\Software\Microsoft\Windows\Shell\MuiCache")
+        CheckSoftReg(3, "Software\Classes\Local Settings\Software\Microsoft\Windows\Shell\MuiCache")
+
+        ' Extension keys with no subkeys, at most one value and an empty default. The -1 default
+        ' keeps a missing default value from counting as empty.
+        Try
+            For Each dotkey As String In Registry.ClassesRoot.GetSubKeyNames
+                If dotkey.StartsWith(".") Then
+                    Dim dotreg As RegistryKey = Registry.ClassesRoot.OpenSubKey(dotkey, False)
+                    If dotreg.SubKeyCount = 0 AndAlso dotreg.ValueCount <= 1 AndAlso Registry.GetValue("HKEY_CLASSES_ROOT\" + dotkey, "", -1).ToString = "" Then
+                        JunkRegHit("HKCR: " + dotkey, "Invalid", "Invalid")
+                    End If
+                    dotreg.Close()
+                End If
+            Next
+        Catch ex As Exception
+        End Try
+
+        ' Classes whose icon or open command points at a program on C:\ that is gone.
+        Try
+            For Each clskey As String In Registry.ClassesRoot.GetSubKeyNames
+                Dim clsreg As RegistryKey = Registry.ClassesRoot.OpenSubKey(clskey, False)
+                For Each clssub As String In clsreg.GetSubKeyNames
+                    Try
+                        If clssub = "DefaultIcon" Then
+                            ' The data reads "path",index: it is cut at the comma and unquoted.
+                            Dim icostr As String = Registry.GetValue("HKEY_CLASSES_ROOT\" + clskey + "\DefaultIcon", "", "").ToString
+                            Dim icopath As String = icostr
+                            If icopath.Contains(",") Then icopath = icopath.Substring(0, icopath.IndexOf(","))
+                            icopath = icopath.Trim(""""c)
+                            If icopath.ToLower.StartsWith("c:\") AndAlso Not CheckPathFunction(icopath) Then
+                                JunkRegHit("HKCR: " + clskey + "\DefaultIcon", "", icostr)
+                            End If
+                        ElseIf clssub = "shell" Then
+                            ' Only the program is kept: a quoted path ends at its closing quote, an
+                            ' unquoted one before a second c:\ or at the first space after its last
+                            ' backslash. A path without its extension is tried with .exe, .msc, .dll.
+                            Dim cmdstr As String = Registry.GetValue("HKEY_CLASSES_ROOT\" + clskey + "\shell\Open\Command", "", "").ToString
+                            Dim cmdpath As String = cmdstr
+                            If cmdpath.StartsWith("""") Then
+                                cmdpath = cmdpath.Substring(1)
+                                If cmdpath.Contains("""") Then cmdpath = cmdpath.Substring(0, cmdpath.IndexOf(""""))
+                            Else
+                                If cmdpath.ToLower.LastIndexOf("c:\") > 1 Then cmdpath = cmdpath.Substring(0, cmdpath.ToLower.LastIndexOf("c:\") - 1)
+                                If cmdpath.IndexOf(" ", cmdpath.LastIndexOf("\") + 1) > 0 Then cmdpath = cmdpath.Substring(0, cmdpath.IndexOf(" ", cmdpath.LastIndexOf("\") + 1))
+                            End If
+                            If cmdpath.ToLower.StartsWith("c:\") AndAlso Not CheckPathFunction(cmdpath) AndAlso Not GetRealStringFunction(cmdpath) Then
+                                JunkRegHit("HKCR: " + clskey + "\shell\Open\Command", "", cmdstr)
+                            End If
+                        End If
+                    Catch ex As Exception
+                    End Try
+                Next
+                clsreg.Close()
+            Next
+        Catch ex As Exception
+        End Try
+
+        ' Paths kept by programs under the user's Software\vendor\program keys that exist neither
+        ' as a file nor as a folder.
+        Try
+            Dim softstr As String = usrkk + "Software\"
+            Dim softkey As RegistryKey = Registry.Users.OpenSubKey(softstr, False)
+            For Each vendor As String In softkey.GetSubKeyNames
+                Dim vendorkey As RegistryKey = softkey.OpenSubKey(vendor, False)
+                For Each prog As String In vendorkey.GetSubKeyNames
+                    Dim progkey As RegistryKey = vendorkey.OpenSubKey(prog, False)
+                    For Each valnm As String In progkey.GetValueNames
+                        Dim valstr As String = progkey.GetValue(valnm).ToString
+                        If valstr.Contains(":\") AndAlso Not valstr.Contains("|") AndAlso Not valstr.Contains("%") Then
+                            valstr = valstr.TrimEnd("\"c)
+                            If Not CheckPathFunction(valstr) AndAlso Not CheckDirPathFunction(valstr) Then
+                                JunkRegHit("HKUS: " + softstr + vendor + "\" + prog, valnm, valstr)
+                            End If
+                        End If
+                    Next
+                    progkey.Close()
+                Next
+                vendorkey.Close()
+            Next
+            softkey.Close()
+        Catch ex As Exception
+        End Try
+
+        ' Installer folders (the value names are the folders) and install sources that are gone.
+        Try
+            Dim instfold As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Installer\Folders"
+            Dim instkey As RegistryKey = Registry.LocalMachine.OpenSubKey(instfold, False)
+            For Each fold As String In instkey.GetValueNames
+                If Not CheckDirPathFunction(fold) Then JunkRegHit("HKLM: " + instfold, fold, instkey.GetValue(fold).ToString)
+            Next
+            instkey.Close()
+        Catch ex As Exception
+        End Try
+        For Each unst As String In New String() {"SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall", "SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Uninstall"}
+            Try
+                Dim unstkey As RegistryKey = Registry.LocalMachine.OpenSubKey(unst, False)
+                For Each prog As String In unstkey.GetSubKeyNames
+                    Dim progkey As RegistryKey = unstkey.OpenSubKey(prog, False)
+                    Dim src As Object = progkey.GetValue("InstallSource")
+                    If src IsNot Nothing AndAlso Not CheckDirPathFunction(src.ToString) Then
+                        JunkRegHit("HKLM: " + unst + "\" + prog, "InstallSource", src.ToString)
+                    End If
+                    progkey.Close()
+                Next
+                unstkey.Close()
+            Catch ex As Exception
+            End Try
+        Next
+
+        If checkerwho = 0 Then
+            Try
+                DataGridView1.Invoke(New EndFillWithREG(AddressOf GTRegFill))
+            Catch ex As Exception
+            End Try
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Every finding goes into ListOfJunkRegForMain; it reaches the grid only when checkerwho is 0.
+    ''' </summary>
+    Private Sub JunkRegHit(ByVal key As String, ByVal name As String, ByVal data As String)
+        ListOfJunkRegForMain.Add(New String() {key, name, data})
+        If checkerwho = 0 Then
+            DataGridView1.Invoke(New JunkRegClbck(AddressOf DGVFillRegistry), New Object() {key, name, data})
+        End If
+    End Sub
+
     Private Sub GetS()
 
         Dim stringList As String() = Registry.Users.GetSubKeyNames

@@ -309,13 +309,91 @@ Partial Public Class Searcher
     End Sub
 
     ''' <summary>
+    ''' One search thread a hive, each walking its hive for the shared query qwr.
+    ''' </summary>
+    Private Sub bc()
+        SeaRegCUR(Registry.CurrentUser, qwr)
+    End Sub
+    Private Sub bd()
+        SeaRegCUR(Registry.Users, qwr)
+    End Sub
+    Private Sub be()
+        SeaRegCUR(Registry.ClassesRoot, qwr)
+    End Sub
+    Private Sub bf()
+        SeaRegCUR(Registry.LocalMachine, qwr)
+    End Sub
+
+    ''' <summary>
+    ''' Queued when a hive's walk ends. On the interface thread it counts that hive; FIXFIN already
+    ''' holds the unchecked ones, so at 4 every hive is done and the search is closed and sorted.
+    ''' </summary>
+    Private Sub bg(ByVal state As Object)
+        If Me.InvokeRequired Then
+            Try
+                Me.Invoke(New WaitCallback(AddressOf bg), state)
+            Catch ex As Exception
+            End Try
+            Exit Sub
+        End If
+        FIXFIN += 1
+        If FIXFIN = 4 Then
+            RegSearchTime.Stop()
+            Timer9.Stop()
+            Button12.Text = "Search"
+            Button12.ForeColor = Color.MediumSeaGreen
+            RemoveMouseEnterHandlers()
+            DataGridView1.Sort(New RowComparer(SortOrder.Ascending))
+            kk()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Each hive thread is aborted in its own Try, so one that was never started does not keep the
+    ''' others running.
+    ''' </summary>
+    Private Sub AliveThreadForceAbort()
+        For Each hivethread As Thread In New Thread() {SearchJRegCurentUser, SearchJRegUsers, SearchJRegRoot, SearchJRegLocalMachine}
+            Try
+                If hivethread.IsAlive Then hivethread.Abort()
+            Catch ex As Exception
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the right-clicked row's value from its key (kdel, in the hive that the row's prefix
+    ''' names), then drops the row. "Invalid" and "Empty" stand for the key's default value.
+    ''' </summary>
+    Private Sub DeleteSelectedValueToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteSelectedValueToolStripMenuItem.Click
+        Dim hive As RegistryKey = Nothing
+        Dim valnm As String = RightClickRegValToDel
+        If valnm = "Invalid" Or valnm = "Empty" Then valnm = ""
+        If ItemToDelete.StartsWith("HKCU: ") Then hive = Registry.CurrentUser
+        If ItemToDelete.StartsWith("HKCR: ") Then hive = Registry.ClassesRoot
+        If ItemToDelete.StartsWith("HKUS: ") Then hive = Registry.Users
+        If ItemToDelete.StartsWith("HKLM: ") Then hive = Registry.LocalMachine
+        Try
+            Dim valkey As RegistryKey = hive.OpenSubKey(kdel, True)
+            valkey.DeleteValue(valnm)
+            valkey.Close()
+            DataGridView1.Rows.RemoveAt(ridx)
+            Label6.Text = DataGridView1.Rows.Count.ToString + " Invalid Registry Keys"
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The full hive name maps to a 6-character prefix, with the trailing space included.
-    ''' FinishDelFromMain relies on this through StartsWith and Substring(6). Any other input is
+    ''' FinishDelFromMain relies on this through StartsWith and Substring(6). SeaRegCUR walks every
+    ''' hive, so the other three names map through their own functions; any other input is
     ''' returned unchanged.
     ''' </summary>
     Public Shared Function CurReturnShortHiveCurr(ByVal HVcur As String) As String
         If HVcur = "HKEY_CURRENT_USER" Then
             HVcur = "HKCU: "
+        Else
+            HVcur = LMReturnShortHiveLM(UsReturnShortHiveUs(RotReturnShortHiveRot(HVcur)))
         End If
         Return HVcur
     End Function

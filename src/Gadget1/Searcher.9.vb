@@ -83,6 +83,31 @@ Partial Public Class Searcher
 
     End Class
 
+    ''' <summary>
+    ''' Sorts by the text in column 1, then by column 0 on a tie.
+    ''' </summary>
+    Private NotInheritable Class RowComparer
+        Implements IComparer
+
+        Private sortOrderModifier As Integer = 1
+
+        Public Sub New(ByVal sortOrder As SortOrder)
+            If sortOrder = SortOrder.Descending Then
+                sortOrderModifier = -1
+            End If
+        End Sub
+
+        Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
+            Dim DataGridViewRow1 As DataGridViewRow = CType(x, DataGridViewRow)
+            Dim DataGridViewRow2 As DataGridViewRow = CType(y, DataGridViewRow)
+            Dim CompareResult As Integer = String.Compare(DataGridViewRow1.Cells(1).Value.ToString(), DataGridViewRow2.Cells(1).Value.ToString())
+            If CompareResult = 0 Then
+                CompareResult = String.Compare(DataGridViewRow1.Cells(0).Value.ToString(), DataGridViewRow2.Cells(0).Value.ToString())
+            End If
+            Return CompareResult * sortOrderModifier
+        End Function
+    End Class
+
     Private Delegate Sub AllSchDoneClbck()
     Private Delegate Sub ComposeDBClbck(ByVal schpath As String)
     Private Delegate Sub CurRegClbck(ByVal a As String, ByVal b As String, ByVal c As String)

@@ -133,6 +133,44 @@ Partial Public Class Searcher
   Public Shared SearchUsers As RegistryKey = Registry.Users
   Public Shared SearchRoot As RegistryKey = Registry.ClassesRoot
   Public Shared SearchLocalMachine As RegistryKey = Registry.LocalMachine
+  Public Shared CNTER As Integer = 0
+  Public Shared djk As Integer = 0
+  ''' <summary>
+  ''' The scan and sort threads are Shared, so CloseAllThreads can stop them from any instance.
+  ''' </summary>
+  Public Shared ADFG, AllTemporaryFiles, TempIntFilesTH, HistoryFiles, CookiFiles, ErrorFiles, WinlogFiles, DownWinUpdateFiles, TemporaryJFiles, SortingJunkLST As Thread
+  Private Shared FillJnkDGV, RemDupl As Thread
+  Private Shared ridx As Integer
+  Private Shared ItemToDelete As String
+  Private Shared kdel As String
+  Private Shared RightClickRegValToDel As String
+  Public XTIM As DateTime
+  Public stopfp As String = ""
+  Public counterstop As String = ""
+  Public errassStop As String = ""
+  Public errassCounterStop As String = ""
+  Dim StopWatch As New Stopwatch
+  Dim DBStopWatchCON As New Stopwatch
+  Dim JunkSearchStopwatch As New Stopwatch
+  Dim ErasserStopwatch As New Stopwatch
+  ''' <summary>
+  ''' One record a database line, split at its commas; field 1 holds the path.
+  ''' </summary>
+  Dim DATABASELIST As New List(Of String())
+  Dim AutoComp As New AutoCompleteStringCollection
+  Dim DBSearchCounts As Integer = 0
+  Dim KOUNT As Integer = 0
+  Dim trdrives() As DriveInfo
+  Dim DirAList As New ArrayList
+  Dim DirCList As New ArrayList
+  Dim firstinfRead, secinfRead, FileInfRead, infoReader As FileInfo
+  Dim DirInfRead, dirinfReader As DirectoryInfo
+  Private Const WM_NCHITTEST As Integer = &H84
+  Private Const WM_NCLBUTTONDBLCLK As Integer = &HA3
+
+    <DllImport("User32.dll", CharSet:=CharSet.Auto, SetLastError:=True)> _
+    Private Shared Function GetCursorPos(ByRef lpPoint As Point) As Integer
+    End Function
 
     <System.Security.Permissions.PermissionSet(System.Security.Permissions.SecurityAction.Demand, Name:="FullTrust")>
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
@@ -166,7 +204,7 @@ Partial Public Class Searcher
         End Try
     End Sub
 
-    Private Sub Searcher_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Searcher_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Col1, Col2, Col3, Col4, Col5 As DataGridViewTextBoxColumn
         Dim UserPath As String
         Dim PathParts() As String
@@ -231,6 +269,23 @@ Partial Public Class Searcher
         ' LoadBKKDgv checks IsAlive on it.
         If Form1.BKKDgv.Rows.Count > 0 Then
             RemDupl.Start()
+        End If
+    End Sub
+
+    Private Sub aj()
+        StartLoadBKKDgv()
+    End Sub
+
+    ''' <summary>
+    ''' With no junk rows saved in Form1's backup grid, the totals left from an earlier scan are
+    ''' cleared, so the cleaner opens at zero.
+    ''' </summary>
+    Private Sub CheckForZeroBK()
+        If Form1.BKKDgv.Rows.Count = 0 Then
+            fqr = 0
+            FirstFileListBackUp.Rows.Clear()
+            SPBar1.Value = 0
+            Label6.Text = "0 Bytes in 0 items"
         End If
     End Sub
 

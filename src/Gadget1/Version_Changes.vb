@@ -41,7 +41,7 @@ Public Class Version_Changes
         End Function
     End Class
 
-    Private Class TrySearchReadLog
+    Public Class TrySearchReadLog
         Public Shared Function TryReadLog() As String
             Dim retStr As String = ""
             Try

@@ -123,9 +123,8 @@ Partial Public Class Form1
 
         rVal = GetCompInfos.RetriveFrequency()
 
-        ' Shows the first word of the processor name. If the name has no space, IndexOf returns -1
-        ' and Substring throws.
-        Label3.Text = readValue.Substring(0, readValue.IndexOf(" "))
+        ' Shows the first word of the processor name, or the whole name when it has no space.
+        Label3.Text = readValue.Split(" "c)(0)
 
         Timer25.Start()
         operatingSystemVersion = WinUpdateWatch.OpSysMain()
@@ -642,7 +641,7 @@ New DateTime
     Shared ip As String = ""
     Shared allcheckedtasktext As String
 
-    Shared GarbSize As String = ""
+    Public Shared GarbSize As String = ""
     Public Shared NumGarbSize As Long = 0
     Public Shared GOZSZ As Long = 0
     Shared RecySize As String = ""

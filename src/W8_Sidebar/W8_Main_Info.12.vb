@@ -12,7 +12,7 @@ Partial Public Class W8_Main_Info
 #Region "Form Closing Sub (End of Application)"
 
 
-    Private Sub W8_Main_Info_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub W8_Main_Info_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' When automatic junk-file detection is on, its invoker runs before the shared cleanup.
         If Form1.AutomaticJunkFilesDetection Then Form1.SetFSWCDClassInvoker()
         myBaseClosing()

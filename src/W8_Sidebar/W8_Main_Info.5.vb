@@ -455,7 +455,7 @@ Partial Public Class W8_Main_Info
 		Me.Close()
 	End Sub
 
-	Private Sub W8_Main_Info_Load(sender As Object, e As EventArgs)
+	Private Sub W8_Main_Info_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 		AddingFormHandlers()
 	End Sub
 

@@ -18,7 +18,7 @@ Partial Public Class W8_Main_Info
             NativeMethods.SendMessage(CBoxSettingsNetAdap.Handle, CB_SHOWDROPDOWN, New IntPtr(-1), IntPtr.Zero)
         End With
     End Sub
-    Private Sub ButtonSettNetAdapter_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonSettNetAdapter_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSettNetAdapter.TextChanged
         TBchangeCBIndex()
     End Sub
 

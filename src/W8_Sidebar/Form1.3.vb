@@ -32,8 +32,15 @@ Partial Public Class Form1
         If yLocTemp > whatLeftUp Then Me.Location = New Point(xLocTemp, whatLeftUp) : LeftClick(0, 0)
     End Sub
 
+    ''' <summary>
+    ''' The performance panel's arrow label is the sidebar's drag handle.
+    ''' </summary>
     Private Sub AddMDownMouseEvent(ByVal ad As Boolean)
         If ad = True Then
+            If perfInfo_Pan IsNot Nothing Then
+                RemoveHandler perfInfo_Pan.LabelDragMove.MouseDown, AddressOf LabelDragMove_MouseDown
+                AddHandler perfInfo_Pan.LabelDragMove.MouseDown, AddressOf LabelDragMove_MouseDown
+            End If
         Else
             Exit Sub
         End If
@@ -59,7 +66,7 @@ Partial Public Class Form1
             LabelOnTop.Text = "Top"
         End If
     End Sub
-    Private Sub LabelOnTop_MouseEnter(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub LabelOnTop_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles LabelOnTop.MouseEnter
         Me.Activate()
         If LabelOnTop.Text = "Top" Then
             ToolTip1.SetToolTip(LabelOnTop, "Always" & vbNewLine & "OnTop")

@@ -792,7 +792,12 @@ Partial Public Class Form1
         emptybin.Start()
     End Sub
     Private Sub DoEmptyRBin()
-        Dim ah As UInteger = NativeMethods.SHEmptyRecycleBin(IntPtr.Zero, Nothing, NativeMethods.RecycleFlags.SHRB_NOCONFIRMATION)
+        ' As in JunkForeverW, a failed call is ignored; unhandled on this thread it would end the
+        ' program.
+        Try
+            Dim ah As UInteger = NativeMethods.SHEmptyRecycleBin(IntPtr.Zero, Nothing, NativeMethods.RecycleFlags.SHRB_NOCONFIRMATION)
+        Catch ex As Exception
+        End Try
     End Sub
 
     Private Sub StartWUTimer()

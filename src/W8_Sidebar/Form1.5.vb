@@ -193,7 +193,7 @@ Partial Public Class Form1
         End If
     End Function
 
-    Private Sub LabelWinUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LabelWinUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelWinUpdate.Click
         winUpdatesChecker = 1
         PanelWUpdate.Visible = False
         TimerShowLblWU.Stop()

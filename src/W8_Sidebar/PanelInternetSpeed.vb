@@ -1509,7 +1509,9 @@ Public Class PanelInternetSpeed
 
 
     Private Sub _bworker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
-        xisadapok()
+        ' Form1 and W8_Main_Info are default instances, one per thread, so the choice is made on
+        ' the UI thread; on this thread it would go to instances of its own.
+        Invoke(New MethodInvoker(AddressOf xisadapok))
     End Sub
 
     Private Sub _bworker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)

@@ -380,7 +380,7 @@ Public Class PanelTemperature
     ''' <summary>
     ''' Paint event to draw lines
     ''' </summary>
-    Private Sub PanelTemperature_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs)
+    Private Sub PanelTemperature_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         'Draw Line
         Dim lineColor As Color
         With e.Graphics

@@ -1,7 +1,8 @@
 Namespace W8_Sidebar
 ''' <summary>
 ''' The warning shown for the last 30 seconds before an automatic shutdown: PanelPowerCommand
-''' writes the countdown to LabelCouNTDown and the action and its time to LblTNow on every tick.
+''' writes the countdown to LabelCouNTDown and the time now to LblTNow on every tick. A click on the
+''' countdown cancels this shutdown, since the panel's own Cancel is disabled for those 30 seconds.
 ''' </summary>
 Public Class ShutdownMessage
     Inherits System.Windows.Forms.Form
@@ -21,6 +22,7 @@ Public Class ShutdownMessage
         Me.LabelCouNTDown.ForeColor = System.Drawing.Color.DarkOrange
         Me.LabelCouNTDown.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.LabelCouNTDown.Text = "00:00:30"
+        Me.LabelCouNTDown.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Controls.Add(Me.LabelCouNTDown)
         Me.Controls.Add(Me.LblTNow)
         Me.BackColor = System.Drawing.Color.Black
@@ -35,6 +37,7 @@ Public Class ShutdownMessage
     End Sub
 
     Private Sub LabelCouNTDown_Click(sender As Object, e As EventArgs) Handles LabelCouNTDown.Click
+        Form1.power__Pan.CancelingShutDownEvent()
         Me.Close()
     End Sub
 

@@ -364,6 +364,9 @@ Public Class W8SidebarCommandsTests
                     PanelsKit.Raise(p.LabelCancelShutDown, "Click", EventArgs.Empty)
                     Assert.Equal("--:--:--", p.LabelShutDownIN.Text)
                     Assert.Equal("Run", p.LabelCancelShutDown.Text)
+                    ' Run takes the saved schedule up again, and the settings show its time.
+                    PanelsKit.Raise(p.LabelCancelShutDown, "Click", EventArgs.Empty)
+                    Assert.Equal(p.LabelSHDat.Text, PanelsKit.DefaultForm(Of W8_Main_Info)().DTimPickerSHDatTime.Value.ToString("HH:mm"))
                 End Sub)
         Finally
             File.WriteAllText(Path.Combine(PanelsKit.DataDir, "Shutdown Settings"), "none")

@@ -376,7 +376,7 @@ Partial Public Class PanelPowerCommand
                 ' set to zero.
                 Dim dat As String = Now.ToString("dd-MMM-yyyy") & " " & LabelSHDat.Text & ":00"
                 fgh = GetDTBlblBack(dat)
-                W8_Main_Info.DTimPickerSHDatTime.Value = Form1.fgh
+                W8_Main_Info.DTimPickerSHDatTime.Value = fgh
                 Exit Sub
             ElseIf LabelSHDat.Text = "--:--:--" Then
                 W8_Main_Info.DTimPickerSHDatTime.Value = Date.Now

@@ -369,11 +369,12 @@ Partial Public Class PanelMainPerformance
     End Sub
 
     ''' <summary>
-    ''' Column 0 is rewritten with the row's display position on every paint. The numbering
-    ''' therefore follows the current sort order, not the stored data.
+    ''' Column 0 is rewritten with the row's display position when it differs. The numbering
+    ''' therefore follows the current sort order, not the stored data. Setting an unchanged number
+    ''' would repaint the row again under Mono, and so on without end.
     ''' </summary>
     Private Sub DGVmPerformance_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles DGVmPerformance.RowPrePaint
-        If e.RowIndex >= 0 Then Me.DGVmPerformance.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+        If e.RowIndex >= 0 AndAlso Not Equals(Me.DGVmPerformance.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then Me.DGVmPerformance.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
     End Sub
 
     ''' <summary>

@@ -674,7 +674,9 @@ Partial Public Class PanelMainPerformance
                 sTotal += 1
                 If serv.Status = ServiceControllerStatus.Running Then sRunning += 1
                 Try
-                    DGVmPerformance.Invoke(New ServClbck(AddressOf DGVServicesRow), serv.ServiceName, serv.DisplayName, serv.ServiceType.ToString, serv.StartType.ToString, serv.Status.ToString)
+                    ' StartType is late-bound: Mono's ServiceController lacks it, and a direct call
+                    ' would keep this whole method from compiling there.
+                    DGVmPerformance.Invoke(New ServClbck(AddressOf DGVServicesRow), serv.ServiceName, serv.DisplayName, serv.ServiceType.ToString, CObj(serv).StartType.ToString, serv.Status.ToString)
                 Catch ex As Exception
                 End Try
                 serv.Dispose()

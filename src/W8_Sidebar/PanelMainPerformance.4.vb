@@ -33,6 +33,15 @@ Partial Public Class PanelMainPerformance
     Private Delegate Sub SetDGVOrderCall()
     Private Delegate Sub SetDGVSelectionCall()
 
+    ''' <summary>
+    ''' Every second: the processes running now, and the services counted when the services list
+    ''' was last filled, as running / total.
+    ''' </summary>
+    Private Sub TimerProcServ_Tick(sender As Object, e As EventArgs) Handles TimerProcServ.Tick
+        LblRunnProcess.Text = Process.GetProcesses().Length.ToString
+        LblRunnService.Text = runningServicesCounter.ToString & " / " & totalServicesCounter.ToString
+    End Sub
+
 #End Region
 
 
@@ -186,6 +195,84 @@ Partial Public Class PanelMainPerformance
             Catch ex As Exception
             End Try
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs the selected program's uninstall command (column 5) and waits for it, then reads the
+    ''' list again from the registry, not from SecondDGV, so that an uninstalled program is gone.
+    ''' </summary>
+    Private Sub UninstallProgramToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UninstallProgramToolStripMenuItem.Click
+        Dim unInstString As String = GetUnInstallerString(idx, 5)
+        If Not String.IsNullOrWhiteSpace(unInstString) Then
+            Try
+                Shell(unInstString, AppWinStyle.NormalFocus, True)
+            Catch ex As Exception
+            End Try
+            SecondDGV.Clear()
+            SetDGVforInstalledPrograms()
+        End If
+    End Sub
+
+    Private Sub LaunchRegEditToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LaunchRegEditToolStripMenuItem.Click
+        OpenRegistryEditorAt(GetUnInstallerString(idx, 6))
+    End Sub
+
+    ''' <summary>
+    ''' Column 1 holds the start-up item's name and column 3 where it starts from: a Run value is
+    ''' deleted from its key, a StartUp folder file from its folder. The list is then read again.
+    ''' </summary>
+    Private Sub DisableItemToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DisableItemToolStripMenuItem.Click
+        Dim itemName As String = GetUnInstallerString(idx, 1)
+        Dim itemPlace As String = GetUnInstallerString(idx, 3)
+        If Not String.IsNullOrWhiteSpace(itemName) Then
+            Try
+                If itemPlace = "StartUp Folder" Then
+                    My.Computer.FileSystem.DeleteFile(Environment.GetFolderPath(Environment.SpecialFolder.Startup) & "\" & itemName)
+                ElseIf itemPlace = "StartUp Folder All Users" Then
+                    My.Computer.FileSystem.DeleteFile("C:\ProgramData\Microsoft\Windows\Start Menu\Programs\Startup\" & itemName)
+                Else
+                    Dim runKeyName As String = GetStartUpRunKey(itemPlace)
+                    Dim runRoot As RegistryKey = If(runKeyName.StartsWith("HKEY_CURRENT_USER"), Registry.CurrentUser, Registry.LocalMachine)
+                    Using runKey As RegistryKey = runRoot.OpenSubKey(runKeyName.Substring(runKeyName.IndexOf("\") + 1), True)
+                        runKey.DeleteValue(itemName)
+                    End Using
+                End If
+            Catch ex As Exception
+            End Try
+            SetDGVforStartUp()
+        End If
+    End Sub
+
+    Private Sub OpenRegistryEditorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenRegistryEditorToolStripMenuItem.Click
+        OpenRegistryEditorAt(GetStartUpRunKey(GetUnInstallerString(idx, 3)))
+    End Sub
+
+    ''' <summary>
+    ''' The Run key that a start-up row's location (column 3) names, as PopulateRegStartup reads
+    ''' it; "" for the StartUp folders.
+    ''' </summary>
+    Private Function GetStartUpRunKey(_place As String) As String
+        Select Case _place
+            Case "HKEY Local Machine\...\Run"
+                Return "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Run"
+            Case "HKEY Local Machine Node\...\Run"
+                Return "HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Run"
+            Case "HKEY Current User\...\Run"
+                Return "HKEY_CURRENT_USER\SOFTWARE\Microsoft\Windows\CurrentVersion\Run"
+        End Select
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' Regedit reopens at the key stored in its LastKey value, so that is written first. Without a
+    ''' key, LastKey stays as it was.
+    ''' </summary>
+    Private Sub OpenRegistryEditorAt(_regKey As String)
+        Try
+            If Not String.IsNullOrWhiteSpace(_regKey) Then Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Applets\Regedit", "LastKey", _regKey)
+        Catch ex As Exception
+        End Try
+        OpenRegistryEditor()
     End Sub
 
 #Region "AddNewEntry"

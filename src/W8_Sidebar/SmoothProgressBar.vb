@@ -60,7 +60,7 @@ Public Class SmoothProgressBar
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         If max > min Then
-            Dim fill As Integer = CInt(ClientRectangle.Width * (val - min) / (max - min))
+            Dim fill As Integer = CInt(ClientRectangle.Width * CDbl(val - min) / (max - min))
             Using brush As New SolidBrush(barColor)
                 e.Graphics.FillRectangle(brush, 0, 0, fill, ClientRectangle.Height)
             End Using

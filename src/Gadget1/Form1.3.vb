@@ -73,6 +73,11 @@ Partial Public Class Form1
 
     Private Sub StartInvokeChkEnabledTask()
 
+        ' As W8_Sidebar's PanelScheduler does, the tasks are read after a short delay: while the
+        ' form is still being created, InvokeRequired may report False (so under Mono) and the work
+        ' would run on this worker thread, filling another thread's Scheduler.
+        Thread.Sleep(2500)
+
         Try
 
             ' Invoke blocks this worker until CheckEnabledTask finishes on the UI thread.
@@ -919,7 +924,8 @@ Partial Public Class Form1
 
     Private Sub Timer12_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer12.Tick
 
-        ShowDTime()
+        ' While Label74 offers "Hide", the clock shows the next task instead.
+        If Label74.Text = "Hide" Then SchedShow() Else ShowDTime()
 
     End Sub
 

@@ -228,9 +228,17 @@ Partial Public Class ScheduleSettings
     ''' <summary>
     ''' The hour and minute boxes that GetRepeater reads are usable only while Repeat is checked.
     ''' </summary>
-    Private Sub CheckBoxRepeat_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBoxRepeat.CheckedChanged
+    Private Sub CheckBoxRepeat_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBoxRepeat.CheckedChanged, CheckBoxRepeat.Click
         Panel8.Enabled = CheckBoxRepeat.Checked
         CheckBoxRepeat.ForeColor = If(CheckBoxRepeat.Checked, Color.DeepSkyBlue, Color.Gray)
+    End Sub
+
+    ''' <summary>
+    ''' An interval of 00 h 00 min is no repeat ("Repeat*00:00"), so picking it clears Repeat and any
+    ''' other interval sets it. Load's SelectedIndex = 0 thus starts a new task without repeat.
+    ''' </summary>
+    Private Sub ComboBoxHour_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBoxHour.SelectedIndexChanged, ComboBoxMinute.SelectedIndexChanged
+        CheckBoxRepeat.Checked = ComboBoxHour.SelectedIndex > 0 OrElse ComboBoxMinute.SelectedIndex > 0
     End Sub
 
     Private Sub LabelHour_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelHour.Click, LabelMinute.Click

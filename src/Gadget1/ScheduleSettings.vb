@@ -87,7 +87,11 @@ Partial Public Class ScheduleSettings
         ' Net change is zero. Only assignments that change Value raise ValueChanged.
         DateTimePicker1.Value = DateTimePicker1.Value.AddHours(1)
         DateTimePicker1.Value = DateTimePicker1.Value.AddHours(-1)
-        RTBLabSettings.setLineFormat(RichTextBoxTaskLab, 3, 20)
+        ' As in Remember, a failure to set the line spacing is ignored so the form still loads.
+        Try
+            RTBLabSettings.setLineFormat(RichTextBoxTaskLab, 3, 20)
+        Catch ex As Exception
+        End Try
         Timer1.Start()
     End Sub
 

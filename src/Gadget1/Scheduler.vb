@@ -57,7 +57,8 @@ Public Class Scheduler
             If mday IsNot Nothing Then .DateTimePicker2.Value = New Date(Date.Today.Year, 1, CInt(mday.Split("*"c)(1).Split("-"c)(0)))
             .TextBox1.Text = lines(2).Split("*"c)(1)
             .TextBox2.Text = lines(3).Split("*"c)(1)
-            RichTextBoxWrap.WrapString.Main(lines(4).Split("*"c)(1), .RichTextBoxTaskLab, 240)
+            ' The saved label ends in the spaces FormatingRTBText adds; trimmed, a rewrite adds no more.
+            RichTextBoxWrap.WrapString.Main(lines(4).Split("*"c)(1).TrimEnd(), .RichTextBoxTaskLab, 240)
             .TextBox4.Text = lines(5).Split("*"c)(1)
             ' Checking Once sets the time to now, so the saved time is put back afterwards.
             .DateTimePicker1.Value = Date.Today.Add(TimeSpan.Parse(lines(1).Split("*"c)(1)))

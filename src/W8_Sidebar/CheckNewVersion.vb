@@ -234,7 +234,7 @@ Public NotInheritable Class CheckNewVersion
             ' "" is returned only if building the request itself fails.
             Dim OK As String = ""
             Try
-                Dim myuri As New Uri("http://www.bing.com")
+                Dim myuri As New Uri(If(Form1.UpdateServer, "http://www.bing.com"))
                 Dim ThisControl As System.Net.WebRequest = System.Net.WebRequest.Create(myuri)
                 Try
                     ' Any response counts as "OK". GetResponse throws when there is no connection

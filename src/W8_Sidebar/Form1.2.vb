@@ -452,8 +452,8 @@ Partial Public Class Form1
     Private Sub AddPanelTaskScheduler()
         If Not PortPanelReminder.Controls.Count > 1 Then
             reminder__Pan = New PanelScheduler()
-            ' Reminder data is kept under "W8 Sidebar\Reminder" in the user's Documents folder.
-            reminder__Pan.sched = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\W8 Sidebar" & "\Reminder"
+            ' Reminder data is kept in the Reminder folder that FilesFoldersCreation creates.
+            reminder__Pan.sched = thePath & "\" & newRDir
             PortPanelReminder.Controls.Add(reminder__Pan)
             reminder__Pan.BringToFront()
         End If

@@ -70,8 +70,13 @@ Partial Public Class Form1
     Public Shared mytempor As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\W8 Sidebar\TMPEXE.txt"
     Public Shared rfrsh As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\W8 Sidebar\Refresh.txt"
     Public Shared rsttim As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\W8 Sidebar\Restart.txt"
-    Public Shared ChangeLogStr As String = "https://updates.example/files/changelog.txt"
-    Public Shared DownLinkStr As String = "https://updates.example/files/package.zip"
+    ''' <summary>
+    ''' W8_UPDATE_SERVER, when set (for example to the stand-in in stubs/UpdateServer), takes the
+    ''' place of the update server and of the site that the connection checks reach.
+    ''' </summary>
+    Public Shared UpdateServer As String = Environment.GetEnvironmentVariable("W8_UPDATE_SERVER")
+    Public Shared ChangeLogStr As String = If(UpdateServer, "https://updates.example/files") & "/changelog.txt"
+    Public Shared DownLinkStr As String = If(UpdateServer, "https://updates.example/files") & "/package.zip"
     Public Shared fgh As DateTime = Nothing
     Public Shared watchers As New List(Of FileSystemWatcher)
     Public Shared netfrmworkwatcherlist As New List(Of FileSystemWatcher)

@@ -13,7 +13,11 @@ Partial Public Class W8_Main_Info
     ''' runs.
     ''' </summary>
     Private Sub Launch__TaskEditor__NewTsk(_IsNewTask As Integer)
-        RTBLabSettings.setLineFormat(RichTextBoxTaskLab, 3, 20)
+        ' As in Remember, a failure to set line spacing is ignored.
+        Try
+            RTBLabSettings.setLineFormat(RichTextBoxTaskLab, 3, 20)
+        Catch ex As Exception
+        End Try
         If LabRemTitleSetNew.Text = "Setup a New Task" Then
             edit__over = _IsNewTask
             SetVisibleSettingsElements(False, False, False)
@@ -415,9 +419,10 @@ Partial Public Class W8_Main_Info
     End Sub
     'DGVTasrks ROW Counting ...<<< Added 0 ID Column
     Private Sub DGVTasks_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles DGVTasks.RowPrePaint
-        ' Column 0 is rewritten on every paint with the 1-based display position. After any sort
-        ' the third visible row shows 3.
-        If e.RowIndex >= 0 Then DGVTasks.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+        ' Column 0 shows the 1-based display position. After any sort the third visible row
+        ' shows 3. It is set only when it changes: setting a cell repaints its row, so setting it
+        ' on every paint would repaint without end.
+        If e.RowIndex >= 0 AndAlso Not Equals(DGVTasks.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then DGVTasks.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
     End Sub
     ''' <summary>
     ''' Walks controls in tab order, starting from the reminder tab page, until GetNextControl

@@ -224,7 +224,7 @@ Partial Public Class W8_Main_Info
             Try
                 Dim request As WebRequest
                 Dim response As WebResponse
-                Dim bingUri As Uri = New Uri("http://www.bing.com")
+                Dim bingUri As Uri = New Uri(If(Form1.UpdateServer, "http://www.bing.com"))
                 request = WebRequest.Create(bingUri)
                 Try
                     response = request.GetResponse()

@@ -231,6 +231,8 @@ Partial Public Class W8_Main_Info
         Dim ownVersion, exePath, webVersion As String
         Try
             ownVersion = GetOwnVersion()
+            ' ABTchlg is left as it is: every check sets it before it comes here, and opening the
+            ' tab runs two checks, so the second must see the same changelog as the first.
             If ABTchlg <> "" Then
                 RichTextBoxAbtOldCHLG.Visible = False
                 webVersion = GetRealChangeLog(ABTchlg)
@@ -241,14 +243,12 @@ Partial Public Class W8_Main_Info
                     LabelABTLastAvailableVersion.Text = "A new version of W8 Sidebar is ready (v." & webVersion & ")"
                     RTBABTNewVersLog.Text = ABTchlg
                     RTBABTNewVersLog.Visible = True
-                    ABTchlg = ""
                 Else
                     LabelABTLastAvailableVersion.ForeColor = Color.DeepSkyBlue
                     LabelABTMachineVersion.Text = "W8 Sidebar version on this computer : v." & ownVersion
                     LabelABTLastAvailableVersion.Text = "You are using the latest version (v." & webVersion & ")"
                     RTBABTNewVersLog.Text = ABTchlg
                     RTBABTNewVersLog.Visible = True
-                    ABTchlg = ""
                 End If
             ElseIf ABTchlg = "" Then
                 RTBABTNewVersLog.Visible = False

@@ -61,8 +61,8 @@ Partial Public Class W8_Main_Info
 
     ''' <summary>
     ''' This list is declared without New, so it is Nothing until code assigns one. Calling Add or
-    ''' For Each on it before that throws NullReferenceException. The same holds for _nadapterList,
-    ''' awr and mScheduleList.
+    ''' For Each on it before that throws NullReferenceException. The same holds for _nadapterList
+    ''' and awr.
     ''' </summary>
     Private _xcbxList As List(Of CheckBox)
 
@@ -246,7 +246,10 @@ Partial Public Class W8_Main_Info
 
     Private edit__over As Integer
 
-    Private schedule__txt As String
+    ''' <summary>
+    ''' The Reminder folder, as FilesFoldersCreation creates it and PanelScheduler reads it.
+    ''' </summary>
+    Private schedule__txt As String = Form1.thePath & "\" & Form1.newRDir
 
     Private tsk__indx As Integer
 
@@ -265,9 +268,6 @@ Partial Public Class W8_Main_Info
 
     Private complines As String
 
-    ''' <summary>
-    ''' mScheduleList is declared without New and stays Nothing until a list is assigned to it.
-    ''' </summary>
-    Private mScheduleList As List(Of String)
+    Private mScheduleList As New List(Of String)
 End Class
 End Namespace

@@ -33,7 +33,7 @@ Partial Public Class Form1
         ' By default a ToolTip shows only for the active form, so the form is activated first.
         Me.Activate()
 
-        ToolTip1.SetToolTip(PictureBox3, "  Check Network" & Chr(13) & Chr(10) & "Connection Status")
+        ToolTip1.SetToolTip(Label78, "  Check Network" & Chr(13) & Chr(10) & "Connection Status")
 
     End Sub
 

@@ -128,7 +128,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Label56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label56.Click
+    Private Sub Label56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label56.Click, Label37.Click, Label44.Click
 
         SettingsSetShowHide()
 
@@ -631,10 +631,10 @@ Partial Public Class Form1
         If DateTimePicker1.Value = WakeUp.DTPkr1.Value Then
 
             TMTWKUP = DateTimePicker1.Value
-            SetWakeUpTime(TMTWKUP)
 
             AddHandler WakeUpbgWorker.DoWork, AddressOf WakeUpbgWorker_DoWork
             AddHandler WakeUpbgWorker.RunWorkerCompleted, AddressOf WakeUpbgWorker_RunWorkerCompleted
+            SetWakeUpTime(TMTWKUP)
 
             WakeUp.Button6.Visible = False
             WakeUp.Label16.Visible = True
@@ -668,9 +668,10 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub WakeUP_Woken(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub WakeUP_Woken(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Woken
 
         WakeUp.Label17.Text = DateTimePicker1.Value.ToString
+        StartAfterWake()
 
     End Sub
 

@@ -81,9 +81,9 @@ Partial Public Class Form1
     ''' </summary>
     Dim whatLeftUp As Integer
     ''' <summary>
-    ''' Milliseconds to wait after waking before the wake actions run.
+    ''' Milliseconds to wait after waking before the wake actions run: 5 s, as W8_Sidebar waits.
     ''' </summary>
-    Dim timinterv As Double
+    Dim timinterv As Double = 5000
     Dim WakeUpbgWorker As New BackgroundWorker
     ''' <summary>
     ''' What DoWKKP opens, runs and plays after waking; empty means nothing.

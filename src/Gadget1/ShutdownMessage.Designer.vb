@@ -28,6 +28,7 @@ Partial Class ShutdownMessage
         '
         'Label2
         '
+        Me.Label2.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Label2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Label2.Font = New System.Drawing.Font("Segoe UI", 18.0!)
         Me.Label2.ForeColor = System.Drawing.Color.DarkOrange

@@ -5,7 +5,11 @@ Namespace Gadget1
 ''' </summary>
 Public Class ShutdownMessage
 
+    ''' <summary>
+    ''' Clicking the countdown cancels the action: Form1's own Cancel (Label57) is disabled by now.
+    ''' </summary>
     Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.Click
+        Form1.CancelingShutDownEvent()
         Me.Close()
     End Sub
 

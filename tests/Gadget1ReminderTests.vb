@@ -130,7 +130,7 @@ Public Class Gadget1ReminderTests
                 Assert.Equal("Hide", main.Label74.Text)
                 Assert.Equal("Next task", main.Label51.Text)
                 Assert.Equal(soonest.ToString("HH:mm"), main.Label53.Text)
-                Assert.Equal(soonest.ToString("dd, MMM, yyyy"), main.Label54.Text)
+                Assert.Equal(soonest.ToString("dd, MMMM, yyyy"), main.Label54.Text)
                 click.Invoke(main.Label74, {EventArgs.Empty})
                 Assert.Equal("Show", main.Label74.Text)
                 Assert.Equal("Reminder", main.Label51.Text)

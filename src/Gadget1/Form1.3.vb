@@ -33,7 +33,7 @@ Partial Public Class Form1
         ' By default a ToolTip shows only for the active form, so the form is activated first.
         Me.Activate()
 
-        ToolTip1.SetToolTip(PictureBox3, "  Check Network" & Chr(13) & Chr(10) & "Connection Status")
+        ToolTip1.SetToolTip(Label78, "  Check Network" & Chr(13) & Chr(10) & "Connection Status")
 
     End Sub
 
@@ -924,8 +924,7 @@ Partial Public Class Form1
 
     Private Sub Timer12_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer12.Tick
 
-        ' While Label74 offers "Hide", the clock shows the next task instead.
-        If Label74.Text = "Hide" Then SchedShow() Else ShowDTime()
+        ShowDTime()
 
     End Sub
 

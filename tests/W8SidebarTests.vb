@@ -6,7 +6,17 @@ Imports W8_Sidebar
 Public Class W8SidebarFixture
     Public ReadOnly Main As Form1
 
+    ''' <summary>
+    ''' The user's Local\Temp is there before the start, as on any machine, so the junk watchers are
+    ''' made for it. Under Mono the user folder that the cleaner reads is ApplicationData itself.
+    ''' </summary>
+    Shared Sub New()
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "Local\Temp")
+    End Sub
+
     Public Sub New()
+        ' Mono keeps HKEY_LOCAL_MACHINE in a machine-wide folder; this run's goes under its HOME.
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono", "machine"))
         Main = CType(StartProgram(GetType(Form1)), Form1)
         ' FirstFormLoad runs about a second after the form is shown, then the panels are built.
         WaitFor(Function() Main.Visible AndAlso Main.PortPanelCPU.Controls.OfType(Of PanelCPU)().Any(), 20000)

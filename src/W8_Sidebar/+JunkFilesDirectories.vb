@@ -215,9 +215,9 @@ Public NotInheritable Class JunkFromMain
         mAllTemporaryFiles.IsBackground = True
         mAllTemporaryFiles.Priority = Threading.ThreadPriority.Highest
         ' Each list joins mListOfTempList before its thread starts, so the sort sees only the
-        ' categories searched in this run, in launch order.
+        ' categories searched in this run, in launch order. The all-temporary search starts last, once
+        ' the skipped categories are counted, so that its end is never checked against a lower count.
         mListOfTempList.Add(marrAllTemporaryFiles)
-        mAllTemporaryFiles.Start()
 
         If Form1.clninttemp = True Then
             mTempIntFilesTH = New Threading.Thread(AddressOf jTempInternetFiles)
@@ -293,6 +293,7 @@ Public NotInheritable Class JunkFromMain
         Else
             mFallAll = mFallAll + 1
         End If
+        mAllTemporaryFiles.Start()
     End Sub
 
 

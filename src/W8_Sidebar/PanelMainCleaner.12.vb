@@ -444,6 +444,16 @@ Partial Public Class PanelMainCleaner
             End If
         End If
     End Sub
+
+    ''' <summary>
+    ''' Deletes the value that the right click on row ridx chose, RightClickRegValToDel in key kdel,
+    ''' in the hive that the row's "HKCU:/HKCR:/HKUS:/HKLM:" prefix names, as Clean does for that
+    ''' row, then removes the row.
+    ''' </summary>
+    Private Sub DeleteSelectedValueToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteSelectedValueToolStripMenuItem.Click
+        DeleteHKCUJunkReg(DGVmCleaner.Rows(ridx).Cells(1).Value.ToString().Substring(0, 4), kdel, RightClickRegValToDel, DGVmCleaner.Rows(ridx).Cells(3).Value.ToString())
+        DGVmCleaner.Rows.RemoveAt(ridx)
+    End Sub
 #End Region
 
 #Region " Private: JunkRegistryWarning "

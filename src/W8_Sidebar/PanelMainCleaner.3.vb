@@ -344,8 +344,8 @@ Partial Public Class PanelMainCleaner
         End If
 
         ' Row numbers are rewritten on each paint, so column 0 follows the current display order
-        ' after a sort.
-        DGVmCleaner.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+        ' after a sort. Only a changed number is written: writing repaints the row again under Mono.
+        If Not Equals(DGVmCleaner.Rows.Item(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then DGVmCleaner.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
 
     End Sub
 

@@ -189,9 +189,9 @@ Partial Public Class PanelMainCleaner
         AllTemporaryFiles.Priority = ThreadPriority.Highest
         ' The all-temporary scan has no switch and always runs. The other seven only add their
         ' list to ListOfTempList when enabled, so FillInPrimDGV sees only the categories that were
-        ' scanned.
+        ' scanned. It starts last, once the skipped ones are counted, so that its end is never
+        ' checked against a count they have not reached yet.
         ListOfTempList.Add(arrAllTemporaryFiles)
-        AllTemporaryFiles.Start()
 
         'CleanTempInternet
         If CleanTempInternet Then
@@ -272,7 +272,7 @@ Partial Public Class PanelMainCleaner
         Else
             FallAll += 1
         End If
-
+        AllTemporaryFiles.Start()
     End Sub
     'Psedo temp functions for each type of temp/
     'If the user does not want to clean some type, for instance TemporaryInternetFiles

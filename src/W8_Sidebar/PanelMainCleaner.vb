@@ -17,8 +17,9 @@ Partial Public Class PanelMainCleaner
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         ' Settings are written and threads are asked to stop before any control is disposed, so
-        ' the steps still run while child controls exist.
+        ' the steps still run while child controls exist. Finalization, on its own thread, skips them.
         Try
+            If Not disposing Then Exit Sub
             Call WriteCleanerUserOptionSettings()
             Call TryStopAllWorkingThreads()
             Call PrepareDisposing()
@@ -93,7 +94,7 @@ Partial Public Class PanelMainCleaner
     Private zetx As List(Of String)
     Private Shared RKeyToOpen As RegistryKey
     Private Shared ItemToDelete As String
-    Private RegSearchTime As Diagnostics.Stopwatch
+    Private RegSearchTime As New Diagnostics.Stopwatch
     Private Shared SearchJRegCurentUser As Threading.Thread
     Private Shared SearchJRegUsers As Thread
     Private Shared SearchJRegRoot As Thread
@@ -111,8 +112,8 @@ Partial Public Class PanelMainCleaner
     ''' Separate stopwatches time the junk search and the erase pass, so one can run while the other
     ''' is reset.
     ''' </summary>
-    Private JunkSearchStopwatch As Diagnostics.Stopwatch
-    Private ErasserStopwatch As Diagnostics.Stopwatch
+    Private JunkSearchStopwatch As New Diagnostics.Stopwatch
+    Private ErasserStopwatch As New Diagnostics.Stopwatch
     Public stopfp As String
     Public counterstop As String
     Private _bgwk As System.ComponentModel.BackgroundWorker

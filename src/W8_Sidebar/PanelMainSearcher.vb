@@ -132,8 +132,9 @@ Partial Public Class PanelMainSearcher
          Handles DGVSearchFilDir.RowPrePaint
       If e.RowIndex >= 0 Then
          ' Column 0 is rewritten with the display position on every paint. After a sort the
-         ' numbers show the new order, not the order in which matches were found.
-         DGVSearchFilDir.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+         ' numbers show the new order, not the order in which matches were found. Only a changed
+         ' number is written: writing repaints the row again under Mono.
+         If Not Equals(DGVSearchFilDir.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then DGVSearchFilDir.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
       End If
    End Sub
 

@@ -57,7 +57,12 @@ Module RBSizeAndCount
             ' cbSize must be set before the call because the shell checks it against the layout it
             ' expects, so it has to match the marshalled size.
             Xshrb.cbSize = XmMarshalSize
-            x = XmQueryRecycle
+            ' A query that cannot be made (no Shell32.dll, as under Mono) is treated like a failed
+            ' one: its result is not read, and the form gets what the structure holds.
+            Try
+                x = XmQueryRecycle
+            Catch ex As Exception
+            End Try
             ' Results reach the form from the constructor, so creating the object is the whole
             ' query.
             Form1.GetRecyCountCheck(XmRSize, XmRCount)
@@ -107,7 +112,10 @@ Module RBSizeAndCount
 
         Public Sub New()
             shrb.cbSize = mMarshalSize
-            x = mQueryRecycle
+            Try
+                x = mQueryRecycle
+            Catch ex As Exception
+            End Try
             Form1.GetRecyCountCheck(mRSize, mRCount)
         End Sub
 

@@ -6,6 +6,14 @@ Imports W8_Sidebar
 Public Class W8SidebarFixture
     Public ReadOnly Main As Form1
 
+    ''' <summary>
+    ''' The user's Local\Temp is there before the start, as on any machine, so the junk watchers are
+    ''' made for it. Under Mono the user folder that the cleaner reads is ApplicationData itself.
+    ''' </summary>
+    Shared Sub New()
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "Local\Temp")
+    End Sub
+
     Public Sub New()
         ' Mono keeps HKEY_LOCAL_MACHINE in a machine-wide folder; this run's goes under its HOME.
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono", "machine"))

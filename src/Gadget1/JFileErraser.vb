@@ -64,9 +64,9 @@ Public NotInheritable Class JFileErraser
     Private Shared Sub ToRecycleBin(ByVal pth As String, ByVal isdir As Boolean)
         Try
             If isdir Then
-                My.Computer.FileSystem.DeleteDirectory(pth, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                FileIO.FileSystem.DeleteDirectory(pth, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
             Else
-                My.Computer.FileSystem.DeleteFile(pth, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                FileIO.FileSystem.DeleteFile(pth, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
             End If
         Catch ex As Exception
             FileOperationAPIWrapper.MoveToRecycleBin(pth)

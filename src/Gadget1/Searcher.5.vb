@@ -261,6 +261,38 @@ Partial Public Class Searcher
         Timer8.Stop()
         Button10.Text = "BackUp"
         Button10.ForeColor = Me.ForeColor
+        RemoveMouseEnterHandlers()
+    End Sub
+
+    ''' <summary>
+    ''' Label10 is the hint lying over the empty registry keyword box. Emptying the box shows it
+    ''' again and clears the grid and the value a right click picked, so no stale row stays targeted.
+    ''' </summary>
+    Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
+        If TextBox2.Text = "" Then
+            Label10.Visible = True
+            DataGridView1.Rows.Clear()
+            RightClickRegValToDel = Nothing
+        Else
+            Label10.Visible = False
+        End If
+    End Sub
+
+    Private Sub TextBox2_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox2.MouseHover, Label10.Click, Label10.MouseEnter
+        Label10.Visible = False
+        TextBox2.Select()
+    End Sub
+
+    Private Sub TextBox2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox2.MouseLeave
+        If TextBox2.Text = "" Then
+            Label10.Visible = True
+        End If
+    End Sub
+
+    Private Sub Label10_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Label10.MouseUp
+        If e.Button = MouseButtons.Right Then
+            TextBox2_MouseHover(sender, e)
+        End If
     End Sub
 
     Private Sub Timer9_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer9.Tick

@@ -362,25 +362,18 @@ Partial Public Class Searcher
     End Sub
 
     ''' <summary>
-    ''' Deletes the right-clicked row's value from its key (kdel, in the hive that the row's prefix
-    ''' names), then drops the row. "Invalid" and "Empty" stand for the key's default value.
+    ''' Deletes the right-clicked row from the registry as DeleteJunkRegistryKEY deletes each row:
+    ''' the value under kdel in the hive that the row's prefix names, or the whole key when the row
+    ''' names no value ("Invalid" and "Empty" stand for none). Then the row is dropped.
     ''' </summary>
     Private Sub DeleteSelectedValueToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteSelectedValueToolStripMenuItem.Click
-        Dim hive As RegistryKey = Nothing
         Dim valnm As String = RightClickRegValToDel
+        Dim valdata As String = DataGridView1.Rows(ridx).Cells(3).Value.ToString
         If valnm = "Invalid" Or valnm = "Empty" Then valnm = ""
-        If ItemToDelete.StartsWith("HKCU: ") Then hive = Registry.CurrentUser
-        If ItemToDelete.StartsWith("HKCR: ") Then hive = Registry.ClassesRoot
-        If ItemToDelete.StartsWith("HKUS: ") Then hive = Registry.Users
-        If ItemToDelete.StartsWith("HKLM: ") Then hive = Registry.LocalMachine
-        Try
-            Dim valkey As RegistryKey = hive.OpenSubKey(kdel, True)
-            valkey.DeleteValue(valnm)
-            valkey.Close()
-            DataGridView1.Rows.RemoveAt(ridx)
-            Label6.Text = DataGridView1.Rows.Count.ToString + " Invalid Registry Keys"
-        Catch ex As Exception
-        End Try
+        If valdata = "Invalid" Or valdata = "Empty" Then valdata = ""
+        DeleteHKCUJunkReg(ItemToDelete.Substring(0, 4), kdel, valnm, valdata)
+        DataGridView1.Rows.RemoveAt(ridx)
+        Label6.Text = DataGridView1.Rows.Count.ToString + " Invalid Registry Keys"
     End Sub
 
     ''' <summary>

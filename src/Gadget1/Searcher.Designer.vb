@@ -132,9 +132,9 @@ Partial Class Searcher
         'Panel2
         '
         Me.Panel2.Controls.Add(Me.Label8)
+        Me.Panel2.Controls.Add(Me.Label10)
         Me.Panel2.Controls.Add(Me.TextBox2)
         Me.Panel2.Controls.Add(Me.Button12)
-        Me.Panel2.Controls.Add(Me.Label10)
         Me.Panel2.Controls.Add(Me.CheckBox13)
         Me.Panel2.Controls.Add(Me.CheckBox15)
         Me.Panel2.Controls.Add(Me.CheckBox16)
@@ -179,11 +179,15 @@ Partial Class Searcher
         'Label10
         '
         Me.Label10.AutoSize = True
-        Me.Label10.Location = New System.Drawing.Point(335, 6)
+        Me.Label10.BackColor = System.Drawing.SystemColors.Window
+        Me.Label10.Cursor = System.Windows.Forms.Cursors.IBeam
+        Me.Label10.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label10.ForeColor = System.Drawing.Color.DimGray
+        Me.Label10.Location = New System.Drawing.Point(83, 6)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(32, 13)
+        Me.Label10.Size = New System.Drawing.Size(150, 13)
         Me.Label10.TabIndex = 3
-        Me.Label10.Text = "in :"
+        Me.Label10.Text = "Key name, Value name or Value"
         '
         'CheckBox13
         '

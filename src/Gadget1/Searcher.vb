@@ -168,8 +168,12 @@ Partial Public Class Searcher
   Private Const WM_NCHITTEST As Integer = &H84
   Private Const WM_NCLBUTTONDBLCLK As Integer = &HA3
 
-    <DllImport("User32.dll", CharSet:=CharSet.Auto, SetLastError:=True)> _
+    ''' <summary>
+    ''' The cursor's position on the screen, where the grid's menus open; nonzero on success.
+    ''' </summary>
     Private Shared Function GetCursorPos(ByRef lpPoint As Point) As Integer
+        lpPoint = Control.MousePosition
+        Return 1
     End Function
 
     <System.Security.Permissions.PermissionSet(System.Security.Permissions.SecurityAction.Demand, Name:="FullTrust")>

@@ -1,0 +1,293 @@
+Imports Microsoft.Win32
+Imports Gadget1
+
+''' <summary>
+''' Gadget1's Searcher window: the W8 Cleaner (G9) and the file search (G10).
+''' </summary>
+<Collection("Gadget1")>
+Public Class Gadget1SearcherTests
+    Implements IDisposable
+
+    Private ReadOnly app As Gadget1Fixture
+
+    Public Sub New(ByVal fixture As Gadget1Fixture)
+        app = fixture
+    End Sub
+
+    ''' <summary>Each test opens the Searcher afresh, as the program's menus do.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ' The cleaner's grid loads on a worker that waits 300 ms for the window first.
+        Pump(500)
+        Run(Sub()
+                Dim s As Form = Application.OpenForms("Searcher")
+                If s IsNot Nothing Then s.Close()
+            End Sub)
+    End Sub
+
+    Private Shared ReadOnly Property Home As String
+        Get
+            Return Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        End Get
+    End Property
+
+    ''' <summary>The user's folder as the cleaner names it: AppData without Roaming.</summary>
+    Private Shared ReadOnly Property UserDir As String
+        Get
+            Return Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData).Split(New String() {"Roaming"}, StringSplitOptions.None)(0)
+        End Get
+    End Property
+
+    ''' <summary>Opens the window as the sidebar's cleaner icon (True) or searcher icon does.</summary>
+    Private Function OpenSearcher(ByVal cleaner As Boolean) As Searcher
+        Dim s As Searcher = Nothing
+        Run(Sub()
+                If cleaner Then app.Main.SearcherVSCleaner() Else app.Main.SearcherShowAlone()
+                s = CType(Application.OpenForms("Searcher"), Searcher)
+            End Sub)
+        Return s
+    End Function
+
+    ''' <summary>
+    ''' Pumps for ms. A clean ends in the sidebar's recycle-bin check, whose timer asks the shell for
+    ''' the bin's size: a Windows call that throws here, somewhere in that time.
+    ''' </summary>
+    Private Shared Sub PumpPastBinQuery(ByVal ms As Integer)
+        Dim until As Date = Date.Now.AddMilliseconds(ms)
+        Do While Date.Now < until
+            Try
+                Pump(100)
+            Catch ex As Exception When TypeOf ex.InnerException Is DllNotFoundException
+            End Try
+        Loop
+    End Sub
+
+    ''' <summary>A path as the file system reads it, whichever separators it was built with.</summary>
+    Private Shared Function Slashed(ByVal p As String) As String
+        Return p.Replace("\"c, "/"c)
+    End Function
+
+    Private Shared Function Cells(ByVal s As Searcher, ByVal col As Integer) As List(Of String)
+        Dim found As List(Of String) = Nothing
+        Dim read As Action = Sub() found = s.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(col).Value)).ToList
+        If s.InvokeRequired Then Run(read) Else read()
+        Return found
+    End Function
+
+    <Fact>
+    Public Sub TheCleanerAnalyzesUpToTheBinQueryListsTheJunkFoundAndCleansIt()
+        Dim temp As String = UserDir & "Local\Temp"
+        Dim junkDir As String = Path.Combine(temp, "made junk folder")
+        Dim junk As String = Path.Combine(temp, "made junk.tmp")
+        Directory.CreateDirectory(junkDir)
+        File.WriteAllText(junk, New String("x"c, 3000))
+        Dim s As Searcher = OpenSearcher(True)
+        ' The analysis empties the junk lists, then asks the shell for the recycle bin's size, a
+        ' Windows call, before its scan thread starts.
+        Dim ex As Exception = Assert.ThrowsAny(Of Exception)(Sub() Run(Sub() s.Button5.PerformClick()))
+        Assert.IsType(Of DllNotFoundException)(ex.InnerException)
+        Assert.Contains("SHQueryRecycleBin", ex.InnerException.StackTrace)
+        ' What the scan then hands on: the Temporary Files category, sorted into the junk lists.
+        Run(Sub()
+                Dim found As New ArrayList
+                GettingFilesAndFolders.AllFiAndFo(found)
+                GettingFilesAndFolders.FillInPrimDGV(Searcher.JunkList, New List(Of ArrayList) From {found}, Searcher.FirstFileListBackUp, Form1.BKKDgv, Form1.garbclean)
+                s.Close()
+            End Sub)
+        s = OpenSearcher(True)
+        Assert.True(WaitFor(Function() s.DataGridView1.Rows.Count = 2, 10000))
+        Assert.Equal({junkDir, junk}.Select(AddressOf Slashed).OrderBy(Function(p) p), Cells(s, 1).Select(AddressOf Slashed).OrderBy(Function(p) p))
+        Run(Sub()
+                s.CheckBox12.CheckState = CheckState.Checked
+                s.Button6.PerformClick()
+            End Sub)
+        PumpPastBinQuery(3000)
+        Assert.False(File.Exists(junk))
+        Assert.False(Directory.Exists(junkDir))
+    End Sub
+
+    <Fact>
+    Public Sub TheCleanersChoicesAreSavedByCaptionForTheSidebarAndTheNextOpening()
+        Dim s As Searcher = OpenSearcher(True)
+        Run(Sub()
+                For Each c As CheckBox In s.Panel1.Controls.OfType(Of CheckBox)()
+                    c.CheckState = CheckState.Unchecked
+                Next
+                s.CheckBox9.CheckState = CheckState.Checked
+                s.CheckBox12.CheckState = CheckState.Checked
+                s.Close()
+                Assert.True(TReadCleanerSettingsFromFile.TRSMain())
+                Assert.Equal({"OKGO", "", ""}, {Form1.clntmp.Text, Form1.clnhist.Text, Form1.clnrecbin.Text})
+                Assert.Equal("ErasserToRecycle", app.Main.EraseToRecy)
+            End Sub)
+        s = OpenSearcher(True)
+        Run(Sub() Assert.Equal({"CheckBox12", "CheckBox9"}, s.Panel1.Controls.OfType(Of CheckBox)().Where(Function(c) c.Checked).Select(Function(c) c.Name).OrderBy(Function(n) n)))
+    End Sub
+
+    <Fact>
+    Public Sub SavedJunkComesBackOnlyForPathsThatStillExist()
+        Dim dir As String = Path.Combine(Home, "saved junk")
+        Dim comma As String = Path.Combine(dir, "a,b.log")
+        Directory.CreateDirectory(dir)
+        File.WriteAllText(comma, New String("x"c, 1536))
+        Dim saved As New List(Of String) From {"," & comma & ",d,1.5 KB,1536", "," & Path.Combine(dir, "gone.log") & ",d,1 KB,1024", "," & dir & ",d,,"}
+        Dim listed As New ListBox, grid As New DataGridView With {.ColumnCount = 5, .AllowUserToAddRows = False}
+        Assert.True(RefillProgLists.Main(saved, listed, grid))
+        Assert.Equal({comma, dir}, listed.Items.Cast(Of String))
+        Assert.Equal("1536", grid.Rows(0).Cells(4).Value)
+        Assert.Equal({1536L, "1.5 KB"}, {CObj(Form1.NumGarbSize), Form1.GarbSize})
+    End Sub
+
+    <Fact>
+    Public Sub TheTempCategoryHandsOnEachFileAndFolderOnceWithItsBytes()
+        Dim temp As String = Path.Combine(Home, "cat", "Local", "Temp")
+        Directory.CreateDirectory(Path.Combine(temp, "sub"))
+        File.WriteAllText(Path.Combine(temp, "sub", "a,b.tmp"), New String("x"c, 1536))
+        File.WriteAllText(Path.Combine(temp, "c.tmp"), New String("x"c, 512))
+        Dim listed As New ListBox, garb As New ListBox, first As New DataGridView, bk As New DataGridView
+        For Each g As DataGridView In {first, bk}
+            g.ColumnCount = 5
+            g.AllowUserToAddRows = False
+        Next
+        Searcher.fpcurusdat = Path.Combine(Home, "cat") & "/"
+        Dim found As New ArrayList
+        GettingFilesAndFolders.AllFiAndFo(found)
+        ' The same rows again, as a second category may find them: each path is taken once.
+        GettingFilesAndFolders.FillInPrimDGV(listed, New List(Of ArrayList) From {found, found}, first, bk, garb)
+        Assert.Equal({"a,b.tmp", "c.tmp", "sub"}, garb.Items.Cast(Of String).Select(Function(p) Path.GetFileName(Slashed(p))).OrderBy(Function(p) p))
+        Assert.Equal(3, bk.Rows.Count)
+        Assert.Equal(2048, Searcher.fqr)
+        Dim commaRow As DataGridViewRow = first.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(1).Value).EndsWith("a,b.tmp"))
+        Assert.Equal({"1.5 KB", "1536"}, {commaRow.Cells(3).Value, commaRow.Cells(4).Value})
+    End Sub
+
+    <Fact>
+    Public Sub TheRegistryCleanerFindsJunkBacksItUpDeletesAndRestoresIt()
+        Dim muiCache As String = "Software\Classes\Local Settings\Software\Microsoft\Windows\Shell\MuiCache"
+        Dim gone As String = "C:\Gone App\app.exe.FriendlyAppName"
+        Using k As RegistryKey = Registry.CurrentUser.CreateSubKey(muiCache)
+            k.SetValue(gone, "Gone App")
+        End Using
+        Dim s As Searcher = OpenSearcher(True)
+        Run(Sub()
+                s.Button9.PerformClick()
+                s.Button5.PerformClick()
+            End Sub)
+        Assert.True(WaitFor(Function() s.Button5.Text = "Analyze" AndAlso s.DataGridView1.Rows.Count > 0, 20000))
+        Assert.Contains(gone, Cells(s, 2))
+        Dim backups As String = Path.Combine(Home, "W8 Sidebar", "Registry BackUp")
+        Run(Sub() s.Button10.PerformClick())
+        Dim backup As String = Directory.GetFiles(backups, "*.db").Single()
+        Assert.Contains(",HKCU: " & muiCache & "," & gone & ",Gone App", File.ReadAllLines(backup))
+        Assert.True(WaitFor(Function() s.Button10.Text = "BackUp", 5000))
+        Run(Sub() s.Button6.PerformClick())
+        Assert.True(WaitFor(Function() s.Button5.Text = "Analyze" AndAlso Not Cells(s, 2).Contains(gone), 20000))
+        Using k As RegistryKey = Registry.CurrentUser.OpenSubKey(muiCache)
+            Assert.Null(k.GetValue(gone))
+        End Using
+        ' The backup brings it back, chosen in the Open dialog.
+        Run(Sub()
+                Dim t As New Timer With {.Interval = 300}
+                AddHandler t.Tick, Sub()
+                                       Dim dlg As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = "Open")
+                                       If dlg Is Nothing Then Return
+                                       t.Stop()
+                                       Dim inside As New List(Of Control)
+                                       Dim add As Action(Of Control) = Sub(c)
+                                                                           inside.Add(c)
+                                                                           For Each cc As Control In c.Controls
+                                                                               add(cc)
+                                                                           Next
+                                                                       End Sub
+                                       add(dlg)
+                                       inside.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = backup
+                                       inside.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                                   End Sub
+                t.Start()
+                s.Button11.PerformClick()
+            End Sub)
+        Using k As RegistryKey = Registry.CurrentUser.OpenSubKey(muiCache)
+            Assert.Equal("Gone App", k.GetValue(gone))
+        End Using
+        ' The restore ends in a new scan, which lists it again.
+        Assert.True(WaitFor(Function() s.Button5.Text = "Analyze" AndAlso Cells(s, 2).Contains(gone), 20000))
+    End Sub
+
+    <Fact>
+    Public Sub TheRegistrySearchFindsAMadeKeyAndItsValueIsDeletedFromTheRowMenu()
+        Using k As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\G1 Made\Zeta")
+            k.SetValue("g1findme", "data")
+            k.SetValue("kept", "data")
+        End Using
+        Registry.CurrentUser.CreateSubKey("Software\G1 Made\Alpha g1findme").Close()
+        Dim s As Searcher = OpenSearcher(True)
+        Run(Sub()
+                s.Button9.PerformClick()
+                s.CheckBox15.Checked = False
+                s.CheckBox16.Checked = False
+                s.CheckBox17.Checked = False
+                s.TextBox2.Text = "G1FindMe"
+                s.Button12.PerformClick()
+            End Sub)
+        Assert.True(WaitFor(Function() s.Button12.Text = "Search" AndAlso s.DataGridView1.Rows.Count = 2, 20000))
+        ' The hits come sorted by their key.
+        Assert.Equal({"HKCU: \Software\G1 Made\Alpha g1findme", "HKCU: \Software\G1 Made\Zeta"}, Cells(s, 1), StringComparer.OrdinalIgnoreCase)
+        Assert.Equal("g1findme", Cells(s, 2)(1))
+        Run(Sub()
+                Dim rightUp As New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)
+                GetType(DataGridView).GetMethod("OnCellMouseUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(s.DataGridView1, {New DataGridViewCellMouseEventArgs(1, 1, 5, 5, rightUp)})
+                Assert.True(s.ContextMenuStrip2.Visible)
+                s.DeleteSelectedValueToolStripMenuItem.PerformClick()
+                Assert.Equal(1, s.DataGridView1.Rows.Count)
+            End Sub)
+        Using k As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\G1 Made\Zeta")
+            Assert.Equal({"kept"}, k.GetValueNames())
+        End Using
+        ' Emptying the keyword box brings its hint back over it and clears the hits.
+        Run(Sub()
+                Assert.False(s.Label10.Visible)
+                s.TextBox2.Text = ""
+                Assert.True(s.Label10.Visible)
+                Assert.Equal(0, s.DataGridView1.Rows.Count)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheSearcherLoadsItsDatabaseAndFindsAMadeFile()
+        Dim made As String = Path.Combine(Home, "made folder")
+        Directory.CreateDirectory(made)
+        For i As Integer = 1 To 12
+            File.WriteAllText(Path.Combine(made, "other" & i & ".txt"), "x")
+        Next
+        Dim target As String = Path.Combine(made, "findme g10.txt")
+        File.WriteAllText(target, "x")
+        File.WriteAllText(Path.Combine(made, "findme g10 too.txt"), "x")
+        ' One drive's part of the database as the Refresh Data Base button's threads collect it and
+        ' write it, sorted, to the folder that Searcher.txt names.
+        Dim records As New ArrayList, names As New ArrayList
+        SearchAndCreateDataBase.SCRDB(made, records, names)
+        records.Sort()
+        names.Sort()
+        Dim db As String = Path.Combine(Home, "db", "W8 Searcher DataBase")
+        Directory.CreateDirectory(db)
+        File.WriteAllLines(Path.Combine(db, "W8SearcherDB.db"), records.Cast(Of String))
+        File.WriteAllLines(Path.Combine(db, "ACN DataBase.db"), names.Cast(Of String))
+        File.WriteAllText(Path.Combine(Home, "W8 Sidebar", "Searcher", "Searcher.txt"), db & vbCrLf)
+        Dim s As Searcher = OpenSearcher(False)
+        Assert.True(WaitFor(Function() s.Label1.Text.StartsWith("DataBase Contains :  14  items"), 10000))
+        Run(Sub()
+                Assert.True(s.CheckBox2.Checked)
+                Assert.Contains("findme g10.txt", s.TextBox1.AutoCompleteCustomSource.Cast(Of String))
+                s.TextBox1.Text = "FINDME G10"
+                s.Button1.PerformClick()
+            End Sub)
+        Assert.True(WaitFor(Function() s.Button1.Enabled AndAlso s.DataGridView1.Rows.Count = 2, 10000))
+        ' Matching exactly keeps only the file whose name is the text.
+        Run(Sub()
+                s.CheckBox1.Checked = True
+                s.TextBox1.Text = "findme g10.txt"
+                s.Button1.PerformClick()
+            End Sub)
+        Assert.True(WaitFor(Function() s.Button1.Enabled AndAlso s.DataGridView1.Rows.Count = 1, 10000))
+        Assert.Equal(target, Cells(s, 1).Single())
+    End Sub
+End Class

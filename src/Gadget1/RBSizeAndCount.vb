@@ -26,7 +26,11 @@ Module RBSizeAndCount
             ' its fields identical to the module one shrb uses.
             shrb.cbSize = Marshal.SizeOf(GetType(SHQUERYRBINFO))
             ' An empty root path covers all drives.
-            SHQueryRecycleBin(String.Empty, shrb)
+            ' A query that fails leaves the totals at 0, as an empty bin.
+            Try
+                SHQueryRecycleBin(String.Empty, shrb)
+            Catch ex As Exception
+            End Try
 
             sz = shrb.i64Size
             cn = shrb.i64NumItems

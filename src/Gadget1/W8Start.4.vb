@@ -490,11 +490,13 @@ Partial Public Class W8Start
     Private Sub ButtonSHTDOption_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSHTDOption.MouseLeave
         ButtonSHTDOption.ForeColor = Color.White
     End Sub
-    Private Sub ButtonSHTDOption_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonSHTDOption.MouseClick
-        If e.Button = Windows.Forms.MouseButtons.Left Then
-            Dim pnt As Point = W8Start.ShutDownOptions()
-            ContextMenuStrip3.Show(pnt)
-        End If
+    ''' <summary>
+    ''' A button raises Click for a left mouse click, before MouseClick, and for Enter or Space, which
+    ''' raise no MouseClick: this one handler opens the menu once in either case.
+    ''' </summary>
+    Private Sub ButtonSHTDOption_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonSHTDOption.Click
+        Dim pnt As Point = W8Start.ShutDownOptions()
+        ContextMenuStrip3.Show(pnt)
     End Sub
 
     ''' <summary>

@@ -245,6 +245,7 @@ Public Class W8_Orb
             Catch ex As Exception
 
             End Try
+            VisibilCounter = 1
             Try
                 If Me.InvokeRequired Then
                     Dim dde As New FILLBACKTree(AddressOf StartBrFrTimer)
@@ -311,7 +312,8 @@ Public Class W8_Orb
 
     Private Sub ShowHideProgMenu()
 
-        ' The menu toggles only while VisibilCounter is 1. W8OrbLoading sets it to 0.
+        ' The menu toggles only while VisibilCounter is 1. W8OrbLoading sets it to 0, and TermAllTrd
+        ' to 1 once the lists are filled.
         If VisibilCounter = 1 Then
             If W8Start.Visible = False Then
 

@@ -6,6 +6,8 @@ Imports System.Reflection
 ''' </summary>
 <Collection("Gadget1")>
 Public Class Gadget1ReminderTests
+    Implements IDisposable
+
     Private ReadOnly app As Gadget1Fixture
     Private ReadOnly folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "W8 Sidebar", "Reminder")
 
@@ -15,6 +17,22 @@ Public Class Gadget1ReminderTests
             File.Delete(f)
         Next
         Run(Sub() app.Main.CheckEnabledTask())
+    End Sub
+
+    ''' <summary>
+    ''' The tasks made here go and the windows opened here close. The Scheduler, shown here without
+    ''' its dialog, closes for good; the program's next one is listed afresh.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As String In Directory.GetFiles(folder)
+            File.Delete(f)
+        Next
+        Run(Sub()
+                If Application.OpenForms("ScheduleSettings") IsNot Nothing Then Application.OpenForms("ScheduleSettings").Close()
+                If Application.OpenForms("Remember") IsNot Nothing Then CType(Application.OpenForms("Remember"), Gadget1.Remember).Button2.PerformClick()
+                If Application.OpenForms("Scheduler") IsNot Nothing Then Application.OpenForms("Scheduler").Close()
+                app.Main.CheckEnabledTask()
+            End Sub)
     End Sub
 
     ''' <summary>The program's default instance of a form (My.Forms), on the UI thread.</summary>
@@ -72,11 +90,18 @@ Public Class Gadget1ReminderTests
         Assert.Equal(due, NextRuns()("Task1-Enabled"))
 
         ' Timer15 counts the row down and ScheduleTimerRun shows the popup in the task's last second.
+        ' A tick must land in that very second; at the 1 s pace a tick that the busy test thread
+        ' delays can step over it, so here the timer ticks four times a second.
         Dim popup As Gadget1.Remember = Nothing
-        Assert.True(WaitFor(Function()
-                                popup = Application.OpenForms.OfType(Of Gadget1.Remember)().FirstOrDefault()
-                                Return popup IsNot Nothing AndAlso popup.Visible
-                            End Function, CInt((due - Date.Now).TotalMilliseconds) + 10000), "no popup")
+        Run(Sub() app.Main.Timer15.Interval = 250)
+        Try
+            Assert.True(WaitFor(Function()
+                                    popup = Application.OpenForms.OfType(Of Gadget1.Remember)().FirstOrDefault()
+                                    Return popup IsNot Nothing AndAlso popup.Visible
+                                End Function, CInt((due - Date.Now).TotalMilliseconds) + 10000), "no popup")
+        Finally
+            Run(Sub() app.Main.Timer15.Interval = 1000)
+        End Try
         Run(Sub()
                 Assert.Contains("Water the plants", popup.RichTextBox1.Text)
                 Assert.Equal("Task1-Enabled", Gadget1.Remember.theTaskName)

@@ -16,12 +16,7 @@ Public Class Gadget1SearcherTests
 
     ''' <summary>Each test opens the Searcher afresh, as the program's menus do.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' The cleaner's grid loads on a worker that waits 300 ms for the window first.
-        Pump(500)
-        Run(Sub()
-                Dim s As Form = Application.OpenForms("Searcher")
-                If s IsNot Nothing Then s.Close()
-            End Sub)
+        Run(AddressOf CloseSearcher)
     End Sub
 
     Private Shared ReadOnly Property Home As String
@@ -47,20 +42,6 @@ Public Class Gadget1SearcherTests
         Return s
     End Function
 
-    ''' <summary>
-    ''' Pumps for ms. A clean ends in the sidebar's recycle-bin check, whose timer asks the shell for
-    ''' the bin's size: a Windows call that throws here, somewhere in that time.
-    ''' </summary>
-    Private Shared Sub PumpPastBinQuery(ByVal ms As Integer)
-        Dim until As Date = Date.Now.AddMilliseconds(ms)
-        Do While Date.Now < until
-            Try
-                Pump(100)
-            Catch ex As Exception When TypeOf ex.InnerException Is DllNotFoundException
-            End Try
-        Loop
-    End Sub
-
     ''' <summary>A path as the file system reads it, whichever separators it was built with.</summary>
     Private Shared Function Slashed(ByVal p As String) As String
         Return p.Replace("\"c, "/"c)
@@ -74,33 +55,24 @@ Public Class Gadget1SearcherTests
     End Function
 
     <Fact>
-    Public Sub TheCleanerAnalyzesUpToTheBinQueryListsTheJunkFoundAndCleansIt()
+    Public Sub TheCleanerAnalyzesListsTheJunkFoundAndCleansIt()
         Dim temp As String = UserDir & "Local\Temp"
         Dim junkDir As String = Path.Combine(temp, "made junk folder")
         Dim junk As String = Path.Combine(temp, "made junk.tmp")
         Directory.CreateDirectory(junkDir)
         File.WriteAllText(junk, New String("x"c, 3000))
         Dim s As Searcher = OpenSearcher(True)
-        ' The analysis empties the junk lists, then asks the shell for the recycle bin's size, a
-        ' Windows call, before its scan thread starts.
-        Dim ex As Exception = Assert.ThrowsAny(Of Exception)(Sub() Run(Sub() s.Button5.PerformClick()))
-        Assert.IsType(Of DllNotFoundException)(ex.InnerException)
-        Assert.Contains("SHQueryRecycleBin", ex.InnerException.StackTrace)
-        ' What the scan then hands on: the Temporary Files category, sorted into the junk lists.
-        Run(Sub()
-                Dim found As New ArrayList
-                GettingFilesAndFolders.AllFiAndFo(found)
-                GettingFilesAndFolders.FillInPrimDGV(Searcher.JunkList, New List(Of ArrayList) From {found}, Searcher.FirstFileListBackUp, Form1.BKKDgv, Form1.garbclean)
-                s.Close()
-            End Sub)
-        s = OpenSearcher(True)
-        Assert.True(WaitFor(Function() s.DataGridView1.Rows.Count = 2, 10000))
+        ' The analysis runs on its threads while ProgBarTimer shows its progress; its end lists
+        ' what the categories found.
+        Run(Sub() s.Button5.PerformClick())
+        Assert.True(WaitFor(Function() Not s.ProgBarTimer.Enabled AndAlso s.DataGridView1.Rows.Count = 2, 20000))
         Assert.Equal({junkDir, junk}.Select(AddressOf Slashed).OrderBy(Function(p) p), Cells(s, 1).Select(AddressOf Slashed).OrderBy(Function(p) p))
         Run(Sub()
                 s.CheckBox12.CheckState = CheckState.Checked
                 s.Button6.PerformClick()
             End Sub)
-        PumpPastBinQuery(3000)
+        ' The clean erases on a thread, then analyzes again (kop clears TRANSFERKK as it starts).
+        Assert.True(WaitFor(Function() Form1.TRANSFERKK.Text = "" AndAlso Not s.ProgBarTimer.Enabled, 20000))
         Assert.False(File.Exists(junk))
         Assert.False(Directory.Exists(junkDir))
     End Sub
@@ -167,6 +139,9 @@ Public Class Gadget1SearcherTests
         Using k As RegistryKey = Registry.CurrentUser.CreateSubKey(muiCache)
             k.SetValue(gone, "Gone App")
         End Using
+        ' Both programs keep their backups in this folder.
+        Dim backups As String = Path.Combine(Home, "W8 Sidebar", "Registry BackUp")
+        Dim before As String() = Directory.GetFiles(backups, "*.db")
         Dim s As Searcher = OpenSearcher(True)
         Run(Sub()
                 s.Button9.PerformClick()
@@ -174,9 +149,8 @@ Public Class Gadget1SearcherTests
             End Sub)
         Assert.True(WaitFor(Function() s.Button5.Text = "Analyze" AndAlso s.DataGridView1.Rows.Count > 0, 20000))
         Assert.Contains(gone, Cells(s, 2))
-        Dim backups As String = Path.Combine(Home, "W8 Sidebar", "Registry BackUp")
         Run(Sub() s.Button10.PerformClick())
-        Dim backup As String = Directory.GetFiles(backups, "*.db").Single()
+        Dim backup As String = Directory.GetFiles(backups, "*.db").Except(before).Single()
         Assert.Contains(",HKCU: " & muiCache & "," & gone & ",Gone App", File.ReadAllLines(backup))
         Assert.True(WaitFor(Function() s.Button10.Text = "BackUp", 5000))
         Run(Sub() s.Button6.PerformClick())

@@ -38,11 +38,9 @@ Public Module SidebarDriving
     End Sub
 
     ''' <summary>
-    ''' Closing Confirmation counts the recycle bin again (GozPlinGol), whose size query,
-    ''' SHQueryRecycleBin, Mono lacks. The first query throws and leaves ActivateRecyChecker at
-    ''' "STOP", so later counts skip it (set here whatever ran first: an exception in a window
-    ''' message would end the program under Mono); the counting timers, which end in the same
-    ''' query, are stopped before they tick.
+    ''' Holds the recycle bin's count where the test set it: with ActivateRecyChecker at "STOP"
+    ''' later counts skip the size query (SHQueryRecycleBin, which gives 0 here), and the counting
+    ''' timers, which end in that query, are stopped before they tick.
     ''' </summary>
     Public Sub QuietBin(ByVal f As Gadget1.Form1)
         Gadget1.Form1.ActivateRecyChecker = "STOP"
@@ -57,6 +55,21 @@ Public Module SidebarDriving
     Public Sub ToggleSettings(ByVal click As Action)
         Dim hibernate As Exception = Assert.ThrowsAny(Of Exception)(click)
         Assert.IsType(Of DllNotFoundException)(hibernate.GetBaseException())
+    End Sub
+
+    ''' <summary>
+    ''' Closes the Searcher window. Opened as the cleaner, it loads the saved junk on a worker
+    ''' (RemDupl) that waits 300 ms for the window and then fills it through Invoke, which ends the
+    ''' program if the window is gone; so that load is awaited first.
+    ''' </summary>
+    Public Sub CloseSearcher()
+        Dim loader As FieldInfo = GetType(Gadget1.Searcher).GetField("RemDupl", BindingFlags.Static Or BindingFlags.NonPublic)
+        Assert.True(WaitFor(Function()
+                                Dim t As Threading.Thread = CType(loader.GetValue(Nothing), Threading.Thread)
+                                Return t Is Nothing OrElse Not t.IsAlive
+                            End Function, 10000))
+        Dim s As Form = Application.OpenForms("Searcher")
+        If s IsNot Nothing Then s.Close()
     End Sub
 
     Public Function Home(ByVal ParamArray parts As String()) As String
@@ -117,10 +130,10 @@ Public Class Gadget1SidebarTests
                 Assert.Null(Shown("RestartTimes"))
                 tray.CleanerToolStripMenuItem.PerformClick()
                 Assert.Equal("W8 Cleaner", Shown("Searcher").Text)
-                Shown("Searcher").Close()
+                CloseSearcher()
                 tray.SearcherToolStripMenuItem.PerformClick()
                 Assert.Equal("W8 Searcher", Shown("Searcher").Text)
-                Shown("Searcher").Close()
+                CloseSearcher()
                 Dim reminder As Integer = 0
                 For Each click As Action In {AddressOf tray.ReminderToolStripMenuItem.PerformClick, Sub() Fire(f.Label51, "OnClick", EventArgs.Empty)}
                     WhenShown("Scheduler", Sub(frm)
@@ -133,13 +146,13 @@ Public Class Gadget1SidebarTests
                 ' The sidebar's own icons: the Searcher, and the Cleaner from its icon's menu.
                 Fire(f.PictureBox28, "OnClick", EventArgs.Empty)
                 Assert.Equal("W8 Searcher", Shown("Searcher").Text)
-                Shown("Searcher").Close()
+                CloseSearcher()
                 Fire(f.PictureBox29, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 3, 3, 0))
                 Assert.True(f.ContextMenuStrip1.Visible)
                 f.ToolStripMenuItem1.PerformClick()
                 f.ContextMenuStrip1.Close()
                 Assert.Equal("W8 Cleaner", Shown("Searcher").Text)
-                Shown("Searcher").Close()
+                CloseSearcher()
             End Sub)
     End Sub
 
@@ -257,11 +270,14 @@ Public Class Gadget1SidebarTests
         Directory.CreateDirectory(trash)
         File.WriteAllText(Path.Combine(trash, "old.txt"), "x")
         Run(Sub()
-                ' The size and count come from SHQueryRecycleBin; the icon's check counts the Trash.
+                ' The size and count come from SHQueryRecycleBin, which fails here and leaves them at
+                ' 0, an empty bin, so nothing is asked; the icon's check counts the Trash.
                 Gadget1.Form1.ActivateRecyChecker = ""
                 f.rbchecker = 0
-                Dim query As Exception = Assert.ThrowsAny(Of Exception)(Sub() Fire(f.PictureBox14, "OnClick", EventArgs.Empty))
-                Assert.IsType(Of DllNotFoundException)(query.GetBaseException())
+                Fire(f.PictureBox14, "OnClick", EventArgs.Empty)
+                Assert.Equal("STOP", Gadget1.Form1.ActivateRecyChecker)
+                Assert.Equal(0L, Gadget1.Form1.GozCount)
+                Assert.Null(Shown("Confirmation"))
                 Assert.True(f.Timer22.Enabled)
                 Tick(f.Timer22)
                 Assert.Equal(1, f.rbchecker)
@@ -276,7 +292,6 @@ Public Class Gadget1SidebarTests
                                               c.RoundButton3.PerformClick()
                                           End Sub)
                 Fire(f.PictureBox14, "OnClick", EventArgs.Empty)
-                QuietBin(f)
                 Gadget1.Form1.GozCount = 0
                 Assert.Equal(" Empty Recycle Bin ?( 1 items )", asked)
                 Assert.Null(Shown("Confirmation"))
@@ -284,6 +299,9 @@ Public Class Gadget1SidebarTests
                 Assert.StartsWith("Recycle Bin" & vbNewLine, f.ToolTip1.GetToolTip(f.PictureBox14))
             End Sub)
         File.Delete(Path.Combine(trash, "old.txt"))
+        ' The count, started again, settles and turns the watchers that it stopped back on.
+        Run(Sub() f.Timer22.Start())
+        Assert.True(WaitFor(Function() f.rbchecker = 0 AndAlso Not f.Timer22.Enabled AndAlso Not f.BinCheckTimer.Enabled AndAlso Gadget1.Form1.ActivateRecyChecker = "", 5000))
     End Sub
 
     <Fact>
@@ -301,9 +319,7 @@ Public Class Gadget1SidebarTests
                                                   exitWindows = ex
                                               End Try
                                           End Sub)
-                QuietBin(f)
                 Fire(f.PictureBox19, "OnClick", EventArgs.Empty)
-                QuietBin(f)
                 Assert.Equal(" Shutdown ?", asked)
                 Assert.IsAssignableFrom(Of TypeLoadException)(exitWindows.GetBaseException())
             End Sub)
@@ -318,14 +334,11 @@ Public Class Gadget1SidebarTests
                 Dim c As Gadget1.Confirmation = CType(Shown("Confirmation"), Gadget1.Confirmation)
                 Assert.Equal("WakeUp Timer ?", c.Button2.Text)
                 WhenShown("WakeUp", Sub(frm)
-                                        QuietBin(f)
                                         Dim w As Gadget1.WakeUp = CType(frm, Gadget1.WakeUp)
                                         w.Button6.PerformClick()
                                         Assert.True(w.Label16.Visible)
                                     End Sub)
-                QuietBin(f)
                 c.RoundButton3.PerformClick()
-                QuietBin(f)
             End Sub)
         ' The worker has run into the waitable timer and, done, raised Woken.
         Assert.True(WaitFor(Function() f.WokenAccomplished.Enabled, 5000))

@@ -12,6 +12,11 @@ Public Module UI
     Private uiThread As Thread
 
     Public Sub Run(ByVal action As Action)
+        ' On the UI thread itself (e.g. WaitFor inside Run) the work runs in place.
+        If Thread.CurrentThread Is uiThread Then
+            action()
+            Return
+        End If
         If uiThread Is Nothing Then
             uiThread = New Thread(Sub()
                                       For Each a As Action In work.GetConsumingEnumerable()

@@ -123,6 +123,9 @@ Public Class W8MainInfoTests
         Dim shown As String = Nothing
         Run(Sub()
                 Using probe As New UptimeProbe()
+                    ' With its handle, as the sidebar makes it, the panel's start 2.5 s on finds it
+                    ' gone; without one it would start the uptime timer of the disposed panel.
+                    probe.CreateControl()
                     Dim n As Date = Date.Now
                     shown = probe.Since(New Date(n.Year, n.Month, n.Day, n.Hour, n.Minute, n.Second) - New TimeSpan(2, 3, 15, 42))
                 End Using

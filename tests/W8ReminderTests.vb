@@ -52,11 +52,18 @@ Public Class W8ReminderTests
                     Assert.Equal(due, app.Main.reminder__Pan.GetProxiTask())
                 End Sub)
 
+            ' The popup comes on the tick in the task's last second; at the 1 s pace a tick that the
+            ' busy test thread delays can step over it, so here the timer ticks four times a second.
             Dim popup As Remember = Nothing
-            Assert.True(WaitFor(Function()
-                                    popup = Application.OpenForms.OfType(Of Remember)().FirstOrDefault(Function(r) r.Visible)
-                                    Return popup IsNot Nothing
-                                End Function, 90000))
+            Run(Sub() app.Main.reminder__Pan.RunningTSKTimer.Interval = 250)
+            Try
+                Assert.True(WaitFor(Function()
+                                        popup = Application.OpenForms.OfType(Of Remember)().FirstOrDefault(Function(r) r.Visible)
+                                        Return popup IsNot Nothing
+                                    End Function, 90000))
+            Finally
+                Run(Sub() app.Main.reminder__Pan.RunningTSKTimer.Interval = 1000)
+            End Try
             Assert.InRange(Date.Now, due.AddSeconds(-3), due.AddSeconds(3))
             Run(Sub()
                     Assert.Contains("Water the plants", popup.RichTextBox1.Text)

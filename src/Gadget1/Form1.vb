@@ -650,8 +650,13 @@ New DateTime
     Shared TBXR As New TextBox
 
     Shared RestartTimCheckers As New TextBox
-    Public Shared ChangeLogStr As String = "https://downloads.example/Changelog%20v.3.5.txt?attredirects=0&d=1"
-    Public Shared DownLinkStr As String = "https://downloads.example/W8%20Sidebar.zip?attredirects=0"
+    ''' <summary>
+    ''' W8_UPDATE_SERVER, when set (for example to the stand-in in stubs/UpdateServer), takes the
+    ''' place of the update server and of the site that the connection check reaches, as in W8_Sidebar.
+    ''' </summary>
+    Public Shared UpdateServer As String = Environment.GetEnvironmentVariable("W8_UPDATE_SERVER")
+    Public Shared ChangeLogStr As String = If(UpdateServer Is Nothing, "https://downloads.example/Changelog%20v.3.5.txt?attredirects=0&d=1", UpdateServer & "/changelog.txt")
+    Public Shared DownLinkStr As String = If(UpdateServer Is Nothing, "https://downloads.example/W8%20Sidebar.zip?attredirects=0", UpdateServer & "/package.zip")
     Public Shared BKKDgv As New DataGridView
 
     Shared SH As New Shell32.Shell

@@ -333,13 +333,16 @@ Public Class MySysInfos
         errorTxTbox.Text = ""
         Application.DoEvents()
         ' The "explorer" theme gives the list views the Explorer look.
-        SetWindowTheme(lstDisplayHardware.Handle, "explorer", Nothing)
-        SetWindowTheme(lstStorage.Handle, "explorer", Nothing)
-        SetWindowTheme(lstMemory.Handle, "explorer", Nothing)
-        SetWindowTheme(lstSystemInfo.Handle, "explorer", Nothing)
-        SetWindowTheme(lstNetwork.Handle, "explorer", Nothing)
-        SetWindowTheme(lstUserAccount.Handle, "explorer", Nothing)
-        SetWindowTheme(lstDeveloper.Handle, "explorer", Nothing)
+        Try
+            SetWindowTheme(lstDisplayHardware.Handle, "explorer", Nothing)
+            SetWindowTheme(lstStorage.Handle, "explorer", Nothing)
+            SetWindowTheme(lstMemory.Handle, "explorer", Nothing)
+            SetWindowTheme(lstSystemInfo.Handle, "explorer", Nothing)
+            SetWindowTheme(lstNetwork.Handle, "explorer", Nothing)
+            SetWindowTheme(lstUserAccount.Handle, "explorer", Nothing)
+            SetWindowTheme(lstDeveloper.Handle, "explorer", Nothing)
+        Catch ex As Exception
+        End Try
         ConstructLSTVrt()
         ButtonsListFill()
         sysAddMouseENHandle()

@@ -27,7 +27,7 @@ Public Class Version_Changes
         Public Shared Function SearchForBing() As String
             Dim retStr As String = ""
             Try
-                Dim Uri As System.Uri = New System.Uri("http://www.bing.com")
+                Dim Uri As System.Uri = New System.Uri(If(Form1.UpdateServer, "http://www.bing.com"))
                 Dim wRe As WebRequest = WebRequest.Create(Uri)
                 Dim response As WebResponse
                 Try

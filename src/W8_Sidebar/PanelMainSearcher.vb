@@ -1518,7 +1518,8 @@ Partial Public Class PanelMainSearcher
                End If
             Next
             For Each dir As DirectoryInfo In DirInfo.GetDirectories()
-               If Not dir.FullName.StartsWith(conditionalWin) Then
+               ' Links to folders are passed over, as in Gadget1's collector: their loops never end.
+               If Not dir.FullName.StartsWith(conditionalWin) AndAlso (dir.Attributes And FileAttributes.ReparsePoint) = 0 Then
                   Dim x As New DirectoryInfo(dir.FullName)
                   ' Folder lines carry only a path and a date, so their rows have no size cells.
                   DirectoryList.Add("""" & x.FullName & """" & _

@@ -245,7 +245,18 @@ Public Class Gadget1SearcherTests
         Directory.CreateDirectory(db)
         File.WriteAllLines(Path.Combine(db, "W8SearcherDB.db"), records.Cast(Of String))
         File.WriteAllLines(Path.Combine(db, "ACN DataBase.db"), names.Cast(Of String))
-        File.WriteAllText(Path.Combine(Home, "W8 Sidebar", "Searcher", "Searcher.txt"), db & vbCrLf)
+        Dim settings As String = Path.Combine(Home, "W8 Sidebar", "Searcher", "Searcher.txt")
+        File.WriteAllText(settings, db & vbCrLf)
+        Try
+            FindTheMadeFile(target)
+        Finally
+            ' W8_Sidebar reads the same settings, and would rebuild a database of this older
+            ' format over every drive.
+            File.Delete(settings)
+        End Try
+    End Sub
+
+    Private Sub FindTheMadeFile(ByVal target As String)
         Dim s As Searcher = OpenSearcher(False)
         Assert.True(WaitFor(Function() s.Label1.Text.StartsWith("DataBase Contains :  14  items"), 10000))
         Run(Sub()

@@ -15,16 +15,10 @@ Public NotInheritable Class JFileErraser
     End Sub
 
     ''' <summary>
-    ''' Tries an exclusive read/write open. Any failure, a missing file included, counts as in use.
+    ''' The same test as W8_Sidebar's: any failure of an exclusive open, a missing file included.
     ''' </summary>
     Public Shared Function FilIsInUse(ByRef delstr As String) As Boolean
-        Try
-            Dim fs As FileStream = File.Open(delstr, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
-            fs.Close()
-            Return False
-        Catch ex As Exception
-            Return True
-        End Try
+        Return W8_Sidebar.JFileErraser.FilIsInUse(delstr)
     End Function
 
     Public Shared Sub Main(ByVal garblst As ListBox)

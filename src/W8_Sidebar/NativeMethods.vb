@@ -34,14 +34,10 @@ Friend NotInheritable Class NativeMethods
     End Function
 
     ''' <summary>
-    ''' A pseudo handle for the calling process, which is never closed. GetXCurrentProcess is the
-    ''' same function under the name clsMemory calls.
+    ''' A pseudo handle for the calling process, which is never closed.
     ''' </summary>
     <DllImport("kernel32.dll")>
     Friend Shared Function GetCurrentProcess() As IntPtr
-    End Function
-    <DllImport("kernel32.dll", EntryPoint:="GetCurrentProcess")>
-    Friend Shared Function GetXCurrentProcess() As IntPtr
     End Function
     ''' <summary>
     ''' -1 for both sizes trims the working set of the process as far as Windows can.

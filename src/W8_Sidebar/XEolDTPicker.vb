@@ -27,11 +27,4 @@ Public Class XEolDTPicker
     End Sub
 
 End Class
-
-''' <summary>
-''' The same picker under the name that W8_Main_Info's designer creates.
-''' </summary>
-Public Class VelvaNoDTPicker
-    Inherits XEolDTPicker
-End Class
 End Namespace

@@ -3,30 +3,6 @@ Imports Microsoft.Win32
 Imports Gadget1
 
 ''' <summary>
-''' The Gadget1 program's own default instances (My.Forms); only on the UI thread, inside Run.
-''' </summary>
-Friend Module Gadget1DefaultForms
-    Public Function DefaultOf(Of T As Form)() As T
-        Dim forms As Object = GetType(Gadget1.Form1).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-        Return CType(forms.GetType().GetProperty(GetType(T).Name).GetValue(forms), T)
-    End Function
-
-    ''' <summary>
-    ''' Moves the pointer to the screen's corner, off the windows a test opens: under Mono a window
-    ''' that activates itself on MouseEnter upsets the labels of the W8_Sidebar program in this
-    ''' process (GDI+ InvalidParameter from its spinning label).
-    ''' </summary>
-    Public Sub KeepPointerOff()
-        Cursor.Position = New Point(0, 0)
-    End Sub
-
-    ''' <summary>Raises a control's own event as a user would.</summary>
-    Public Sub RaiseOn(ByVal target As Control, ByVal onEvent As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(onEvent, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {e})
-    End Sub
-End Module
-
-''' <summary>
 ''' Computer Performance (G15: start-up items, AddStartUp, last boot times) and System Information
 ''' (G16: MySysInfos through TryGetWMIdata).
 ''' </summary>
@@ -84,7 +60,7 @@ Public Class Gadget1PerformanceTests
                                       End Sub
         Dim notHere As String = New NotImplementedException().Message
         ' From the sidebar: no WMI service runs here, so the program says so and opens nothing.
-        Dim clicking = Threading.Tasks.Task.Run(Sub() Run(Sub() RaiseOn(app.Main.LabelSysInf, "OnClick", EventArgs.Empty)))
+        Dim clicking = Threading.Tasks.Task.Run(Sub() Run(Sub() Raise(app.Main.LabelSysInf, "OnClick", EventArgs.Empty)))
         Dim box As Form = Nothing
         Assert.True(Threading.SpinWait.SpinUntil(Function()
                                                      box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
@@ -122,7 +98,7 @@ Public Class Gadget1PerformanceTests
         Finally
             Run(Sub()
                     RemoveHandler info.errLbl.TextChanged, onShown
-                    RaiseOn(app.Main.LabelSysInf, "OnClick", EventArgs.Empty)
+                    Raise(app.Main.LabelSysInf, "OnClick", EventArgs.Empty)
                     RemoveHandler MySysInfos.myprobTxTbox.TextChanged, AddressOf info.myprobTxTboxTextChange
                     RemoveHandler MySysInfos.errorTxTbox.TextChanged, AddressOf info.errorTxTboxTextChange
                     MySysInfos.myprobTxTbox.Text = boxWas

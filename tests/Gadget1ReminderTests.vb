@@ -35,14 +35,8 @@ Public Class Gadget1ReminderTests
             End Sub)
     End Sub
 
-    ''' <summary>The program's default instance of a form (My.Forms), on the UI thread.</summary>
-    Private Shared Function Forms(ByVal name As String) As Form
-        Dim myForms As Object = GetType(Gadget1.Form1).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
-        Return CType(myForms.GetType().GetProperty(name).GetValue(myForms), Form)
-    End Function
-
     Private Function Grid() As DataGridView
-        Return CType(Forms("Scheduler"), Gadget1.Scheduler).DataGridView1
+        Return DefaultOf(Of Gadget1.Scheduler)().DataGridView1
     End Function
 
     ''' <summary>Next run (column 1) of each listed task, by task name (column 6).</summary>
@@ -60,10 +54,10 @@ Public Class Gadget1ReminderTests
     Private Function NewTask() As Gadget1.ScheduleSettings
         Dim settings As Gadget1.ScheduleSettings = Nothing
         Run(Sub()
-                Dim sched As Gadget1.Scheduler = CType(Forms("Scheduler"), Gadget1.Scheduler)
+                Dim sched As Gadget1.Scheduler = DefaultOf(Of Gadget1.Scheduler)()
                 sched.Show()
                 sched.Button1.PerformClick()
-                settings = CType(Forms("ScheduleSettings"), Gadget1.ScheduleSettings)
+                settings = DefaultOf(Of Gadget1.ScheduleSettings)()
             End Sub)
         Pump(500)
         Return settings
@@ -185,11 +179,11 @@ Public Class Gadget1ReminderTests
 
         ' Edit fills ScheduleSettings from the file; Finish rewrites that same file.
         Run(Sub()
-                Dim sched As Gadget1.Scheduler = CType(Forms("Scheduler"), Gadget1.Scheduler)
+                Dim sched As Gadget1.Scheduler = DefaultOf(Of Gadget1.Scheduler)()
                 Dim row As DataGridViewRow = Grid().Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(6).Value.ToString = "Task8-Enabled")
                 Grid().CurrentCell = row.Cells(1)
                 sched.Button2.PerformClick()
-                settings = CType(Forms("ScheduleSettings"), Gadget1.ScheduleSettings)
+                settings = DefaultOf(Of Gadget1.ScheduleSettings)()
             End Sub)
         Pump(500)
         Run(Sub()
@@ -216,7 +210,7 @@ Public Class Gadget1ReminderTests
         Run(Sub() app.Main.CheckEnabledTask())
         Run(Sub()
                 Gadget1.Remember.theTaskName = "Task1-Enabled"
-                Dim popup As Gadget1.Remember = CType(Forms("Remember"), Gadget1.Remember)
+                Dim popup As Gadget1.Remember = DefaultOf(Of Gadget1.Remember)()
                 popup.Show()
                 popup.ButtonCancelRepeat.PerformClick()
                 Assert.Equal("Repeat*00:00", File.ReadAllLines(Path.Combine(folder, "Task1-Enabled.txt")).Last())

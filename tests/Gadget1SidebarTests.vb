@@ -1,23 +1,9 @@
 Imports System.Reflection
 
-''' <summary>
-''' Raising a control's or timer's own On... method stands for the user's click, press or the
-''' timer's tick; the program's handlers run as they would then.
-''' </summary>
 Public Module SidebarDriving
-    Public Sub Fire(ByVal target As Object, ByVal method As String, ByVal args As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, {args})
-    End Sub
-
     Public Sub Tick(ByVal timer As Timer)
-        Fire(timer, "OnTick", EventArgs.Empty)
+        Raise(timer, "OnTick", EventArgs.Empty)
     End Sub
-
-    ''' <summary>The Gadget1 program's default instance of a form (My.Forms), on the UI thread.</summary>
-    Public Function MyForm(ByVal name As String) As Form
-        Dim forms As Object = GetType(Gadget1.Form1).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-        Return CType(forms.GetType().GetProperty(name).GetValue(forms), Form)
-    End Function
 
     Public Function Shown(ByVal name As String) As Form
         Dim frm As Form = Application.OpenForms(name)
@@ -75,6 +61,15 @@ Public Module SidebarDriving
     Public Function Home(ByVal ParamArray parts As String()) As String
         Return Path.Combine({Environment.GetFolderPath(Environment.SpecialFolder.Personal)}.Concat(parts).ToArray())
     End Function
+
+    ''' <summary>
+    ''' Moves the pointer to the screen's corner, off the windows a test opens: under Mono a window
+    ''' that activates itself on MouseEnter upsets the labels of the W8_Sidebar program in this
+    ''' process (GDI+ InvalidParameter from its spinning label).
+    ''' </summary>
+    Public Sub KeepPointerOff()
+        Cursor.Position = New Point(0, 0)
+    End Sub
 End Module
 
 <Collection("Gadget1")>
@@ -96,21 +91,21 @@ Public Class Gadget1SidebarTests
                 Assert.False(f.TopMost)
                 Assert.Equal("Top", f.Button1.Text)
                 ' A left press hands the window to Windows' move loop.
-                Dim drag As Exception = Assert.ThrowsAny(Of Exception)(Sub() Fire(f.Label6, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 3, 3, 0)))
+                Dim drag As Exception = Assert.ThrowsAny(Of Exception)(Sub() Raise(f.Label6, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 3, 3, 0)))
                 Assert.IsType(Of EntryPointNotFoundException)(drag.GetBaseException())
 
                 ' Minimizing to the tray saves the position for the next start. Mono reports a
                 ' hidden window as Normal, so the second click can't take the way back here.
                 f.Location = New Point(300, 20)
-                Fire(f.Label79, "OnClick", EventArgs.Empty)
+                Raise(f.Label79, "OnClick", EventArgs.Empty)
                 Assert.False(f.Visible)
                 Assert.Equal("300,20", File.ReadAllLines(saved)(0))
-                Assert.Equal("Maximize W8 Sidebar", CType(MyForm("FWIN"), Gadget1.FWIN).MinimizeW8SidebarToTrayToolStripMenuItem.Text)
+                Assert.Equal("Maximize W8 Sidebar", DefaultOf(Of Gadget1.FWIN)().MinimizeW8SidebarToTrayToolStripMenuItem.Text)
                 f.Visible = True
-                CType(MyForm("FWIN"), Gadget1.FWIN).MaximizeChange()
+                DefaultOf(Of Gadget1.FWIN)().MaximizeChange()
 
                 ' Refresh puts it back in its corner and reads the drives again.
-                Fire(f.PictureBox12, "OnClick", EventArgs.Empty)
+                Raise(f.PictureBox12, "OnClick", EventArgs.Empty)
                 Assert.Equal(New Point(Screen.PrimaryScreen.Bounds.Width - f.Width - 7, 5), f.Location)
                 Assert.Equal(Gadget1.Form1.ListBox1.Items(0).ToString, f.Label2.Text)
             End Sub)
@@ -119,7 +114,7 @@ Public Class Gadget1SidebarTests
     <Fact>
     Public Sub G2_TheTrayMenuAndTheIconsOpenEachWindowTheyName()
         Run(Sub()
-                Dim tray As Gadget1.FWIN = CType(MyForm("FWIN"), Gadget1.FWIN)
+                Dim tray As Gadget1.FWIN = DefaultOf(Of Gadget1.FWIN)()
                 ToggleSettings(AddressOf tray.SettingsToolStripMenuItem.PerformClick)
                 Assert.NotNull(Shown("Settings"))
                 ToggleSettings(AddressOf tray.SettingsToolStripMenuItem.PerformClick)
@@ -135,7 +130,7 @@ Public Class Gadget1SidebarTests
                 Assert.Equal("W8 Searcher", Shown("Searcher").Text)
                 CloseSearcher()
                 Dim reminder As Integer = 0
-                For Each click As Action In {AddressOf tray.ReminderToolStripMenuItem.PerformClick, Sub() Fire(f.Label51, "OnClick", EventArgs.Empty)}
+                For Each click As Action In {AddressOf tray.ReminderToolStripMenuItem.PerformClick, Sub() Raise(f.Label51, "OnClick", EventArgs.Empty)}
                     WhenShown("Scheduler", Sub(frm)
                                                reminder += 1
                                                frm.Close()
@@ -144,10 +139,10 @@ Public Class Gadget1SidebarTests
                 Next
                 Assert.Equal(2, reminder)
                 ' The sidebar's own icons: the Searcher, and the Cleaner from its icon's menu.
-                Fire(f.PictureBox28, "OnClick", EventArgs.Empty)
+                Raise(f.PictureBox28, "OnClick", EventArgs.Empty)
                 Assert.Equal("W8 Searcher", Shown("Searcher").Text)
                 CloseSearcher()
-                Fire(f.PictureBox29, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 3, 3, 0))
+                Raise(f.PictureBox29, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 3, 3, 0))
                 Assert.True(f.ContextMenuStrip1.Visible)
                 f.ToolStripMenuItem1.PerformClick()
                 f.ContextMenuStrip1.Close()
@@ -182,18 +177,18 @@ Public Class Gadget1SidebarTests
                 For i As Integer = 0 To 14
                     Assert.Equal(i < ready.Length, f.Controls.Find("DRVPanel" & i, True)(0).Visible)
                 Next
-                Fire(f.PictureBox1, "OnMouseEnter", EventArgs.Empty)
+                Raise(f.PictureBox1, "OnMouseEnter", EventArgs.Empty)
                 Assert.Equal(Color.DimGray, f.PictureBox1.BackColor)
                 Assert.StartsWith(ready(0) & vbNewLine, f.ToolTip1.GetToolTip(f.PictureBox1))
-                Fire(f.PictureBox1, "OnMouseLeave", EventArgs.Empty)
+                Raise(f.PictureBox1, "OnMouseLeave", EventArgs.Empty)
                 Assert.Equal(Color.Transparent, f.PictureBox1.BackColor)
                 ' A fixed drive has neither the CD door nor the eject menu.
-                Fire(f.PictureBox1, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 3, 3, 0))
+                Raise(f.PictureBox1, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 3, 3, 0))
                 Assert.False(f.ContextMenuStrip2.Visible)
                 Assert.False(f.ContextMenuStrip3.Visible)
                 ' A left click refreshes the slot before opening the drive.
                 f.Label2.Text = ""
-                Fire(f.PictureBox1, "OnClick", New MouseEventArgs(MouseButtons.Left, 1, 3, 3, 0))
+                Raise(f.PictureBox1, "OnClick", New MouseEventArgs(MouseButtons.Left, 1, 3, 3, 0))
                 Assert.Equal(ready(0), f.Label2.Text)
             End Sub)
     End Sub
@@ -241,12 +236,12 @@ Public Class Gadget1SidebarTests
     <Fact>
     Public Sub G7_TheChosenAdapterIsMeasuredAndReported()
         Dim chosen As String = Nothing
-        Run(Sub() ToggleSettings(Sub() Fire(f.Label37, "OnClick", EventArgs.Empty)))
+        Run(Sub() ToggleSettings(Sub() Raise(f.Label37, "OnClick", EventArgs.Empty)))
         Run(Sub()
                 Dim settings As Gadget1.Settings = CType(Shown("Settings"), Gadget1.Settings)
                 settings.ComboBox1.SelectedIndex = settings.ComboBox1.Items.Count - 1
                 chosen = settings.Label4.Text
-                ToggleSettings(Sub() Fire(f.Label37, "OnClick", EventArgs.Empty))
+                ToggleSettings(Sub() Raise(f.Label37, "OnClick", EventArgs.Empty))
             End Sub)
         Assert.True(WaitFor(Function() f.NetSpeedDown.InstanceName = chosen AndAlso f.NetSpeedUp.InstanceName = chosen AndAlso f.Timer10.Enabled))
         Assert.Equal(chosen, File.ReadAllLines(Gadget1.Form1.networkadap)(0))
@@ -255,7 +250,7 @@ Public Class Gadget1SidebarTests
                 Assert.Matches("^\d+(\.\d)?$", f.Label42.Text)
                 Assert.Contains(f.Label40.Text, {"KB/s", "MB/s"})
                 Assert.True(f.Label49.Text = "IPv4  : " & Gadget1.Form1.TryGetDNS.GetPersIP() OrElse f.Label49.Text.StartsWith("IP : "))
-                Fire(f.Label78, "OnClick", EventArgs.Empty)
+                Raise(f.Label78, "OnClick", EventArgs.Empty)
                 Dim report As Gadget1.Net_Status = CType(Shown("Net_Status"), Gadget1.Net_Status)
                 Assert.Equal(chosen, report.Label6.Text)
                 Assert.Equal(Environment.MachineName & "  Computer  report :", report.Label2.Text)
@@ -274,7 +269,7 @@ Public Class Gadget1SidebarTests
                 ' 0, an empty bin, so nothing is asked; the icon's check counts the Trash.
                 Gadget1.Form1.ActivateRecyChecker = ""
                 f.rbchecker = 0
-                Fire(f.PictureBox14, "OnClick", EventArgs.Empty)
+                Raise(f.PictureBox14, "OnClick", EventArgs.Empty)
                 Assert.Equal("STOP", Gadget1.Form1.ActivateRecyChecker)
                 Assert.Equal(0L, Gadget1.Form1.GozCount)
                 Assert.Null(Shown("Confirmation"))
@@ -291,11 +286,11 @@ Public Class Gadget1SidebarTests
                                               asked = c.Button1.Text & c.Button2.Text
                                               c.RoundButton3.PerformClick()
                                           End Sub)
-                Fire(f.PictureBox14, "OnClick", EventArgs.Empty)
+                Raise(f.PictureBox14, "OnClick", EventArgs.Empty)
                 Gadget1.Form1.GozCount = 0
                 Assert.Equal(" Empty Recycle Bin ?( 1 items )", asked)
                 Assert.Null(Shown("Confirmation"))
-                Fire(f.PictureBox14, "OnMouseEnter", EventArgs.Empty)
+                Raise(f.PictureBox14, "OnMouseEnter", EventArgs.Empty)
                 Assert.StartsWith("Recycle Bin" & vbNewLine, f.ToolTip1.GetToolTip(f.PictureBox14))
             End Sub)
         File.Delete(Path.Combine(trash, "old.txt"))
@@ -319,7 +314,7 @@ Public Class Gadget1SidebarTests
                                                   exitWindows = ex
                                               End Try
                                           End Sub)
-                Fire(f.PictureBox19, "OnClick", EventArgs.Empty)
+                Raise(f.PictureBox19, "OnClick", EventArgs.Empty)
                 Assert.Equal(" Shutdown ?", asked)
                 Assert.IsAssignableFrom(Of TypeLoadException)(exitWindows.GetBaseException())
             End Sub)
@@ -330,7 +325,7 @@ Public Class Gadget1SidebarTests
     <Fact>
     Public Sub G11_TheWakeUpTimerIsSetBeforeSleepAndHandledOnWaking()
         Run(Sub()
-                Fire(f.PictureBox21, "OnClick", EventArgs.Empty)
+                Raise(f.PictureBox21, "OnClick", EventArgs.Empty)
                 Dim c As Gadget1.Confirmation = CType(Shown("Confirmation"), Gadget1.Confirmation)
                 Assert.Equal("WakeUp Timer ?", c.Button2.Text)
                 WhenShown("WakeUp", Sub(frm)
@@ -346,26 +341,26 @@ Public Class Gadget1SidebarTests
                 f.WakeMeUpTimer.Stop()
                 f.WokenAccomplished.Stop()
                 Assert.Equal(5000, f.WokenAccomplished.Interval)
-                Assert.Equal(f.DateTimePicker1.Value.ToString, CType(MyForm("WakeUp"), Gadget1.WakeUp).Label17.Text)
+                Assert.Equal(f.DateTimePicker1.Value.ToString, DefaultOf(Of Gadget1.WakeUp)().Label17.Text)
             End Sub)
     End Sub
 
     ''' <summary>Sets the action in Settings as the user does; the countdown starts.</summary>
     Private Sub ArmAutoShutdown()
-        Run(Sub() ToggleSettings(Sub() Fire(f.Label44, "OnClick", EventArgs.Empty)))
+        Run(Sub() ToggleSettings(Sub() Raise(f.Label44, "OnClick", EventArgs.Empty)))
         Run(Sub()
                 Dim settings As Gadget1.Settings = CType(Shown("Settings"), Gadget1.Settings)
                 settings.CheckBox1.Checked = True
                 settings.CheckBox5.Checked = True
                 settings.DateTimePicker1.Value = Now.AddMinutes(10)
-                ToggleSettings(Sub() Fire(f.PictureBox13, "OnClick", EventArgs.Empty))
+                ToggleSettings(Sub() Raise(f.PictureBox13, "OnClick", EventArgs.Empty))
             End Sub)
         Assert.True(WaitFor(Function() f.Timer13.Enabled AndAlso f.Label46.Text <> "--:--:--"))
     End Sub
 
     Private Sub DisarmAutoShutdown()
         Run(Sub()
-                Fire(f.Label57, "OnClick", EventArgs.Empty)
+                Raise(f.Label57, "OnClick", EventArgs.Empty)
                 Assert.False(f.Timer13.Enabled)
                 Assert.Equal("--:--:--", f.Label47.Text)
                 Assert.Equal("Run", f.Label57.Text)
@@ -408,7 +403,7 @@ Public Class Gadget1SidebarTests
             Assert.True(WaitFor(Function() Shown("ShutdownMessage") IsNot Nothing, 5000))
             Run(Sub()
                     Assert.False(f.Label57.Enabled)
-                    Fire(Shown("ShutdownMessage").Controls(0), "OnClick", EventArgs.Empty)
+                    Raise(Shown("ShutdownMessage").Controls(0), "OnClick", EventArgs.Empty)
                     Assert.Null(Shown("ShutdownMessage"))
                     Assert.Equal(Color.SlateGray, f.Label46.ForeColor)
                     Gadget1.Form1.FutureDate = Now.AddSeconds(2.5)
@@ -423,7 +418,7 @@ Public Class Gadget1SidebarTests
     <Fact>
     Public Sub G13_PreventSleepNudgesTheMouseUntilAllowedAgain()
         Run(Sub()
-                Fire(f.LabelPrevStandBy, "OnClick", EventArgs.Empty)
+                Raise(f.LabelPrevStandBy, "OnClick", EventArgs.Empty)
                 Assert.Equal("Allow Sleep", f.LabelPrevStandBy.Text)
                 Assert.True(f.TimerKeepAlive.Enabled)
                 Dim nudge As Exception = Assert.ThrowsAny(Of Exception)(Sub() Tick(f.TimerKeepAlive))
@@ -431,7 +426,7 @@ Public Class Gadget1SidebarTests
                 Dim lit As Boolean = f.PictureBoxStandBy.Visible
                 Tick(f.PreventSleepTimer)
                 Assert.NotEqual(lit, f.PictureBoxStandBy.Visible)
-                Fire(f.LabelPrevStandBy, "OnClick", EventArgs.Empty)
+                Raise(f.LabelPrevStandBy, "OnClick", EventArgs.Empty)
                 Assert.Equal("Prevent Sleep", f.LabelPrevStandBy.Text)
                 Assert.False(f.TimerKeepAlive.Enabled)
                 Assert.False(f.PreventSleepTimer.Enabled)
@@ -455,7 +450,7 @@ Public Class Gadget1SidebarTests
                 Tick(f.Timer34)
                 Assert.True(f.PanelWUpdate.Visible)
                 Assert.True(f.Timer29.Enabled)
-                Fire(f.LabelWinUpdate, "OnClick", EventArgs.Empty)
+                Raise(f.LabelWinUpdate, "OnClick", EventArgs.Empty)
                 Assert.False(f.PanelWUpdate.Visible)
                 Assert.False(f.Timer29.Enabled)
                 Assert.False(f.Timer34.Enabled)
@@ -466,19 +461,19 @@ Public Class Gadget1SidebarTests
     Public Sub NextTaskShowsItsCountdownInTheClocksPlaceUntilHidden()
         Dim due As Date = Now.AddMinutes(10)
         Run(Sub()
-                Dim reminder As Gadget1.Scheduler = CType(MyForm("Scheduler"), Gadget1.Scheduler)
+                Dim reminder As Gadget1.Scheduler = DefaultOf(Of Gadget1.Scheduler)()
                 Dim row As Integer = reminder.DataGridView1.Rows.Add("", due.ToString(), "Call", "", "", "", "Call-Enabled", "", "")
                 Try
                     f.proxitask()
                     Assert.True(f.Label74.Visible)
-                    Fire(f.Label74, "OnClick", EventArgs.Empty)
+                    Raise(f.Label74, "OnClick", EventArgs.Empty)
                     Assert.Equal("Next task", f.Label51.Text)
                     Assert.InRange(TimeSpan.Parse(f.Label52.Text), TimeSpan.FromMinutes(9), TimeSpan.FromMinutes(10))
                     Assert.Equal(due.ToString("HH:mm"), f.Label53.Text)
                     Assert.Equal(due.ToString("dd, MMMM, yyyy"), f.Label54.Text)
                     Assert.True(f.Timer26.Enabled)
                     Assert.False(f.Timer12.Enabled)
-                    Fire(f.Label74, "OnClick", EventArgs.Empty)
+                    Raise(f.Label74, "OnClick", EventArgs.Empty)
                     Tick(f.Timer26)
                     Assert.Equal("Reminder", f.Label51.Text)
                     Assert.Equal(Now.ToString("dddd"), f.Label53.Text)

@@ -20,17 +20,6 @@ Public Class Gadget1StartMenuTests
         Run(Sub() Gadget1.Form1.TryFRMOrbClose.TryClosingStartMenu())
     End Sub
 
-    ''' <summary>The program's default instance of a form (My.Forms), on the UI thread.</summary>
-    Private Shared Function Forms(ByVal name As String) As Form
-        Dim myForms As Object = GetType(Gadget1.Form1).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
-        Return CType(myForms.GetType().GetProperty(name).GetValue(myForms), Form)
-    End Function
-
-    ''' <summary>Raises a control's event as its input handling does (OnMouseDown, OnCellMouseUp ...).</summary>
-    Private Shared Sub Raise(ByVal target As Object, ByVal onEvent As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(onEvent, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, {e})
-    End Sub
-
     Private Shared Function MakeProgram(ByVal name As String) As String
         Dim prog As String = Path.Combine(home, "made", name & ".exe")
         Directory.CreateDirectory(Path.GetDirectoryName(prog))
@@ -45,15 +34,15 @@ Public Class Gadget1StartMenuTests
         File.WriteAllText(Path.Combine(menuDir, "StartMenu StartUp.txt"), "StartWith" & vbLf)
         File.WriteAllLines(items, lines)
         Run(Sub() Gadget1.Form1.ORBThreadVerify.Main())
-        Assert.True(WaitFor(Function() Forms("W8_Orb").Visible AndAlso Gadget1.W8_Orb.VisibilCounter = 1, 15000), "orb not loaded")
+        Assert.True(WaitFor(Function() DefaultOf(Of Gadget1.W8_Orb)().Visible AndAlso Gadget1.W8_Orb.VisibilCounter = 1, 15000), "orb not loaded")
         Return ClickOrb()
     End Function
 
     Private Shared Function ClickOrb() As Gadget1.W8Start
         Dim m As Gadget1.W8Start = Nothing
-        Run(Sub() Raise(Forms("W8_Orb"), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 20, 20, 0)))
+        Run(Sub() Raise(DefaultOf(Of Gadget1.W8_Orb)(), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 20, 20, 0)))
         Assert.True(WaitFor(Function()
-                                m = CType(Forms("W8Start"), Gadget1.W8Start)
+                                m = DefaultOf(Of Gadget1.W8Start)()
                                 Return m.Visible
                             End Function, 5000), "menu not shown")
         Return m
@@ -140,8 +129,8 @@ Public Class Gadget1StartMenuTests
 
         ' The menu hidden with the orb, the orb closed and opened anew: all is read back.
         Run(Sub()
-                Raise(Forms("W8_Orb"), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 20, 20, 0))
-                CType(Forms("W8_Orb"), Gadget1.W8_Orb).CloseW8StartMenuToolStripMenuItem.PerformClick()
+                Raise(DefaultOf(Of Gadget1.W8_Orb)(), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 20, 20, 0))
+                DefaultOf(Of Gadget1.W8_Orb)().CloseW8StartMenuToolStripMenuItem.PerformClick()
             End Sub)
         m = OpenOrbAndMenu(File.ReadAllLines(items))
         Run(Sub()
@@ -180,7 +169,7 @@ Public Class Gadget1StartMenuTests
         Dim m As Gadget1.W8Start = OpenOrbAndMenu({})
         Run(Sub()
                 Raise(m.LabAdmTools, "OnClick", EventArgs.Empty)
-                Dim tools As Form = Forms("AdminTool")
+                Dim tools As Form = DefaultOf(Of Gadget1.AdminTool)()
                 Assert.True(tools.Visible, "flyout")
                 ' Beside the menu's right edge, as the menu sits in the screen's left half.
                 Assert.Equal(New Point(m.Left + 415, m.Top + m.PictureBox1.Top), tools.Location)

@@ -84,10 +84,10 @@ Public Class Gadget1VersionTests
                     For Each link As Button In {vc.ButtonDon2, vc.ButtDonat3, vc.ButtonMaxDonation}
                         link.PerformClick()
                     Next
-                    Dim homepage = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() RaiseOn(vc.Label6, "OnClick", EventArgs.Empty))
+                    Dim homepage = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Raise(vc.Label6, "OnClick", EventArgs.Empty))
                     Assert.IsType(Of ComponentModel.Win32Exception)(homepage.InnerException)
                     Using msg As W8SidebarMessage = DefaultOf(Of W8SidebarMessage)()
-                        Dim page = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() RaiseOn(msg.RichTextBox1, "OnLinkClicked", New LinkClickedEventArgs("link")))
+                        Dim page = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Raise(msg.RichTextBox1, "OnLinkClicked", New LinkClickedEventArgs("link")))
                         Assert.IsType(Of ComponentModel.Win32Exception)(page.InnerException)
                     End Using
                     vc.Close()

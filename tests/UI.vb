@@ -84,4 +84,25 @@ Public Module UI
             End Sub)
         Return main
     End Function
+
+    ''' <summary>
+    ''' Raises a control's or timer's own On... method (OnClick, OnMouseDown, OnTick ...): the
+    ''' program's handlers run as on the user's press or the timer's tick.
+    ''' </summary>
+    Public Sub Raise(ByVal target As Object, ByVal onEvent As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(onEvent, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(target, {e})
+    End Sub
+
+    Public Sub Click(ByVal c As Control)
+        Raise(c, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' A program's default instance of a form (My.Forms). They are one per thread: ask on the UI
+    ''' thread, inside Run.
+    ''' </summary>
+    Public Function DefaultOf(Of T As Form)() As T
+        Dim forms As Object = GetType(T).Assembly.GetType("My.MyProject").GetProperty("Forms", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
+        Return CType(forms.GetType().GetProperty(GetType(T).Name).GetValue(forms), T)
+    End Function
 End Module

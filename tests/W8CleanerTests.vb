@@ -21,10 +21,6 @@ Public Class W8CleanerTests
         End Get
     End Property
 
-    Private Shared Sub Raise(ByVal c As Object, ByVal onEvent As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(onEvent, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {e})
-    End Sub
-
     Private Shared Function Paths(ByVal g As DataGridView) As List(Of String)
         Return g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value).Replace("\", "/")).ToList()
     End Function

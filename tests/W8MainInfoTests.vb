@@ -16,11 +16,6 @@ Public Class W8MainInfoTests
         app = fixture
     End Sub
 
-    ''' <summary>Raises a control's or timer's own event as a user or the clock would.</summary>
-    Private Shared Sub Raise(ByVal target As Object, ByVal onEvent As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(onEvent, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, {e})
-    End Sub
-
     ''' <summary>Opens the main window through a sidebar entry; returns the window the program shows.</summary>
     Private Function Open(ByVal entry As Action) As W8_Main_Info
         Dim info As W8_Main_Info = Nothing

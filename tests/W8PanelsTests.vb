@@ -14,7 +14,7 @@ Friend NotInheritable Class PanelsKit
     Friend Shared ReadOnly DataDir As String = Path.Combine(Home, "W8 Sidebar")
 
     Friend Shared Sub Raise(ByVal target As Object, ByVal eventName As String, ByVal e As EventArgs)
-        target.GetType().GetMethod("On" & eventName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, New Object() {e})
+        UI.Raise(target, "On" & eventName, e)
     End Sub
 
     ''' <summary>The exception that the action ended in (here, a Windows call), or Nothing.</summary>
@@ -25,12 +25,6 @@ Friend NotInheritable Class PanelsKit
             Return ex.InnerException
         End Try
         Return Nothing
-    End Function
-
-    ''' <summary>Default instances are one per thread: ask on the UI thread, inside Run.</summary>
-    Friend Shared Function DefaultForm(Of T As Form)() As T
-        Dim forms As Object = GetType(Form1).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-        Return CType(forms.GetType().GetProperty(GetType(T).Name).GetValue(forms), T)
     End Function
 
     ''' <summary>The refresh button: the sidebar takes one 3 s after the last.</summary>
@@ -283,7 +277,7 @@ Public Class W8SidebarReadingPanelsTests
         Dim remember As Remember = Nothing
         Try
             Assert.True(WaitFor(Function()
-                                    remember = PanelsKit.DefaultForm(Of Remember)()
+                                    remember = DefaultOf(Of Remember)()
                                     Return remember.Visible
                                 End Function, 5000))
             Run(Sub()
@@ -320,14 +314,14 @@ Public Class W8SidebarCommandsTests
         Run(Sub()
                 For Each c In commands
                     PanelsKit.Raise(c.Item1, "Click", EventArgs.Empty)
-                    Dim confirm As Confirmation = PanelsKit.DefaultForm(Of Confirmation)()
+                    Dim confirm As Confirmation = DefaultOf(Of Confirmation)()
                     Assert.True(confirm.Visible)
                     Assert.Equal(c.Item2, confirm.LabelConfirmAction.Text)
                     Assert.Contains(c.Item3, PanelsKit.RaiseFails(confirm.LabelDoIt, "Click", EventArgs.Empty).StackTrace)
                 Next
                 ' Whether Windows allows hibernation is itself asked of Windows, before any question.
                 Assert.Contains("IsPwrHibernateAllowed", PanelsKit.RaiseFails(p.PictureBoxHibernation, "Click", EventArgs.Empty).StackTrace)
-                PanelsKit.DefaultForm(Of Confirmation)().Close()
+                DefaultOf(Of Confirmation)().Close()
             End Sub)
         ' Shut down and restart stop the sidebar's timers first; a refresh starts them again.
         PanelsKit.RefreshSidebar(f)
@@ -340,7 +334,7 @@ Public Class W8SidebarCommandsTests
         Dim message As ShutdownMessage = Nothing
         Try
             Run(Sub()
-                    Dim settings As W8_Main_Info = PanelsKit.DefaultForm(Of W8_Main_Info)()
+                    Dim settings As W8_Main_Info = DefaultOf(Of W8_Main_Info)()
                     settings.CBoxShutdown.Checked = False
                     settings.CBoxRestart.Checked = False
                     settings.CBoxHibernate.Checked = False
@@ -351,7 +345,7 @@ Public Class W8SidebarCommandsTests
                     Assert.InRange(TimeSpan.Parse(p.LabelShutDownIN.Text).TotalSeconds, 230, 300)
                     Assert.True(p.LabelCancelShutDown.Enabled)
                     p.LabelShutDownIN.Text = "00:00:30"
-                    message = PanelsKit.DefaultForm(Of ShutdownMessage)()
+                    message = DefaultOf(Of ShutdownMessage)()
                 End Sub)
             Assert.True(WaitFor(Function() message.Visible AndAlso message.LblTNow.Text.StartsWith("Time now: "), 3000))
             Run(Sub()
@@ -366,7 +360,7 @@ Public Class W8SidebarCommandsTests
                     Assert.Equal("Run", p.LabelCancelShutDown.Text)
                     ' Run takes the saved schedule up again, and the settings show its time.
                     PanelsKit.Raise(p.LabelCancelShutDown, "Click", EventArgs.Empty)
-                    Assert.Equal(p.LabelSHDat.Text, PanelsKit.DefaultForm(Of W8_Main_Info)().DTimPickerSHDatTime.Value.ToString("HH:mm"))
+                    Assert.Equal(p.LabelSHDat.Text, DefaultOf(Of W8_Main_Info)().DTimPickerSHDatTime.Value.ToString("HH:mm"))
                 End Sub)
         Finally
             File.WriteAllText(Path.Combine(PanelsKit.DataDir, "Shutdown Settings"), "none")
@@ -383,8 +377,8 @@ Public Class W8SidebarCommandsTests
         Process.Start("chmod", "+x '" & script & "'").WaitForExit()
         Run(Sub()
                     f.TrySleepC()
-                    PanelsKit.Raise(PanelsKit.DefaultForm(Of Confirmation)().LabelConfirmWakeUp, "Click", EventArgs.Empty)
-                    Dim wake As WakeUp = PanelsKit.DefaultForm(Of WakeUp)()
+                    PanelsKit.Raise(DefaultOf(Of Confirmation)().LabelConfirmWakeUp, "Click", EventArgs.Empty)
+                    Dim wake As WakeUp = DefaultOf(Of WakeUp)()
                     Assert.True(wake.Visible)
                     wake.TextBoxProgram.Text = script
                     wake.NumericSleepIn.Value = 2

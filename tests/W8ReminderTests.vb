@@ -15,10 +15,6 @@ Public Class W8ReminderTests
         app = fixture
     End Sub
 
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>The sidebar's Reminder menu entry opens the main window on the Reminder tab.</summary>
     Private Function OpenReminderTab() As W8_Main_Info
         Dim info As W8_Main_Info = Nothing

@@ -12,10 +12,6 @@ Public Class W8SearcherTests
         app = fixture
     End Sub
 
-    Private Shared Sub Raise(ByVal c As Object, ByVal onEvent As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(onEvent, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {e})
-    End Sub
-
     ''' <summary>
     ''' Building the database walks every ready drive, which under Mono is "/" with /proc's endless
     ''' links, so the test builds it with the same collector over the folder it makes and writes it

@@ -14,10 +14,6 @@ Public Class W8SettingsTests
         app = fixture
     End Sub
 
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Public Sub ASettingChangedInTheSettingsTabIsSavedAndReadBackAtStart()
         Dim info As W8_Main_Info = Nothing

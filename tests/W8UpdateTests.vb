@@ -16,10 +16,6 @@ Public Class W8UpdateTests
         app = fixture
     End Sub
 
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Serves the folder over HTTP on a free local port until disposed.</summary>
     Private Shared Function Serve(ByVal folder As String, ByRef url As String) As Process
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)

@@ -1,6 +1,4 @@
 Imports System.IO.Compression
-Imports System.Net
-Imports System.Net.Sockets
 Imports Gadget1
 
 ''' <summary>
@@ -21,35 +19,16 @@ Public Class Gadget1VersionTests
         Dim installed As String = Path.Combine(docs, "W8 Sidebar.exe")
         ' The version sits at characters 23 to 52 of the changelog, padded with "_".
         Dim changelog As String = "W8 Sidebar change log: " & """9.9.9.9""".PadRight(30, "_"c) & vbLf & "- G18 change"
-        ' Its program is no program here, so starting it stops at Process.Start and the sidebar stays.
-        Dim package As Byte()
-        Using ms As New MemoryStream()
-            Using zip As New ZipArchive(ms, ZipArchiveMode.Create, True), w As New StreamWriter(zip.CreateEntry("W8 Sidebar.exe").Open())
-                w.Write("G18 package")
-            End Using
-            package = ms.ToArray()
-        End Using
+        ' The update site: its package's program is no program here, so starting it stops at
+        ' Process.Start and the sidebar stays.
+        Dim site As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "G18 update site")
+        Directory.CreateDirectory(Path.Combine(site, "package"))
+        File.WriteAllText(Path.Combine(site, "changelog.txt"), changelog)
+        File.WriteAllText(Path.Combine(site, "package", "W8 Sidebar.exe"), "G18 package")
+        ZipFile.CreateFromDirectory(Path.Combine(site, "package"), Path.Combine(site, "package.zip"))
         ' The update server, which also stands for the site that the reachability check reaches.
-        Dim server As New TcpListener(IPAddress.Loopback, 0)
-        server.Start()
-        Dim base As String = "http://127.0.0.1:" & CType(server.LocalEndpoint, IPEndPoint).Port
-        Threading.Tasks.Task.Run(
-            Sub()
-                Try
-                    Do
-                        Using client As TcpClient = server.AcceptTcpClient(), stream As NetworkStream = client.GetStream(), reader As New StreamReader(stream)
-                            Dim request As String = reader.ReadLine()
-                            Do While reader.ReadLine() <> ""
-                            Loop
-                            Dim body As Byte() = If(request.Contains(".zip"), package, Text.Encoding.UTF8.GetBytes(If(request.Contains("changelog"), changelog, "OK")))
-                            Dim head As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
-                            stream.Write(head, 0, head.Length)
-                            stream.Write(body, 0, body.Length)
-                        End Using
-                    Loop
-                Catch ex As Exception
-                End Try
-            End Sub)
+        Dim base As String = Nothing
+        Dim server As Process = W8UpdateTests.Serve(site, base)
         Dim oldLog As String = Gadget1.Form1.ChangeLogStr
         Dim oldZip As String = Gadget1.Form1.DownLinkStr
         ' The installed copy whose version the check compares (1.0.0.0).
@@ -96,7 +75,7 @@ Public Class Gadget1VersionTests
             Gadget1.Form1.UpdateServer = Nothing
             Gadget1.Form1.ChangeLogStr = oldLog
             Gadget1.Form1.DownLinkStr = oldZip
-            server.Stop()
+            server.Kill()
             ' Left behind, these would have the next start replace the installed copy.
             File.Delete(installed)
             File.Delete(Path.Combine(docs, "TMPEXE.txt"))

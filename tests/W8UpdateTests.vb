@@ -17,7 +17,7 @@ Public Class W8UpdateTests
     End Sub
 
     ''' <summary>Serves the folder over HTTP on a free local port until disposed.</summary>
-    Private Shared Function Serve(ByVal folder As String, ByRef url As String) As Process
+    Friend Shared Function Serve(ByVal folder As String, ByRef url As String) As Process
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         probe.Start()
         Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port

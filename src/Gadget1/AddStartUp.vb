@@ -74,7 +74,7 @@ Public Class AddStartUp
         Dim startUpItemName As String = TextBox1.Text
         Dim startUpItemCommand As String = TextBox2.Text
         RegistryOperation = WriteToRegistry(Microsoft.Win32.RegistryHive.LocalMachine, _
-                    "SOFTWARE\Microsoft\Windows\CurrentVersion\Run", startUpItemName, startUpItemCommand)
+                    "SOFTWARE\Microsoft\Windows\CurrentVersion\Run\", startUpItemName, startUpItemCommand)
         ' This pause runs on the UI thread, so the dialog stops responding for half a second.
         System.Threading.Thread.Sleep(500)
         RestartTimes.Button18.PerformClick()
@@ -87,7 +87,7 @@ Public Class AddStartUp
         Dim startUpItemCommand As String = TextBox2.Text
         Try
             RegistryOperation = WriteToRegistry(Microsoft.Win32.RegistryHive.LocalMachine, _
-                    "SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Run", startUpItemName, startUpItemCommand)
+                    "SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Run\", startUpItemName, startUpItemCommand)
         Catch ex As Exception
             ' Falls back to the plain HKLM Run key, which refreshes and closes the form itself, so
             ' Return skips the second refresh and close below.
@@ -104,7 +104,7 @@ Public Class AddStartUp
         Dim startUpItemName As String = TextBox1.Text
         Dim startUpItemCommand As String = TextBox2.Text
         RegistryOperation = WriteToRegistry(Microsoft.Win32.RegistryHive.CurrentUser, _
-                   "Software\Microsoft\Windows\CurrentVersion\Run", startUpItemName, startUpItemCommand)
+                   "Software\Microsoft\Windows\CurrentVersion\Run\", startUpItemName, startUpItemCommand)
         System.Threading.Thread.Sleep(500)
         RestartTimes.Button18.PerformClick()
         Me.Close()
@@ -175,6 +175,8 @@ Public Class AddStartUp
                     objParentKey = Microsoft.Win32.Registry.Users
             End Select
 
+            ' Mono's registry takes "Run\" for another key than "Run"; Windows reads both as one.
+            SubKeyName = SubKeyName.TrimEnd("\"c)
             'Open the SubKeyName
             Dim objSubKey As RegistryKey = objParentKey.OpenSubKey(SubKeyName, True)
 

@@ -120,7 +120,7 @@ Class AddStartUp
     Private Sub WriteToHKLM()
         Dim _mName As String = TextBox1.Text
         Dim _mPath As String = TextBox2.Text
-        Dim _mRes As Boolean = WriteToRegistry(RegistryHive.LocalMachine, "SOFTWARE\Microsoft\Windows\CurrentVersion\Run", _mName, _mPath)
+        Dim _mRes As Boolean = WriteToRegistry(RegistryHive.LocalMachine, "SOFTWARE\Microsoft\Windows\CurrentVersion\Run\", _mName, _mPath)
         Threading.Thread.Sleep(500)
         RecheckStartUpEntries()
     End Sub
@@ -133,7 +133,7 @@ Class AddStartUp
         Try
             ' If this call throws, the entry goes to the plain HKLM Run key instead and the dialog
             ' closes there.
-            _mRes = WriteToRegistry(RegistryHive.LocalMachine, "SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Run", _mName, _mPath)
+            _mRes = WriteToRegistry(RegistryHive.LocalMachine, "SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Run\", _mName, _mPath)
         Catch ex As Exception
             WriteToHKLM()
             Exit Sub
@@ -145,7 +145,7 @@ Class AddStartUp
     Private Sub WriteToHKCU()
         Dim _mName As String = TextBox1.Text
         Dim _mPath As String = TextBox2.Text
-        Dim _mRes As Boolean = WriteToRegistry(RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Run", _mName, _mPath)
+        Dim _mRes As Boolean = WriteToRegistry(RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Run\", _mName, _mPath)
         Threading.Thread.Sleep(500)
         RecheckStartUpEntries()
     End Sub
@@ -221,6 +221,8 @@ Class AddStartUp
                     objParentKey = Microsoft.Win32.Registry.Users
             End Select
 
+            ' Mono's registry takes "Run\" for another key than "Run"; Windows reads both as one.
+            SubKeyName = SubKeyName.TrimEnd("\"c)
             Dim objSubKey As Microsoft.Win32.RegistryKey
             ' The key is opened writable and created when missing.
             objSubKey = objParentKey.OpenSubKey(SubKeyName, True)

@@ -63,8 +63,11 @@ Public Class Gadget1SearcherTests
         File.WriteAllText(junk, New String("x"c, 3000))
         Dim s As Searcher = OpenSearcher(True)
         ' The analysis runs on its threads while ProgBarTimer shows its progress; its end lists
-        ' what the categories found.
-        Run(Sub() s.Button5.PerformClick())
+        ' what the checked categories found.
+        Run(Sub()
+                s.CheckBox9.CheckState = CheckState.Checked
+                s.Button5.PerformClick()
+            End Sub)
         Assert.True(WaitFor(Function() Not s.ProgBarTimer.Enabled AndAlso s.DataGridView1.Rows.Count = 2, 20000))
         Assert.Equal({junkDir, junk}.Select(AddressOf Slashed).OrderBy(Function(p) p), Cells(s, 1).Select(AddressOf Slashed).OrderBy(Function(p) p))
         Run(Sub()

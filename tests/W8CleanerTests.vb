@@ -56,6 +56,7 @@ Public Class W8CleanerTests
         Directory.CreateDirectory(UserTemp & "\w10\inner")
         File.WriteAllText(UserTemp & "\w10\big.tmp", New String("a"c, 3000))
         File.WriteAllText(UserTemp & "\w10\inner\small.log", "bb")
+        File.WriteAllText(UserTemp & "\w10 loose.tmp", "cc")
         Dim pan As PanelMainCleaner = OpenCleaner(False)
         Run(Sub()
                 pan.CBCTemporaryFiles.Checked = True
@@ -70,7 +71,7 @@ Public Class W8CleanerTests
         Run(Sub()
                 ' The user's Temp lists its folders, and every file below them with its readable
                 ' size and bytes.
-                Assert.Equal({folder, folder & "/big.tmp", folder & "/inner/small.log"}, Paths(pan.DGVmCleaner).Where(Function(p) p.StartsWith(folder)).OrderBy(Function(p) p, StringComparer.Ordinal).ToArray())
+                Assert.Equal({folder, folder & " loose.tmp", folder & "/big.tmp", folder & "/inner/small.log"}, Paths(pan.DGVmCleaner).Where(Function(p) p.StartsWith(folder)).OrderBy(Function(p) p, StringComparer.Ordinal).ToArray())
                 Dim big As DataGridViewRow = pan.DGVmCleaner.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(1).Value).EndsWith("w10/big.tmp"))
                 Assert.Equal({"2.93 KB", "3000"}, {CStr(big.Cells(3).Value), CStr(big.Cells(4).Value)})
                 ' After a press in the size column its header sorts by bytes, largest first, then
@@ -86,11 +87,10 @@ Public Class W8CleanerTests
                 Raise(pan.LabelCCleanFiles, "OnClick", EventArgs.Empty)
             End Sub)
         ' Cleaning ends with a new analysis, which lists what is left. A folder goes for good with
-        ' all it holds. (A file goes through My.Computer.FileSystem.DeleteFile, which Mono's Visual
-        ' Basic runtime answers with DirectoryNotFoundException, and then SHFileOperation, shell32:
-        ' under Mono a file outside the listed folders stays.)
+        ' all it holds, and so does a file.
         Assert.True(WaitFor(Function() pan.LabelCCleanFiles.Text = "Clean" AndAlso Idle(pan) AndAlso Form1.BKKDgv.Rows.Count = pan.DGVmCleaner.Rows.Count, 30000))
         Assert.False(Directory.Exists(UserTemp & "\w10"))
+        Assert.False(File.Exists(UserTemp & "\w10 loose.tmp"))
         Run(Sub() Assert.DoesNotContain(Paths(pan.DGVmCleaner), Function(p) p.StartsWith(folder)))
         Dim trash As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".local", "share", "Trash", "files", "w10")
         Assert.False(Directory.Exists(trash))

@@ -174,6 +174,17 @@ Public Class W8SidebarReadingPanelsTests
                     f.RamUSEDProgressBarColor = Color.OrangeRed
                 End Try
             End Sub)
+        ' The saved choice of "used", as the start reads it before it builds the panel.
+        Run(Sub()
+                cpu.Dispose()
+                f.__show_freeram = False
+                f.AddPanelCPU()
+            End Sub)
+        Try
+            Assert.True(WaitFor(Function() f.pan_CPU.LabelRAMValue.Text.EndsWith(" GB used"), 3000), f.pan_CPU.LabelRAMValue.Text)
+        Finally
+            Run(Sub() f.ShowFreeRAM = True)
+        End Try
     End Sub
 
     <Fact>
@@ -194,16 +205,19 @@ Public Class W8SidebarReadingPanelsTests
         Try
             Run(Sub()
                     f.temperature__Pan.Dispose()
+                    ' The saved choice of °F, as the start reads it before it builds the panel.
+                    f._xshowFahrenheit = True
                     f.ShowTemperaturesPanel = True
+                    Assert.Equal("°F", f.temperature__Pan.LabelCelsFar.Text)
                 End Sub)
             Dim cells As Func(Of String) = Function() String.Join(" ", f.temperature__Pan.DGVTEMPERS.Rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)))
             ' CPU, mainboard (its last sensor above 0), graphics; no disk holds Windows' drive C:.
-            Assert.True(WaitFor(Function() cells() = "45.5 38 50 0.0", 8000), cells())
-            File.WriteAllText(Path.Combine(root, "hwmon0", "temp1_input"), "47000")
+            Assert.True(WaitFor(Function() cells().StartsWith("114 100 122 "), 8000), cells())
+            File.WriteAllText(Path.Combine(root, "hwmon0", "temp1_input"), "47500")
             Run(Sub() PanelsKit.Raise(f.temperature__Pan.LabelCelsFar, "Click", EventArgs.Empty))
-            Assert.True(WaitFor(Function() cells().StartsWith("117 100 122 "), 3000), cells())
-            Run(Sub() PanelsKit.Raise(f.temperature__Pan.LabelCelsFar, "Click", EventArgs.Empty))
+            Assert.True(WaitFor(Function() cells() = "47.5 38 50 0.0", 3000), cells())
         Finally
+            f._xshowFahrenheit = False
             Environment.SetEnvironmentVariable("OHM_HWMON_ROOT", Nothing)
         End Try
     End Sub
@@ -267,11 +281,20 @@ Public Class W8SidebarReadingPanelsTests
         Assert.True(shown)
         listener.Stop()
         Dim session As Func(Of Double) = Function() lo.GetIPv4Statistics().BytesReceived + lo.GetIPv4Statistics().BytesSent
-        Pump(1500)
-        Run(Sub() Assert.InRange(PanelsKit.Bytes(net.LBLTRAFFIC.Text), 1073741824 + session() * 0.99, 1073741824 + session() * 1.01))
+        ' The label, updated each second, lies between the counters read before its update and
+        ' after it is read, give or take what it drops: it cuts to a 1024th of its unit, then
+        ' rounds to the thousandth.
+        Dim shownBetween As Action(Of Double) = Sub(offset)
+                                                    Dim before As Double = session()
+                                                    Dim text As String = Nothing
+                                                    Pump(1500)
+                                                    Run(Sub() text = net.LBLTRAFFIC.Text)
+                                                    Dim unit As Double = PanelsKit.Bytes("1 " & text.Trim().Split(" "c)(1))
+                                                    Assert.InRange(PanelsKit.Bytes(text), offset + before - unit * 0.0015, offset + session() + unit * 0.0005)
+                                                End Sub
+        shownBetween(1073741824)
         Run(Sub() PanelsKit.Raise(net.LBLTRAFFIC, "MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)))
-        Pump(1500)
-        Run(Sub() Assert.InRange(PanelsKit.Bytes(net.LBLTRAFFIC.Text), session() * 0.99, session() * 1.01))
+        shownBetween(0)
         ' A limit 10 MB above this month's traffic is close enough for the warning.
         Run(Sub() f.FullLimitedTraffic = "TrafficLimit," & lo.Description & "," & (1073741824 + CLng(session()) + 10000000).ToString())
         Dim remember As Remember = Nothing
@@ -322,6 +345,18 @@ Public Class W8SidebarCommandsTests
                 ' Whether Windows allows hibernation is itself asked of Windows, before any question.
                 Assert.Contains("IsPwrHibernateAllowed", PanelsKit.RaiseFails(p.PictureBoxHibernation, "Click", EventArgs.Empty).StackTrace)
                 DefaultOf(Of Confirmation)().Close()
+                ' Asking "on sleep only" still asks before sleep.
+                ConfirmationOption.Main(False, True, "Restricted")
+                ConfirmationOption.Main(True, False, Nothing)
+                Try
+                    PanelsKit.Raise(p.PictureBoxSleepState, "Click", EventArgs.Empty)
+                    Assert.Equal("Confirm Sleep ?", DefaultOf(Of Confirmation)().LabelConfirmAction.Text)
+                    Assert.True(DefaultOf(Of Confirmation)().Visible)
+                Finally
+                    ConfirmationOption.Main(False, True, "Always")
+                    ConfirmationOption.Main(True, False, Nothing)
+                    DefaultOf(Of Confirmation)().Close()
+                End Try
             End Sub)
         ' Shut down and restart stop the sidebar's timers first; a refresh starts them again.
         PanelsKit.RefreshSidebar(f)

@@ -85,7 +85,30 @@ Public Class W8SettingsTests
         Assert.Contains("RunLevel=TASK_RUNLEVEL_HIGHEST", lines)
         Assert.Contains("ExecutionTimeLimit=PT0S", lines)
         Assert.Contains("DisallowStartIfOnBatteries=False", lines)
-        TskSchdCrt.DeletTsk()
-        Assert.False(File.Exists(task))
+        ' A sidebar started with this option saved shows the box ticked; unticking it removes the
+        ' task.
+        Dim settings As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "W8 Sidebar", "Settings.txt")
+        File.WriteAllText(settings, "Start=2")
+        Dim info As W8_Main_Info = Nothing
+        Try
+            Run(Sub()
+                    SidebarStartWithWindows.Main()
+                    app.Main.SettingsToolStripMenuItem.PerformClick()
+                    info = CType(Application.OpenForms("W8_Main_Info"), W8_Main_Info)
+                End Sub)
+            ' The tab's filling stops at Windows' hibernation query, before these boxes; they are
+            ' set here as it goes on to do.
+            Pump(500)
+            Run(Sub()
+                    info.CheckOrUncheckCBXforStartUpWithWin()
+                    Assert.True(info.CheckBoxSetAdmin.Checked)
+                    Click(info.CheckBoxSetAdmin)
+                End Sub)
+            Assert.False(File.Exists(task))
+            Assert.Equal("Start=0", File.ReadAllLines(settings)(0))
+        Finally
+            File.WriteAllText(settings, "Start=0")
+            Run(Sub() SidebarStartWithWindows.Main())
+        End Try
     End Sub
 End Class

@@ -395,7 +395,7 @@ Partial Public Class Form1
     Public pan_CPU As PanelCPU
     Public Sub AddPanelCPU()
         If Not PortPanelCPU.Controls.Count > 0 Then
-            pan_CPU = New PanelCPU(True, __cpuCoreColor, __ramFREEBarColor, __ramUSEDBarColor)
+            pan_CPU = New PanelCPU(__show_freeram, __cpuCoreColor, __ramFREEBarColor, __ramUSEDBarColor)
             PortPanelCPU.Controls.Add(pan_CPU)
             PortPanelCPU.CreateControl()
         End If

@@ -113,7 +113,7 @@ Public NotInheritable Class JFileErraser
                             Dim filesizel As Long = GetFileLenght(readstring)
 
                             Try
-                                My.Computer.FileSystem.DeleteFile(
+                                FileIO.FileSystem.DeleteFile(
                                                  readstring,
                                                  FileIO.UIOption.OnlyErrorDialogs,
                                                  FileIO.RecycleOption.SendToRecycleBin)
@@ -170,7 +170,7 @@ Public NotInheritable Class JFileErraser
                             Dim filesizel As Long = GetFileLenght(readstring)
 
                             Try
-                                My.Computer.FileSystem.DeleteFile(
+                                FileIO.FileSystem.DeleteFile(
                                         readstring,
                                         FileIO.UIOption.OnlyErrorDialogs,
                                         FileIO.RecycleOption.DeletePermanently)

@@ -470,7 +470,7 @@ Partial Public Class PanelPowerCommand
     End Sub
 
     Private Sub PictureBoxSleepState_Click(sender As Object, e As EventArgs) Handles PictureBoxSleepState.Click
-        If Form1.ShowPowerOffConfirmation = True Then
+        If Form1.ShowPowerOffConfirmation = True Or Form1.RestrictedPowerOffConfirmation = True Then
             Form1.TrySleepC()
         Else
             Form1.SleepComputer()

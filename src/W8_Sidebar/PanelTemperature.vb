@@ -24,7 +24,7 @@ Public Class PanelTemperature
         ' TryDisplayHardwareTemps adds the grid's only row, so later ticks take the update branch.
         Location = New Point(0, 3)
         'By default show or not in fahrenheit (True or False)
-        _showFahrenheit = _degreeF
+        ShowDegreesFahrenheit = _degreeF
         'Set colors accordingly to sidebar theme and desktop background color
         RefreshForNewElementsColor(_bckCol)
         'Get the logical drive name where windows is installed

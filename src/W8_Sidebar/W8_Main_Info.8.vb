@@ -173,6 +173,9 @@ Partial Public Class W8_Main_Info
 
         Else
             CheckBoxSetAdmin.ForeColor = Color.Silver
+            If _firstShow = True Then
+                NoElevatedActualOption()
+            End If
             If CheckBoxSetUser.CheckState = CheckState.Unchecked Then
                 If _firstShow = True Then
                     NoWithWinUserChoice()

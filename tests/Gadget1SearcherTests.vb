@@ -246,6 +246,16 @@ Public Class Gadget1SearcherTests
         File.WriteAllLines(Path.Combine(db, "W8SearcherDB.db"), records.Cast(Of String))
         File.WriteAllLines(Path.Combine(db, "ACN DataBase.db"), names.Cast(Of String))
         Dim settings As String = Path.Combine(Home, "W8 Sidebar", "Searcher", "Searcher.txt")
+        ' First use, with no database named: the Searcher's message shows, and its OK closes it.
+        File.Delete(settings)
+        Dim greeted As Boolean = False
+        Run(Sub() WhenShown("W8SidebarMessage", Sub(m)
+                                                    greeted = True
+                                                    CType(m, W8SidebarMessage).Button1.PerformClick()
+                                                End Sub))
+        OpenSearcher(False)
+        Assert.True(WaitFor(Function() greeted AndAlso Shown("W8SidebarMessage") Is Nothing, 10000))
+        Run(AddressOf CloseSearcher)
         File.WriteAllText(settings, db & vbCrLf)
         Try
             FindTheMadeFile(target)

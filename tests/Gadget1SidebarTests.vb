@@ -90,9 +90,13 @@ Public Class Gadget1SidebarTests
                 f.Button1.PerformClick()
                 Assert.False(f.TopMost)
                 Assert.Equal("Top", f.Button1.Text)
-                ' A left press hands the window to Windows' move loop.
-                Dim drag As Exception = Assert.ThrowsAny(Of Exception)(Sub() Raise(f.Label6, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 3, 3, 0)))
+                ' A left press on the drag label hands the window to Windows' move loop; one on the
+                ' second drive's label or icon does not.
+                Dim press As New MouseEventArgs(MouseButtons.Left, 1, 3, 3, 0)
+                Dim drag As Exception = Assert.ThrowsAny(Of Exception)(Sub() Raise(f.LabelDragMove, "OnMouseDown", press))
                 Assert.IsType(Of EntryPointNotFoundException)(drag.GetBaseException())
+                Raise(f.Label6, "OnMouseDown", press)
+                Raise(f.PictureBox2, "OnMouseDown", press)
 
                 ' Minimizing to the tray saves the position for the next start. Mono reports a
                 ' hidden window as Normal, so the second click can't take the way back here.
@@ -214,11 +218,15 @@ Public Class Gadget1SidebarTests
     Public Sub G5_ARemovableDriveThatIsGoneStartsANewDriveIdentification()
         Run(Sub()
                 Gadget1.Form1.CDDVDList.Items.Add(Home("pulled-out-usb"))
+                ' The gone drive's panel: the one past the drives that stay.
+                Dim gonePanel As Control = f.Controls.Find("DRVPanel" & Gadget1.Form1.ListBox1.Items.Count, True)(0)
+                gonePanel.Visible = True
                 f.TimerEject.Start()
                 Tick(f.TimerEject)
                 Assert.Empty(Gadget1.Form1.CDDVDList.Items)
                 Assert.False(f.TimerEject.Enabled)
                 Assert.NotEmpty(Gadget1.Form1.ListBox1.Items)
+                Assert.False(gonePanel.Visible)
             End Sub)
     End Sub
 
@@ -345,7 +353,10 @@ Public Class Gadget1SidebarTests
             End Sub)
     End Sub
 
-    ''' <summary>Sets the action in Settings as the user does; the countdown starts.</summary>
+    ''' <summary>
+    ''' Sets the action in Settings as the user does; the countdown starts. Each save's restore
+    ''' reads the file after 2.5 s, so those still due (this one's last) are let pass.
+    ''' </summary>
     Private Sub ArmAutoShutdown()
         Run(Sub() ToggleSettings(Sub() Raise(f.Label44, "OnClick", EventArgs.Empty)))
         Run(Sub()
@@ -355,6 +366,7 @@ Public Class Gadget1SidebarTests
                 settings.DateTimePicker1.Value = Now.AddMinutes(10)
                 ToggleSettings(Sub() Raise(f.PictureBox13, "OnClick", EventArgs.Empty))
             End Sub)
+        Pump(3000)
         Assert.True(WaitFor(Function() f.Timer13.Enabled AndAlso f.Label46.Text <> "--:--:--"))
     End Sub
 
@@ -373,7 +385,23 @@ Public Class Gadget1SidebarTests
     <Fact>
     Public Sub G12_TheAutoShutdownCountsDownWarnsAndShutsDown()
         ArmAutoShutdown()
+        Dim refresh As String = Home("W8 Sidebar", "Refresh.txt")
         Try
+            ' A restart reads the saved timer and refresh interval back while the sidebar is being
+            ' made, when Mono's InvokeRequired is False (its window has no creator thread yet).
+            File.WriteAllText(refresh, "Refresh=5")
+            Dim creator As FieldInfo = GetType(Control).GetField("creator_thread", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Run(Sub()
+                    f.Timer13.Stop()
+                    f.Timer35.Stop()
+                    f.Label47.Text = "--:--:--"
+                    creator.SetValue(f, Nothing)
+                    f.RestoreTimers()
+                    f.ThreadCreateFileAndDirs()
+                    Threading.Thread.Sleep(500)
+                    creator.SetValue(f, Threading.Thread.CurrentThread)
+                End Sub)
+            Assert.True(WaitFor(Function() f.Timer13.Enabled AndAlso f.Timer35.Enabled AndAlso f.Label47.Text <> "--:--:--", 5000))
             Run(Sub()
                     Assert.Equal("Computer shutdown in :", f.Label45.Text)
                     Assert.Matches("^\d\d:\d\d$", f.Label47.Text)
@@ -392,6 +420,8 @@ Public Class Gadget1SidebarTests
             Assert.InRange(Date.ParseExact(File.ReadAllLines(restart)(0), "dd-MMMM-yyyy HH:mm:ss", Nothing), due.AddSeconds(-3), due)
         Finally
             DisarmAutoShutdown()
+            File.WriteAllText(refresh, "Refresh=0")
+            Run(Sub() f.Timer35.Stop())
         End Try
     End Sub
 

@@ -7,7 +7,8 @@ Public Class Gadget1Fixture
     Public Sub New()
         Main = CType(StartProgram(GetType(Gadget1.Form1)), Gadget1.Form1)
         WaitFor(Function() Main.Visible AndAlso Main.Label35.Text.StartsWith("RAM: "), 20000)
-        Pump(2000)
+        ' The start's files and saved timers are made and read back after 2.5 s.
+        Pump(3000)
     End Sub
 End Class
 

@@ -345,9 +345,11 @@ Partial Public Class Form1
     End Sub
 
     Public Sub PregCreFilDids()
+        ' Waits as StartInvokeChkEnabledTask does: while the form is still being created,
+        ' InvokeRequired may report False and the work would fill another thread's Form1.
+        Thread.Sleep(2500)
         Try
-            ' From the worker thread InvokeRequired is True, and Invoke blocks that thread until
-            ' the UI thread finishes the call.
+            ' Invoke blocks the worker thread until the UI thread finishes the call.
             If Me.InvokeRequired Then
                 Me.Invoke(New CRFILDIR(AddressOf CreateFileFolder))
             Else : CreateFileFolder()

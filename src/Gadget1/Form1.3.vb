@@ -101,6 +101,9 @@ Partial Public Class Form1
 
     Public Sub StartResTimersBack()
 
+        ' Waits as StartInvokeChkEnabledTask does, so that InvokeRequired reports True.
+        Thread.Sleep(2500)
+
         Try
 
             If Me.InvokeRequired Then

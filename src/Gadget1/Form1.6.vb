@@ -330,7 +330,7 @@ Namespace Gadget1
             End If
         End Sub
 
-        Private Sub Label6_MouseDown(sender As Object, e As MouseEventArgs) Handles Label6.MouseDown
+        Private Sub Label6_MouseDown(sender As Object, e As MouseEventArgs)
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 ' The control holds mouse capture after the press. Releasing it and sending
                 ' WM_NCLBUTTONDOWN with HTCAPTION (2) makes Windows drag the borderless form as if
@@ -340,7 +340,7 @@ Namespace Gadget1
             End If
         End Sub
 
-        Private Sub PictureBox2_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox2.MouseDown
+        Private Sub PictureBox2_MouseDown(sender As Object, e As MouseEventArgs)
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 ReleaseCapture()
                 SendMessage(Handle, WM_NCLBUTTONDOWN, 2, 0)

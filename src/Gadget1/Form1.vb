@@ -218,19 +218,19 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Panel names are zero-based ("DRVPanel0" for the first item), while the ndrives subs are
-    ''' one-based.
+    ''' one-based. Panels past the drive count are hidden, so a removed drive's panel goes.
     ''' </summary>
     Public Function ShowingPanels() As Boolean
         Dim result As Boolean
         Dim i As Integer
         Dim drvPanel As Panel
         Try
-            For i = 0 To ListBox1.Items.Count - 1
+            For i = 0 To Panel1.Controls.Count - 1
                 ' Every child of Panel1 must be a Panel. The first child of another type makes the
                 ' loop throw, and the method returns False with only some panels shown.
                 For Each drvPanel In Panel1.Controls
                     If drvPanel.Name = "DRVPanel" & i.ToString() Then
-                        drvPanel.Visible = True
+                        drvPanel.Visible = i < ListBox1.Items.Count
                     End If
                 Next
             Next

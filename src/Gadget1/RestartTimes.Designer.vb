@@ -42,6 +42,7 @@ Partial Class RestartTimes
         'DataGridView1
         '
         DataGridViewCellStyle1.BackColor = System.Drawing.Color.Black
+        DataGridViewCellStyle1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         DataGridViewCellStyle1.ForeColor = System.Drawing.Color.DeepSkyBlue
         DataGridViewCellStyle1.SelectionBackColor = System.Drawing.Color.DimGray
         Me.DataGridView1.AllowUserToAddRows = False

@@ -416,7 +416,7 @@ Partial Public Class Searcher
             ListOfTempList.Add(arrTempIntFiles)
             TempIntFilesTH.Start()
         ElseIf CheckBox3.CheckState = CheckState.Unchecked Then
-            FallAll += 1
+            QitAllTrd()
         End If
         If CheckBox4.CheckState = CheckState.Checked Then
             HistoryFiles = New Thread(AddressOf HistoFiles)
@@ -425,7 +425,7 @@ Partial Public Class Searcher
             ListOfTempList.Add(arrHistoryFiles)
             HistoryFiles.Start()
         ElseIf CheckBox4.CheckState = CheckState.Unchecked Then
-            FallAll += 1
+            QitAllTrd()
         End If
         If CheckBox5.CheckState = CheckState.Checked Then
             CookiFiles = New Thread(AddressOf CokiesFiles)
@@ -434,7 +434,7 @@ Partial Public Class Searcher
             ListOfTempList.Add(arrCookiFiles)
             CookiFiles.Start()
         ElseIf CheckBox5.CheckState = CheckState.Unchecked Then
-            FallAll += 1
+            QitAllTrd()
         End If
         If CheckBox6.CheckState = CheckState.Checked Then
             ErrorFiles = New Thread(AddressOf ErrFiles)
@@ -443,7 +443,7 @@ Partial Public Class Searcher
             ListOfTempList.Add(arrErrorFiles)
             ErrorFiles.Start()
         ElseIf CheckBox6.CheckState = CheckState.Unchecked Then
-            FallAll += 1
+            QitAllTrd()
         End If
         If CheckBox7.CheckState = CheckState.Checked Then
             WinlogFiles = New Thread(AddressOf WindowslogFiles)
@@ -452,7 +452,7 @@ Partial Public Class Searcher
             ListOfTempList.Add(arrWinlogFiles)
             WinlogFiles.Start()
         ElseIf CheckBox7.CheckState = CheckState.Unchecked Then
-            FallAll += 1
+            QitAllTrd()
         End If
         If CheckBox8.CheckState = CheckState.Checked Then
             DownWinUpdateFiles = New Thread(AddressOf DownloadedWinUpdateFiles)
@@ -461,7 +461,7 @@ Partial Public Class Searcher
             ListOfTempList.Add(arrDownWinUpdateFiles)
             DownWinUpdateFiles.Start()
         ElseIf CheckBox8.CheckState = CheckState.Unchecked Then
-            FallAll += 1
+            QitAllTrd()
         End If
         If CheckBox9.CheckState = CheckState.Checked Then
             TemporaryJFiles = New Thread(AddressOf TempJFiles)
@@ -470,7 +470,7 @@ Partial Public Class Searcher
             ListOfTempList.Add(arrTemporaryJFiles)
             TemporaryJFiles.Start()
         ElseIf CheckBox9.CheckState = CheckState.Unchecked Then
-            FallAll += 1
+            QitAllTrd()
         End If
     End Sub
 
@@ -508,42 +508,35 @@ Partial Public Class Searcher
     End Sub
 
     Private Sub AllTempQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub TempIntQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub HistoQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub CokieQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub ErrQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub WindowslogQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub TempJFilQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub DownWinUpdatQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
 
 
     Private Sub QitAllTrd()
-        ' Only the call that brings the count to exactly 8 starts the sorting thread.
-        If FallAll = 8 Then
+        ' Only the call that brings the count to exactly 8 starts the sorting thread. The count
+        ' goes up atomically, as the category threads and this thread add to it at once.
+        If Interlocked.Increment(FallAll) = 8 Then
             SortingJunkLST = New Thread(AddressOf SortingJunk)
             SortingJunkLST.IsBackground = True
             SortingJunkLST.Priority = ThreadPriority.Highest

@@ -226,7 +226,7 @@ Public NotInheritable Class JunkFromMain
             mListOfTempList.Add(marrTempIntFiles)
             mTempIntFilesTH.Start()
         Else
-            mFallAll = mFallAll + 1
+            mQitAllTrd()
         End If
         If Form1.clnhist = True Then
 
@@ -236,7 +236,7 @@ Public NotInheritable Class JunkFromMain
             mListOfTempList.Add(marrHistoryFiles)
             mHistoryFiles.Start()
         Else
-            mFallAll = mFallAll + 1
+            mQitAllTrd()
         End If
 
         If Form1.clncooki = True Then
@@ -247,7 +247,7 @@ Public NotInheritable Class JunkFromMain
             mListOfTempList.Add(marrCookiFiles)
             mCookiFiles.Start()
         Else
-            mFallAll = mFallAll + 1
+            mQitAllTrd()
         End If
 
         If Form1.clnerr = True Then
@@ -258,7 +258,7 @@ Public NotInheritable Class JunkFromMain
             mListOfTempList.Add(marrErrorFiles)
             mErrorFiles.Start()
         Else
-            mFallAll = mFallAll + 1
+            mQitAllTrd()
         End If
 
         If Form1.clnwinlog = True Then
@@ -269,7 +269,7 @@ Public NotInheritable Class JunkFromMain
             mListOfTempList.Add(marrWinlogFiles)
             mWinlogFiles.Start()
         Else
-            mFallAll = mFallAll + 1
+            mQitAllTrd()
         End If
 
         If Form1.clnwinupdat = True Then
@@ -280,7 +280,7 @@ Public NotInheritable Class JunkFromMain
             mListOfTempList.Add(marrDownWinUpdateFiles)
             mDownWinUpdateFiles.Start()
         Else
-            mFallAll = mFallAll + 1
+            mQitAllTrd()
         End If
 
         If Form1.clntmp = True Then
@@ -291,7 +291,7 @@ Public NotInheritable Class JunkFromMain
             mListOfTempList.Add(marrTemporaryJFiles)
             mTemporaryJFiles.Start()
         Else
-            mFallAll = mFallAll + 1
+            mQitAllTrd()
         End If
         mAllTemporaryFiles.Start()
     End Sub
@@ -332,44 +332,37 @@ Public NotInheritable Class JunkFromMain
     End Sub
     Private Shared Sub mAllTempQit()
 
-        mFallAll = mFallAll + 1
         mQitAllTrd()
     End Sub
     Private Shared Sub mTempIntQit()
-        mFallAll = mFallAll + 1
         mQitAllTrd()
     End Sub
     Private Shared Sub mHistoQit()
-        mFallAll = mFallAll + 1
         mQitAllTrd()
     End Sub
     Private Shared Sub mCokieQit()
-        mFallAll = mFallAll + 1
         mQitAllTrd()
     End Sub
     Private Shared Sub mErrQit()
-        mFallAll = mFallAll + 1
         mQitAllTrd()
     End Sub
     Private Shared Sub mWindowslogQit()
-        mFallAll = mFallAll + 1
         mQitAllTrd()
     End Sub
     Private Shared Sub mTempJFilQit()
-        mFallAll = mFallAll + 1
         mQitAllTrd()
     End Sub
 
     Private Shared Sub mDownWinUpdatQit()
-        mFallAll = mFallAll + 1
         mQitAllTrd()
     End Sub
     Private Shared Sub mQitAllTrd()
         ' The sort starts only when the counter reaches exactly 8: one slot for the all-temporary
         ' search, which always runs, and one for each of the seven optional categories. A skipped
         ' category counts when launching and a started one counts when its thread finishes. With
-        ' three options off, launching leaves 3 and the five finished searches bring it to 8.
-        If mFallAll = 8 Then
+        ' three options off, launching leaves 3 and the five finished searches bring it to 8. The
+        ' count goes up atomically, as searches end on several threads at once.
+        If Threading.Interlocked.Increment(mFallAll) = 8 Then
             mSortingJunkLST = New Threading.Thread(AddressOf zSortingJunk)
             mSortingJunkLST.IsBackground = True
             mSortingJunkLST.Priority = Threading.ThreadPriority.Highest

@@ -203,7 +203,7 @@ Partial Public Class PanelMainCleaner
         Else
             ' A skipped category is counted here straight away so that QitAllTrd can still reach
             ' 8.
-            FallAll += 1
+            QitAllTrd()
 
         End If
 
@@ -215,7 +215,7 @@ Partial Public Class PanelMainCleaner
             ListOfTempList.Add(arrHistoryFiles)
             HistoryFiles.Start()
         Else
-            FallAll += 1
+            QitAllTrd()
         End If
 
         'CleanCookies
@@ -226,7 +226,7 @@ Partial Public Class PanelMainCleaner
             ListOfTempList.Add(arrCookiFiles)
             CookiFiles.Start()
         Else
-            FallAll += 1
+            QitAllTrd()
         End If
 
         'CleanErrorReports
@@ -237,7 +237,7 @@ Partial Public Class PanelMainCleaner
             ListOfTempList.Add(arrErrorFiles)
             ErrorFiles.Start()
         Else
-            FallAll += 1
+            QitAllTrd()
         End If
 
         'CleanWindowsLogs
@@ -248,7 +248,7 @@ Partial Public Class PanelMainCleaner
             ListOfTempList.Add(arrWinlogFiles)
             WinlogFiles.Start()
         Else
-            FallAll += 1
+            QitAllTrd()
         End If
 
         'CleanWindowsUpdates
@@ -259,7 +259,7 @@ Partial Public Class PanelMainCleaner
             ListOfTempList.Add(arrDownWinUpdateFiles)
             DownWinUpdateFiles.Start()
         Else
-            FallAll += 1
+            QitAllTrd()
         End If
 
         'CleanAllTemporary
@@ -270,7 +270,7 @@ Partial Public Class PanelMainCleaner
             ListOfTempList.Add(arrTemporaryJFiles)
             TemporaryJFiles.Start()
         Else
-            FallAll += 1
+            QitAllTrd()
         End If
         AllTemporaryFiles.Start()
     End Sub
@@ -316,35 +316,27 @@ Partial Public Class PanelMainCleaner
     'For each type of temp after finishing searching for junk
     'Increment by 1 and update class invoker
     Private Sub AllTempQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub TempIntQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub HistoQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub CokieQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub ErrQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub WindowslogQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub TempJFilQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     Private Sub DownWinUpdatQit()
-        FallAll += 1
         QitAllTrd()
     End Sub
     'After searching for junk has finished for all types of temp, fire the next proccess
@@ -353,8 +345,9 @@ Partial Public Class PanelMainCleaner
         ' The sort starts only when this count is exactly 8, one for each of the eight categories.
         ' A category adds 1 either up front in ConditionalRun when it is switched off, or in its
         ' Qit method after its scan ends. For example, with three categories off, three are
-        ' counted at once and five finished scans are needed.
-        If FallAll = 8 Then
+        ' counted at once and five finished scans are needed. The count goes up atomically, as
+        ' the scans end on several threads at once; only the call that makes it 8 sorts.
+        If Interlocked.Increment(FallAll) = 8 Then
 
             SortingJunkLST = New Thread(New ThreadStart(AddressOf bu))
             SortingJunkLST.IsBackground = True

@@ -254,6 +254,10 @@ Public Class Gadget1SidebarTests
         Assert.True(WaitFor(Function() f.NetSpeedDown.InstanceName = chosen AndAlso f.NetSpeedUp.InstanceName = chosen AndAlso f.Timer10.Enabled))
         Assert.Equal(chosen, File.ReadAllLines(Gadget1.Form1.networkadap)(0))
         Run(Sub()
+                ' Under Mono a counter keeps its last sample when its InstanceName changes, so the
+                ' first reading after the switch compares with the old adapter; the running timer
+                ' takes that one, and the test asserts on the next.
+                Tick(f.Timer10)
                 Tick(f.Timer10)
                 Assert.Matches("^\d+(\.\d)?$", f.Label42.Text)
                 Assert.Contains(f.Label40.Text, {"KB/s", "MB/s"})

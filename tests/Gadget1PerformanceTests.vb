@@ -38,6 +38,7 @@ Public Class Gadget1PerformanceTests
                     ' AddStartUp has refreshed the list through Button18.
                     Dim rows = perf.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value))).ToList()
                     Assert.Contains("G15 item|/usr/bin/g15 --start|HKEY Current User\...\Run", rows)
+                    ' The rows are drawn with their style's font.
                     perf.DataGridView1.DrawToBitmap(New Bitmap(perf.DataGridView1.Width, perf.DataGridView1.Height), perf.DataGridView1.ClientRectangle)
 
                     DefaultOf(Of FWIN)().PerformanceToolStripMenuItem.PerformClick()

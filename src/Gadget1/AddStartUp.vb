@@ -75,6 +75,10 @@ Public Class AddStartUp
         Dim startUpItemCommand As String = TextBox2.Text
         RegistryOperation = WriteToRegistry(Microsoft.Win32.RegistryHive.LocalMachine, _
                     "SOFTWARE\Microsoft\Windows\CurrentVersion\Run\", startUpItemName, startUpItemCommand)
+        If Not RegistryOperation Then
+            MessageBox.Show(sException)
+            Return
+        End If
         ' This pause runs on the UI thread, so the dialog stops responding for half a second.
         System.Threading.Thread.Sleep(500)
         RestartTimes.Button18.PerformClick()
@@ -94,6 +98,10 @@ Public Class AddStartUp
             WriteToHKLM()
             Return
         End Try
+        If Not RegistryOperation Then
+            WriteToHKLM()
+            Return
+        End If
         System.Threading.Thread.Sleep(500)
         RestartTimes.Button18.PerformClick()
         Me.Close()
@@ -105,6 +113,10 @@ Public Class AddStartUp
         Dim startUpItemCommand As String = TextBox2.Text
         RegistryOperation = WriteToRegistry(Microsoft.Win32.RegistryHive.CurrentUser, _
                    "Software\Microsoft\Windows\CurrentVersion\Run\", startUpItemName, startUpItemCommand)
+        If Not RegistryOperation Then
+            MessageBox.Show(sException)
+            Return
+        End If
         System.Threading.Thread.Sleep(500)
         RestartTimes.Button18.PerformClick()
         Me.Close()
@@ -119,11 +131,13 @@ Public Class AddStartUp
         Try
             Dim WshShell As New WshShell
             ' An existing shortcut with this name is replaced, and an exception such as one from
-            ' invalid file name characters is swallowed while the form still closes.
+            ' invalid file name characters is shown while the form stays open.
             Dim Shortcut As WshShortcut = CType(WshShell.CreateShortcut(shortCutLocation & "\" & startUpItemName & ".lnk"), IWshShortcut)
             Shortcut.TargetPath = startUpItemCommand
             Shortcut.Save()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Return
 
         End Try
         System.Threading.Thread.Sleep(500)
@@ -141,6 +155,8 @@ Public Class AddStartUp
             Shortcut.TargetPath = startUpItemCommand
             Shortcut.Save()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Return
 
         End Try
         System.Threading.Thread.Sleep(500)
@@ -157,6 +173,7 @@ Public Class AddStartUp
     Function WriteToRegistry(ByVal ParentKeyHive As Microsoft.Win32.RegistryHive, _
     ByVal SubKeyName As String, ByVal ValueName As String, ByVal Value As Object) As Boolean
 
+        Dim objSubKey As RegistryKey = Nothing
         Try
             Select Case ParentKeyHive
                 Case Microsoft.Win32.RegistryHive.ClassesRoot
@@ -178,7 +195,7 @@ Public Class AddStartUp
             ' Mono's registry takes "Run\" for another key than "Run"; Windows reads both as one.
             SubKeyName = SubKeyName.TrimEnd("\"c)
             'Open the SubKeyName
-            Dim objSubKey As RegistryKey = objParentKey.OpenSubKey(SubKeyName, True)
+            objSubKey = objParentKey.OpenSubKey(SubKeyName, True)
 
             'If the SubKey doesn't exists create it.
             If objSubKey Is Nothing Then
@@ -192,12 +209,15 @@ Public Class AddStartUp
             WriteToRegistry = True
 
         Catch ex As System.Exception
+            sException = ex.Message
 
             'Return failure.
             WriteToRegistry = False
+        Finally
+            If objSubKey IsNot Nothing Then objSubKey.Close()
         End Try
 
-        Return True
+        Return WriteToRegistry
     End Function
 
     ''' <summary>

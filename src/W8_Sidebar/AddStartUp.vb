@@ -131,13 +131,17 @@ Class AddStartUp
 
         Dim _mRes As Boolean
         Try
-            ' If this call throws, the entry goes to the plain HKLM Run key instead and the dialog
+            ' If this write fails, the entry goes to the plain HKLM Run key instead and the dialog
             ' closes there.
             _mRes = WriteToRegistry(RegistryHive.LocalMachine, "SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Run\", _mName, _mPath)
         Catch ex As Exception
             WriteToHKLM()
             Exit Sub
         End Try
+        If Not _mRes Then
+            WriteToHKLM()
+            Exit Sub
+        End If
         Threading.Thread.Sleep(500)
         RecheckStartUpEntries()
     End Sub
@@ -146,6 +150,10 @@ Class AddStartUp
         Dim _mName As String = TextBox1.Text
         Dim _mPath As String = TextBox2.Text
         Dim _mRes As Boolean = WriteToRegistry(RegistryHive.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Run\", _mName, _mPath)
+        If Not _mRes Then
+            System.Windows.Forms.MessageBox.Show(sException)
+            Exit Sub
+        End If
         Threading.Thread.Sleep(500)
         RecheckStartUpEntries()
     End Sub

@@ -81,6 +81,35 @@ Public Class Gadget1SearcherTests
     End Sub
 
     <Fact>
+    Public Sub TheJunkWatcherSizesEachNewJunkFileAndTakesTheNext()
+        ' The watchers watch C:\Users, which is not here: the test hands their Created event to
+        ' their handler as the system would, for a junk suffix other than the first and then for
+        ' the next file.
+        Dim dir As String = Path.Combine(Home, "G9 watched")
+        Directory.CreateDirectory(dir)
+        Dim counted As Long = Form1.NumGarbSize
+        Try
+            For Each name As String In {"a.bak", "b.tmp"}
+                File.WriteAllText(Path.Combine(dir, name), New String("j"c, 3072))
+                Assert.True(WaitFor(Function() FSWOnCreatedOnDeletion.ClassInvokerStoper = 0, 30000))
+                FSWOnCreatedOnDeletion.ConstructFSW.FTMonitor.PreOnCreated(Nothing, New FileSystemEventArgs(WatcherChangeTypes.Created, dir, name))
+                Assert.True(WaitFor(Function() Form1.BKKDgv.Rows.Cast(Of DataGridViewRow).Any(Function(r) Slashed(CStr(r.Cells(1).Value)) = Slashed(Path.Combine(dir, name)) AndAlso CStr(r.Cells(4).Value) = "3072"), 20000))
+            Next
+            Assert.True(WaitFor(Function() FSWOnCreatedOnDeletion.ClassInvokerStoper = 0, 20000))
+        Finally
+            ' The cleaner would load these rows as it opens, so they go with the files.
+            Run(Sub()
+                    For Each r As DataGridViewRow In Form1.BKKDgv.Rows.Cast(Of DataGridViewRow).Where(Function(x) Slashed(CStr(x.Cells(1).Value)).StartsWith(Slashed(dir))).ToList()
+                        Form1.garbclean.Items.Remove(r.Cells(1).Value)
+                        Form1.BKKDgv.Rows.Remove(r)
+                    Next
+                    Form1.NumGarbSize = counted
+                End Sub)
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheCleanersChoicesAreSavedByCaptionForTheSidebarAndTheNextOpening()
         Dim s As Searcher = OpenSearcher(True)
         Run(Sub()

@@ -142,8 +142,8 @@ Public Class FSWOnCreatedOnDeletion
         For Each thd In filtUP
             If th.EndsWith(thd) = True Then
                 gh = False
+                Exit For
             End If
-            Exit For
         Next
         Return gh
     End Function
@@ -230,10 +230,6 @@ Public Class FSWOnCreatedOnDeletion
         Try
             If Thread.CurrentThread.Name = "WrittingThread" And Thread.CurrentThread Is myWrittingThread Then
                 Try
-                    myWrittingThread.Abort()
-                Catch ex As Exception
-                End Try
-                Try
                     myWrittingThread.Name = Nothing
 
                 Catch exrr As Exception
@@ -249,10 +245,6 @@ Public Class FSWOnCreatedOnDeletion
         Try
 
             If Thread.CurrentThread Is myWrittingThread Then
-                Try
-                    myWrittingThread.Abort()
-                Catch ex As Exception
-                End Try
 
                 Try
                     myWrittingThread = Nothing
@@ -312,10 +304,6 @@ Public Class FSWOnCreatedOnDeletion
         Try
             If Thread.CurrentThread.Name = "DeletionThread" And Thread.CurrentThread Is myDeletionThread Then
                 Try
-                    myDeletionThread.Abort()
-                Catch ex As Exception
-                End Try
-                Try
 
                     myDeletionThread = Nothing
                 Catch ex As Exception
@@ -328,10 +316,6 @@ Public Class FSWOnCreatedOnDeletion
 
 
             If Thread.CurrentThread Is myDeletionThread Then
-                Try
-                    myDeletionThread.Abort()
-                Catch ex As Exception
-                End Try
                 Try
 
                     myDeletionThread = Nothing
@@ -726,7 +710,7 @@ Public Class FSWOnCreatedOnDeletion
                     Dim myThreadDelegate As New ThreadStart( _
                         AddressOf WTGqsbZ.wQxz)
                     myWrittingThread = New Thread(myThreadDelegate)
-                    Thread.CurrentThread.Name = "WrittingThread"
+                    myWrittingThread.Name = "WrittingThread"
 
                     myWrittingThread.Start()
 
@@ -782,8 +766,11 @@ Public Class FSWOnCreatedOnDeletion
                 Try
                     ' Setting state 1 before the pass makes the watcher handlers and the removal
                     ' pass stand aside until StopCalculatingJunk puts it back to 0.
-                    ClassInvokerStoper = 1
-                    MySetBKDGVvalues()
+                    If Interlocked.CompareExchange(ClassInvokerStoper, 1, 0) = 0 Then
+                        MySetBKDGVvalues()
+                    Else
+                        myWrittingThread = Nothing
+                    End If
                 Catch ex As Exception
                     ' On failure the state is reset to 0 so the recursive retry passes its own
                     ' state check again.
@@ -791,6 +778,8 @@ Public Class FSWOnCreatedOnDeletion
                     wQxz()
                 End Try
 
+            Else
+                myWrittingThread = Nothing
             End If
 
         End Sub
@@ -839,7 +828,7 @@ Public Class FSWOnCreatedOnDeletion
                 ' byte file gives 11,536, with "1.5 KB" written to cell 3 and "1536" to cell 4.
                 JnkCnt = Form1.NumGarbSize
                 Try
-                    For num As Integer = 0 To Form1.BKKDgv.Rows.Count - 1
+                    For num As Integer = Form1.BKKDgv.Rows.Count - 1 To 0 Step -1
                         If Form1.BKKDgv.Rows(num).Cells(1).Value IsNot Nothing Then
 
 
@@ -976,12 +965,11 @@ Public Class FSWOnCreatedOnDeletion
         ''' </summary>
         Public Shared Sub Main(ByVal xds As Integer)
             If xds = 0 Then
-                If Not Thread.CurrentThread.Name = "DeletionThread" Then
+                If myDeletionThread Is Nothing And Not Thread.CurrentThread.Name = "DeletionThread" Then
                     Dim myThreadDelegate As New ThreadStart( _
                      AddressOf CheckRunRemThread.VerifyTHRD)
                     myDeletionThread = New Thread(myThreadDelegate)
                     myDeletionThread.Name = "DeletionThread"
-                    Thread.CurrentThread.Name = "DeletionThread"
                     myDeletionThread.Start()
                 End If
 
@@ -1053,12 +1041,17 @@ Public Class FSWOnCreatedOnDeletion
                 Thread.Sleep(3000)
                 Application.DoEvents()
                 Try
-                    ClassInvokerStoper = 2
-                    reDelFromDGV()
+                    If Interlocked.CompareExchange(ClassInvokerStoper, 2, 0) = 0 Then
+                        reDelFromDGV()
+                    Else
+                        myDeletionThread = Nothing
+                    End If
                 Catch ex As Exception
                     VerifyTHRD()
                 End Try
 
+            Else
+                myDeletionThread = Nothing
             End If
         End Sub
         ''' <summary>
@@ -1097,7 +1090,7 @@ Public Class FSWOnCreatedOnDeletion
             If ClassInvokerStoper = 2 Then
                 DelCKK = Form1.NumGarbSize
                 Try
-                    For numu As Integer = 0 To Form1.BKKDgv.Rows.Count - 1
+                    For numu As Integer = Form1.BKKDgv.Rows.Count - 1 To 0 Step -1
 
                         If Form1.BKKDgv.Rows(numu).Cells(1).Value IsNot Nothing Then
 
@@ -1155,7 +1148,7 @@ Public Class FSWOnCreatedOnDeletion
         Public Shared Sub dlGarbC(ByVal kwb As String)
             If ClassInvokerStoper = 2 Then
                 Try
-                    For numl As Integer = 0 To Form1.garbclean.Items.Count - 1
+                    For numl As Integer = Form1.garbclean.Items.Count - 1 To 0 Step -1
                         Dim nm As String = Form1.garbclean.Items(numl).ToString
                         If nm = kwb Then
                             Form1.garbclean.Items.RemoveAt(numl)

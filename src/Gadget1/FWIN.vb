@@ -43,7 +43,8 @@ Public Class FWIN
     End Sub
 
     Private Sub CheckForUpdatesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click
-        Process.Start("https://updates.example/home/?ref=Check_Updates").Dispose()
+        Using p As Process = Process.Start("https://updates.example/home/?ref=Check_Updates")
+        End Using
     End Sub
 
     Private Sub ExitW8SidebarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitW8SidebarToolStripMenuItem.Click

@@ -5,8 +5,8 @@ Public Class FilesFoldersCreation
     Public Shared Sub CreateAllFilesAndFolders()
 
 
-        ' Any exception past the per-folder handlers ends the routine silently, so every later
-        ' step, including the scheduled task and version check, is skipped.
+        ' Any exception past the per-folder handlers is reported and ends the file and settings
+        ' steps; the scheduled task and version check run under their own handler.
         Try
             If Not Directory.Exists(Form1.thePath) Then
                 ' Each folder has its own handler so one failed creation does not stop the others.
@@ -110,6 +110,10 @@ Public Class FilesFoldersCreation
                     Form1.Timer35.Start()
                 End If
             End If
+        Catch ex As Exception
+            MsgBox("Files and settings could not be prepared: " & ex.Message)
+        End Try
+        Try
             ' The task is created before the Elevated check, so if both marker files exist it is
             ' created and then deleted.
             Dim ADMINFILE As String = Form1.thePath & "\ADMIN.txt"
@@ -127,6 +131,7 @@ Public Class FilesFoldersCreation
             End If
 
         Catch ex As Exception
+            MsgBox("Task scheduling or version check failed: " & ex.Message)
         End Try
     End Sub
 End Class

@@ -132,11 +132,11 @@ Partial Public Class Form1
 
         Try
 
-            ' Only the Hours, Minutes and Seconds components are shown and whole days are dropped,
-            ' so 1 day 2 h 5 min displays as "02:05:00". After FutureDate passes, the components
+            ' Hours are shown in total, so whole days add to the hours and 1 day 2 h 5 min
+            ' displays as "26:05:00". After FutureDate passes, the components
             ' go negative.
             Dim ObjTimeSpan As TimeSpan = FutureDate - Now()
-            Dim showhours As String = formnum(ObjTimeSpan.Hours)
+            Dim showhours As String = formnum(CInt(Math.Truncate(ObjTimeSpan.TotalHours)))
             Dim showminutes As String = formnum(ObjTimeSpan.Minutes)
             Dim showseconds As String = formnum(ObjTimeSpan.Seconds)
 
@@ -236,11 +236,15 @@ Partial Public Class Form1
 
         If Label46.ForeColor = Color.DarkTurquoise Then
 
-            ' Exact match on the formatted text. T13TK truncates to whole seconds, so "00:00:01"
-            ' shows only while 1 to just under 2 seconds remain, and the action runs only if a
-            ' tick lands in that window. The DarkTurquoise color arms it; CancelingShutDownEvent
-            ' switches to SlateGray to disarm it.
-            If Label46.Text = "00:00:01" Then 'we are just at our scheduled time
+            ' Compares the time left rather than the formatted text, so a late tick that skips
+            ' "00:00:01" still runs the action once under 2 seconds remain, but not a tick more
+            ' than 30 seconds late, as after sleep. The DarkTurquoise color arms it;
+            ' CancelingShutDownEvent switches to SlateGray to disarm it, so the action runs once
+            ' for this schedule.
+            Dim secsLeft As Double = (FutureDate - Now()).TotalSeconds
+            If secsLeft < 2 AndAlso secsLeft > -30 Then 'we are just at our scheduled time
+
+                CancelingShutDownEvent()
 
                 ' These strings must match Label45 exactly, including the space before the colon.
                 ' labFourtySeven matches the same text by keyword instead.

@@ -262,7 +262,7 @@ Partial Public Class Form1
     Public Sub DoWriteGarbage()
         Try
             If garbclean.Items.Count > 0 Then
-                Dim fsarg As New StreamWriter(tobecleaned, False)
+                Using fsarg As New StreamWriter(tobecleaned, False)
                 Dim osb As String
                 For x = 0 To garbclean.Items.Count - 1
                     osb = garbclean.Items(x).ToString
@@ -270,11 +270,12 @@ Partial Public Class Form1
                 Next
                 fsarg.Flush()
                 fsarg.Close()
+                End Using
             End If
             ' An empty grid or list writes nothing, so the file from the previous save is left as
             ' it was. A non-empty one is overwritten, not appended.
             If BKKDgv.Rows.Count > 0 Then
-                Dim fsarg2 As New StreamWriter(fulltobecleaned, False)
+                Using fsarg2 As New StreamWriter(fulltobecleaned, False)
                 Dim row As String
                 For k = 0 To BKKDgv.Rows.Count - 1
                     row = FullBKDGVRowToString(k)
@@ -285,6 +286,7 @@ Partial Public Class Form1
 
                 fsarg2.Flush()
                 fsarg2.Close()
+                End Using
             End If
             Application.DoEvents()
         Catch exzz As Exception
@@ -369,6 +371,10 @@ Partial Public Class Form1
     End Sub
 
     Public Sub TransferToDGV()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf TransferToDGV))
+            Return
+        End If
         BKKDgv.Rows.Clear()
         garbclean.Items.Clear()
         NumGarbSize = 0
@@ -405,8 +411,10 @@ Partial Public Class Form1
                     ' line has no element 1 or 4, so it throws inside the inner Try and is
                     ' skipped.
                     If GetFilOrFolOK(destsph(1)) = True Then
-                        BKKDgv.Rows.Add(destsph)
-                        garbclean.Items.Add(destsph(1))
+                        Me.Invoke(New MethodInvoker(Sub()
+                                                        BKKDgv.Rows.Add(destsph)
+                                                        garbclean.Items.Add(destsph(1))
+                                                    End Sub))
                         If destsph(4) <> "" Then
                             dsz = CLng(destsph(4))
                             ' The size is added on the UI thread through Invoke, so each addition
@@ -446,7 +454,7 @@ Partial Public Class Form1
             If File.Exists(tobecleaned) Then
                 Dim filerw As IO.FileInfo = My.Computer.FileSystem.GetFileInfo(tobecleaned)
                 If filerw.Length > 5 Then
-                    Dim stroyr As New IO.StreamReader(tobecleaned)
+                    Using stroyr As New IO.StreamReader(tobecleaned)
                     Do While stroyr.Peek <> -1
                         Dim stroygk As String
                         stroygk = stroyr.ReadLine()
@@ -454,6 +462,7 @@ Partial Public Class Form1
                     Loop
                     stroyr.DiscardBufferedData()
                     stroyr.Close()
+                    End Using
                     GetDistinct(garbclean)
                     FIwFSWTCH = 0
                     ShowGarbJunk()

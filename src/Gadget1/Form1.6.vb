@@ -59,9 +59,7 @@ Namespace Gadget1
         End Function
 
         Private Sub SuccessChangeFile()
-            ' If the first copy fails, the ElseIf copies a second time. The error appears only
-            ' when that second copy also fails. A second copy that succeeds shows nothing and
-            ' launches nothing.
+            ' If the copy fails, the error is shown and nothing is launched.
             If Me.CheckFileChange Then
                 ' Marker file for ValidateNewVersion and ShowChangeLogVS. Dispose releases the
                 ' handle so their File.Delete can remove it.
@@ -74,8 +72,8 @@ Namespace Gadget1
                 mysw1.Close()
                 Dim MyScriptpr As New ProcessStartInfo(myece)
                 ' Only the first line of setth is read. An empty file leaves ErLine as Nothing,
-                ' and this comparison then throws before anything is launched.
-                If (ErLine.ToString = "Start=2") Then
+                ' and this comparison then treats it as an empty line.
+                If (ErLine = "Start=2") Then
                     ' The "runas" verb asks for elevation. Declining it throws, the exception is
                     ' swallowed, and this form still closes.
                     MyScriptpr.Verb = "runas"
@@ -83,13 +81,13 @@ Namespace Gadget1
                         Start(MyScriptpr)
                     Catch ex As Exception
                     End Try
-                ElseIf Not (ErLine.ToString = "Start=2") Then
+                ElseIf Not (ErLine = "Start=2") Then
                     ' Dispose releases only the Process object. The started program keeps running.
                     Start(myece).Dispose()
                 End If
                 Application.DoEvents()
                 Me.Close()
-            ElseIf Me.CheckFileChange = False Then
+            Else
                 Me.Invoke(New FSyWClbck(AddressOf ChangeFileError))
             End If
         End Sub
@@ -214,8 +212,8 @@ Namespace Gadget1
                 ' Only LabelWinUpdate_Click sets winUpdatesChecker, and only to 1. After a click
                 ' the notice stays hidden while updates remain.
                 If winUpdatesChecker = 0 Then
-                    ' timUpdRun becomes 1 on the first blink. After a drop to zero updates, a
-                    ' later positive count updates the text but does not restart the blinking.
+                    ' timUpdRun becomes 1 on the first blink. A drop to zero updates resets it,
+                    ' so a later positive count restarts the blinking.
                     If timUpdRun = 0 Then
                         PanelWUpdate.Visible = True
                         Timer29.Start()
@@ -229,6 +227,7 @@ Namespace Gadget1
                 Timer29.Stop()
                 Timer34.Stop()
                 PanelWUpdate.Visible = False
+                timUpdRun = 0
             End If
             UpdRes = 0
         End Sub
@@ -591,8 +590,8 @@ Namespace Gadget1
                     myreadstr = smyreader.ReadLine
                     smyreader.DiscardBufferedData()
                     smyreader.Close()
-                    ' An empty or missing first line skips both Returns, so the function yields
-                    ' Point (0,0), not the default location.
+                    ' An empty or missing first line skips the Return below, so the function
+                    ' yields the default location.
                     If Not myreadstr = "" Then
                         ' Expects "x,y", e.g. "1200,5". A single value or a non-number throws, and
                         ' the default location is used instead.
@@ -605,6 +604,7 @@ Namespace Gadget1
                 Catch ex As Exception
                     Return SDefaultDesktopLocation()
                 End Try
+                Return SDefaultDesktopLocation()
             End Function
 
             Shared Function SDefaultDesktopLocation() As Point

@@ -2233,6 +2233,7 @@ Partial Class Form1
         'FileSystemWatcher13
         '
         Me.FileSystemWatcher13.EnableRaisingEvents = True
+        Me.FileSystemWatcher13.IncludeSubdirectories = True
         Me.FileSystemWatcher13.NotifyFilter = System.IO.NotifyFilters.Size
         Me.FileSystemWatcher13.SynchronizingObject = Me
         '
@@ -2352,6 +2353,7 @@ Partial Class Form1
         'RecycleWatch2
         '
         Me.RecycleWatch2.EnableRaisingEvents = True
+        Me.RecycleWatch2.IncludeSubdirectories = True
         Me.RecycleWatch2.NotifyFilter = System.IO.NotifyFilters.Size
         Me.RecycleWatch2.SynchronizingObject = Me
         '

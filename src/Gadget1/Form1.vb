@@ -16,10 +16,10 @@ Partial Public Class Form1
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         ' ingnore NC double-clicks
         If m.Msg = WM_NCLBUTTONDBLCLK Then Return
+        MyBase.WndProc(m) ' send the message along
         ' treat client-area hits as caption hits
         If m.Msg = WM_NCHITTEST AndAlso m.Result = CType(HTCLIENT, IntPtr) Then _
             m.Result = CType(HTCAPTION, IntPtr)
-        MyBase.WndProc(m) ' sent the updated message along
     End Sub
 
 
@@ -203,6 +203,7 @@ Partial Public Class Form1
         Dim result As Boolean
         Dim i As Integer
         Dim methodName As String
+        Static retryingDrives As Boolean
         Try
             For i = 0 To ListBox1.Items.Count - 1
                 methodName = "ndrives" & (i + 1).ToString()
@@ -210,7 +211,11 @@ Partial Public Class Form1
             Next
             result = True
         Catch ex As Exception
-            DriveIdentification()
+            If Not retryingDrives Then
+                retryingDrives = True
+                DriveIdentification()
+                retryingDrives = False
+            End If
             result = False
         End Try
         Return result
@@ -292,6 +297,8 @@ Partial Public Class Form1
         Timer32.Start()
         ' The move and resize handlers are attached only at the end of setup, so the position set
         ' during loading does not raise them.
+        RemoveHandler Me.Move, AddressOf Form1_Move
+        RemoveHandler Me.Resize, AddressOf Form1_Resize
         AddHandler Me.Move, AddressOf Form1_Move
         AddHandler Me.Resize, AddressOf Form1_Resize
     End Sub

@@ -25,10 +25,10 @@ Public Class MySysInfos
     Private Const CB_SHOWDROPDOWN As Integer = &H14F
     Private Declare Function SendMessage Lib "user32" _
          Alias "SendMessageA" ( _
-           ByVal hwnd As Long, _
-           ByVal wMsg As Long, _
-           ByVal wParam As Long, _
-           ByVal lParam As Long) As Long
+           ByVal hwnd As IntPtr, _
+           ByVal wMsg As Integer, _
+           ByVal wParam As Integer, _
+           ByVal lParam As Integer) As Integer
     Public buttCheck As Integer
     Private CmbxList As New List(Of ComboBox)
     Private falseCmbx As New ComboBox
@@ -41,8 +41,8 @@ Public Class MySysInfos
     End Function
     Public buttonList As New List(Of Button)
     ''' <summary>
-    ''' These boxes are shared, so handlers added in MYLoading stay attached for the life of the
-    ''' process, and each MYLoading call adds one more. They are the boxes TryGetWMIdata reports
+    ''' These boxes are shared, so handlers added in MYLoading stay attached until the form is
+    ''' disposed, and each MYLoading call adds one more. They are the boxes TryGetWMIdata reports
     ''' to, so its "OK" and errors reach LabelWait and errLbl.
     ''' </summary>
     Public Shared myprobTxTbox As TextBox = W8_Main_Info.myprobTxTbox
@@ -290,6 +290,10 @@ Public Class MySysInfos
     Private Sub MySysInfos_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         buttonList.Clear()
         GC.Collect()
+    End Sub
+    Private Sub MySysInfos_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+        RemoveHandler myprobTxTbox.TextChanged, AddressOf myprobTxTboxTextChange
+        RemoveHandler errorTxTbox.TextChanged, AddressOf errorTxTboxTextChange
     End Sub
     Public Sub MYClosing()
         tgwmStopper = 1
@@ -637,6 +641,7 @@ Public Class MySysInfos
                         ' the combos are reset and the buttons re-enabled.
                         myprobTxTbox.Text = "Wait..." 'sync usage
                         If myprobTxTbox.Text = "Wait..." Then
+                            LabelWait.Text = "Wait..."
                             TimerWatchButtons.Start()
                             thrd.Start()
                         Else
@@ -1033,8 +1038,9 @@ Public Class MySysInfos
     ''' right and 4 px down.
     ''' </summary>
     Private Sub lstDisplayHardware_DrawColumnHeader(sender As System.Object, e As System.Windows.Forms.DrawListViewColumnHeaderEventArgs) Handles lstDeveloper.DrawColumnHeader, lstUserAccount.DrawColumnHeader, lstNetwork.DrawColumnHeader, lstSystemInfo.DrawColumnHeader, lstMemory.DrawColumnHeader, lstStorage.DrawColumnHeader, lstDisplayHardware.DrawColumnHeader
-        Dim bkColor As New SolidBrush(Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(40, Byte), Integer), CType(CType(42, Byte), Integer)))
-        e.Graphics.FillRectangle(bkColor, e.Bounds)
+        Using bkColor As New SolidBrush(Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(40, Byte), Integer), CType(CType(42, Byte), Integer)))
+            e.Graphics.FillRectangle(bkColor, e.Bounds)
+        End Using
         e.Graphics.DrawString(e.Header.Text, e.Font, Brushes.MediumSeaGreen, New Point(e.Bounds.X + 105, e.Bounds.Y + 4))
     End Sub
     ''' <summary>

@@ -111,6 +111,9 @@ Public Class NetDwlUplSpeed
                         spup = GetDecUPL(xup, LUp)
                         LUp = xup
                         get_result = True
+                    Else
+                        LDown = xdw
+                        LUp = xup
                     End If
                     xdw = ""
                     xup = ""
@@ -119,7 +122,8 @@ Public Class NetDwlUplSpeed
                 Form1.gg = 1
 
             Catch ex As Exception
-
+                spdo = 0
+                spup = 0
             End Try
             ' Cleared even when the read or parse above failed.
             First = False

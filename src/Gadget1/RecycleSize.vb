@@ -49,6 +49,20 @@ Module RecycleSize
     Public Function SHQueryRecycleBin(ByVal pszRootPath As String, ByRef pSHQueryRBInfo As SHQUERYRBINFO) As Integer
     End Function
 
+    ''' <summary>
+    ''' Tightly packed layout used by the API in a 32-bit process.
+    ''' </summary>
+    <StructLayout(LayoutKind.Sequential, Pack:=1)>
+    Private Structure SHQUERYRBINFO32
+        Public cbSize As Integer
+        Public i64Size As Long
+        Public i64NumItems As Long
+    End Structure
+
+    <DllImport("shell32.dll", EntryPoint:="SHQueryRecycleBin")>
+    Private Function SHQueryRecycleBin32(ByVal pszRootPath As String, ByRef pSHQueryRBInfo As SHQUERYRBINFO32) As Integer
+    End Function
+
     <PermissionSet(SecurityAction.Demand, Name:="FullTrust")>
     Public Sub Main()
         ' Timers are stopped before the size thread starts; CRSize restarts them only after both
@@ -74,8 +88,16 @@ Module RecycleSize
 
         Dim RecycleBinSize As New SHQUERYRBINFO()
         ' The API reads cbSize to check the structure layout, so it must be set before the call.
-        RecycleBinSize.cbSize = Marshal.SizeOf(GetType(SHQUERYRBINFO))
-        SHQueryRecycleBin([String].Empty, RecycleBinSize)
+        If IntPtr.Size = 4 Then
+            Dim Info32 As New SHQUERYRBINFO32()
+            Info32.cbSize = Marshal.SizeOf(GetType(SHQUERYRBINFO32))
+            SHQueryRecycleBin32([String].Empty, Info32)
+            RecycleBinSize.i64Size = Info32.i64Size
+            RecycleBinSize.i64NumItems = Info32.i64NumItems
+        Else
+            RecycleBinSize.cbSize = Marshal.SizeOf(GetType(SHQUERYRBINFO))
+            SHQueryRecycleBin([String].Empty, RecycleBinSize)
+        End If
         x = RecycleBinSize.i64Size
         ' GOZSZ is set before ReportRecycleBinSize runs, so the report sees the new value.
         Rep2.Invoke(x)

@@ -44,14 +44,18 @@ Public Class ScheduleTimerRun
                                 End If
                                 If (formnum(spn.Seconds)) = "01" Then
                                     ' When other messages are waiting, the reminder is shown
-                                    ' without starting the program, page or sound. torun, toweb
-                                    ' and toplay keep their values in that case.
+                                    ' without starting the program, page or sound. torun and
+                                    ' toweb are cleared in that case; toplay is left to Remember,
+                                    ' which plays it when no same-time task is listed.
                                     If Form1.waitingList.Count > 0 Then
+                                        Form1.torun = ""
+                                        Form1.toweb = ""
                                         Dim pkv As String = GetDGVCellValueString(i, 8)
                                         Remember.Button5.Text = TryGetRemButtonDate(i, pkv)
                                         Dim tsk As String = GetDGVCellValueString(i, 6)
                                         Remember.theTaskName = tsk
                                         SetLabelPending(i, tsk)
+                                        If Remember.allPendingTasks.Count > 0 Then Form1.toplay = ""
                                         Dim rpt As String = GetIfRepeat(i)
                                         Remember.LabelAnnounce.Text = TrySetLabelAnounce(rpt)
                                         EnOrDisButton(rpt)

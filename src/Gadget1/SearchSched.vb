@@ -703,7 +703,7 @@ Public Class SearchSched
         Dim nTim As String = CKRepeater.RetriveDateWithRepeat(ldate, stringRun, ckBx)
         Dim rtDt As DateTime = Convert.ToDateTime(nTim)
 
-        Dim emy As String = rtDt.ToString("HH:mm")
+        Dim emy As String = stringRun
         ' Seconds are always set to 00 here.
         Dim nVTime As String = " " & emy & ":00"
 
@@ -794,6 +794,12 @@ Public Class SearchSched
                 lssl.Add(PsevenTime.AddDays(7))
             End If
 
+        End If
+
+        ' The repeat-shifted time applies only to today, and only when today is a selected day.
+        Dim tdIx As Integer = If(Now.DayOfWeek = DayOfWeek.Sunday, 12, 5 + CInt(Now.DayOfWeek))
+        If rtDt > Date.Now.AddSeconds(5) AndAlso LISTE.Items(tdIx).ToString <> "Day" & (tdIx - 5) & "*" Then
+            lssl.Add(rtDt)
         End If
 
         lssl.Sort()

@@ -313,13 +313,12 @@ Partial Public Class Searcher
 
                 If IO.Directory.Exists(fir4) Then
 
-                    ' When exactly one of the two files exists, neither branch runs and no message
-                    ' is shown.
+                    ' When either of the two files is missing, the database is reported as wrong.
                     If IO.File.Exists(cdb) And IO.File.Exists(cdbauto) Then
 
                         PathToDBok(cdb, cdbauto, fir4)
 
-                    ElseIf Not IO.File.Exists(cdb) And Not IO.File.Exists(cdbauto) Then
+                    Else
                         DBGetsWrong()
 
                     End If
@@ -535,7 +534,8 @@ Partial Public Class Searcher
                 End If
                 DisaCtrl()
             Catch ex As Exception
-
+                CtrlEna()
+                MessageBox.Show(ex.Message)
             End Try
         ElseIf dlgres = Windows.Forms.DialogResult.Cancel Then
             ' On cancel the controls come back without any rebuild.

@@ -228,7 +228,11 @@ Partial Public Class Searcher
                 SubKeyObj = objParentKey.CreateSubKey(SubKeyName)
             End If
 
-            SubKeyObj.SetValue(ValueName, Value)
+            Try
+                SubKeyObj.SetValue(ValueName, Value)
+            Finally
+                If SubKeyObj IsNot Nothing Then SubKeyObj.Close()
+            End Try
 
             Return True
         Catch ex As Exception

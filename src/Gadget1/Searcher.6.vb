@@ -534,11 +534,11 @@ Partial Public Class Searcher
             AddwMouseEnterHandlers()
             Dim readtuum As String = OpenFileDialog1.FileName
             Dim list As New List(Of String)(System.IO.File.ReadAllLines(OpenFileDialog1.FileName))
-            ' A failure on any line stops loading the rest and skips the restore, with no message.
+            ' A failure on any line stops loading the rest and skips the restore, and the error is shown.
             Try
                 For Each Line As String In list
                     Dim strSeparator = ","
-                    Dim cols() As String = Line.Split(strSeparator)
+                    Dim cols() As String = Line.Split(New Char() {","c}, 4)
                     DataGridView1.Rows.Add(cols)
                     Label6.Text = DataGridView1.Rows.Count.ToString + " Invalid Registry Keys"
                 Next
@@ -546,7 +546,7 @@ Partial Public Class Searcher
                 list.Clear()
 
             Catch ex As Exception
-
+                System.Windows.Forms.MessageBox.Show(ex.Message)
             End Try
         Else
 

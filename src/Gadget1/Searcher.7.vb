@@ -33,8 +33,8 @@ Partial Public Class Searcher
                     For Each ValueNameI In Names
                         Dim HremKKK As String = regKeyToDel.GetValue(ValueNameI).ToString()
                         ' A value is removed if its name matches vval or its data, as text, equals
-                        ' truval.
-                        If ValueNameI = vval Or HremKKK = truval Then
+                        ' a non-empty truval.
+                        If ValueNameI = vval Or (truval <> "" AndAlso HremKKK = truval) Then
                             regKeyToDel.DeleteValue(ValueNameI)
                         End If
                     Next
@@ -51,7 +51,7 @@ Partial Public Class Searcher
                     Names = regKeyToDel.GetValueNames()
                     For Each ValueNameI In Names
                         Dim HremKKK As String = regKeyToDel.GetValue(ValueNameI).ToString()
-                        If ValueNameI = vval Or HremKKK = truval Then
+                        If ValueNameI = vval Or (truval <> "" AndAlso HremKKK = truval) Then
                             regKeyToDel.DeleteValue(ValueNameI)
                         End If
                     Next
@@ -68,10 +68,11 @@ Partial Public Class Searcher
                     Names = regKeyToDel.GetValueNames()
                     For Each ValueNameI In Names
                         Dim HremKKK As String = regKeyToDel.GetValue(ValueNameI).ToString()
-                        If ValueNameI = vval Or HremKKK = truval Then
+                        If ValueNameI = vval Or (truval <> "" AndAlso HremKKK = truval) Then
                             ' This deletes the whole key tree, not just the one value.
                             If Names.Contains("lastTryDate") AndAlso Names.Contains("Port") Then 'Remove entire key if it is a stored FTP account entry (Opera)
                                 Registry.Users.DeleteSubKeyTree(KKK)
+                                Exit For
                             Else
                                 regKeyToDel.DeleteValue(ValueNameI)
                             End If
@@ -90,7 +91,7 @@ Partial Public Class Searcher
                     Names = regKeyToDel.GetValueNames()
                     For Each ValueNameI In Names
                         Dim HremKKK As String = regKeyToDel.GetValue(ValueNameI).ToString()
-                        If ValueNameI = vval Or HremKKK = truval Then
+                        If ValueNameI = vval Or (truval <> "" AndAlso HremKKK = truval) Then
                             regKeyToDel.DeleteValue(ValueNameI)
                         End If
                     Next
@@ -105,11 +106,11 @@ Partial Public Class Searcher
         ElseIf vval = "" Then
             If HHIVR = "HKCU" Then
                 Try
-                    ' String.Contains is case-sensitive, while the search term in qwr is
-                    ' lowercased. With an empty search box, the key tree is deleted without this
+                    ' Both sides are lowercased before String.Contains, as the search term in qwr
+                    ' is. With an empty search box, the key tree is deleted without this
                     ' check.
                     If TextBox2.Text <> "" Then
-                        If KKK.Contains(TextBox2.Text) Or truval.Contains(TextBox2.Text) Then
+                        If KKK.ToLower.Contains(TextBox2.Text.ToLower) Or truval.ToLower.Contains(TextBox2.Text.ToLower) Then
                             Registry.CurrentUser.DeleteSubKeyTree(KKK)
                         End If
                     ElseIf TextBox2.Text = "" Then
@@ -124,7 +125,7 @@ Partial Public Class Searcher
             ElseIf HHIVR = "HKCR" Then
                 Try
                     If TextBox2.Text <> "" Then
-                        If KKK.Contains(TextBox2.Text) Or truval.Contains(TextBox2.Text) Then
+                        If KKK.ToLower.Contains(TextBox2.Text.ToLower) Or truval.ToLower.Contains(TextBox2.Text.ToLower) Then
                             Registry.ClassesRoot.DeleteSubKeyTree(KKK)
                         End If
                     ElseIf TextBox2.Text = "" Then
@@ -139,7 +140,7 @@ Partial Public Class Searcher
             ElseIf HHIVR = "HKUS" Then
                 Try
                     If TextBox2.Text <> "" Then
-                        If KKK.Contains(TextBox2.Text) Or truval.Contains(TextBox2.Text) Then
+                        If KKK.ToLower.Contains(TextBox2.Text.ToLower) Or truval.ToLower.Contains(TextBox2.Text.ToLower) Then
                             Registry.Users.DeleteSubKeyTree(KKK)
                         End If
                     ElseIf TextBox2.Text = "" Then
@@ -154,7 +155,7 @@ Partial Public Class Searcher
             ElseIf HHIVR = "HKLM" Then
                 Try
                     If TextBox2.Text <> "" Then
-                        If KKK.Contains(TextBox2.Text) Or truval.Contains(TextBox2.Text) Then
+                        If KKK.ToLower.Contains(TextBox2.Text.ToLower) Or truval.ToLower.Contains(TextBox2.Text.ToLower) Then
                             Registry.LocalMachine.DeleteSubKeyTree(KKK)
                         End If
                     ElseIf TextBox2.Text = "" Then

@@ -276,34 +276,42 @@ Partial Public Class Searcher
 
                                                                             End Try
                                                                         Next
+                                                                        subke15.Close()
                                                                     Catch ex As Exception
 
                                                                     End Try
                                                                 Next
+                                                                subke13.Close()
                                                             Catch ex As Exception
 
                                                             End Try
                                                         Next
+                                                        subke11.Close()
                                                     Catch ex As Exception
 
                                                     End Try
                                                 Next
+                                                subke7.Close()
                                             Catch ex As Exception
 
                                             End Try
                                         Next
+                                        subke5.Close()
                                     Catch ex As Exception
 
                                     End Try
                                 Next
+                                subke3.Close()
                             Catch ex As Exception
 
                             End Try
                         Next
+                        subke.Close()
                     Catch ex As Exception
 
                     End Try
                 Next
+                subkey.Close()
 
 
             Catch ex As Exception

@@ -41,8 +41,8 @@ Public Class CPUTimersSM
     Private Shared Function AvailabeMemoryPercent() As String
 
         ' Shows used memory as a percentage. Example: 8 GB total, 2 GB available gives 25.0, and
-        ' 101 - 25 = 76, so "76%".
-        Return Math.Round(101D - Math.Round((CDec(My.Computer.Info.AvailablePhysicalMemory) * 100D) / CDec(My.Computer.Info.TotalPhysicalMemory), 1), 0).ToString & "%"
+        ' 100 - 25 = 75, so "75%".
+        Return Math.Round(100D - Math.Round((CDec(My.Computer.Info.AvailablePhysicalMemory) * 100D) / CDec(My.Computer.Info.TotalPhysicalMemory), 1), 0).ToString & "%"
 
     End Function
     Private Shared Function GetDoublePerfCountVal(ByVal pfc As System.Diagnostics.PerformanceCounter) As Double
@@ -355,13 +355,13 @@ Public Class DriveWatch
                             percentlbl.Text = "100%"
 
 
-                            If tid >= 1000 Then
+                            If tid >= grandegig Then
 
-                                gigalbl.Text = Math.Round(CDec(tid), 0).ToString & " GB"
+                                gigalbl.Text = Math.Round(CDec(tid) / grandegig, 2).ToString & " GB"
 
-                            ElseIf tid < 1000 Then
+                            ElseIf tid < grandegig Then
 
-                                gigalbl.Text = Math.Round(CDec(tid), 0).ToString & " MB"
+                                gigalbl.Text = Math.Round(CDec(tid) / mediummeg, 2).ToString & " MB"
 
                             End If
 

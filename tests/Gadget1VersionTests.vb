@@ -19,8 +19,8 @@ Public Class Gadget1VersionTests
         Dim installed As String = Path.Combine(docs, "W8 Sidebar.exe")
         ' The version sits at characters 23 to 52 of the changelog, padded with "_".
         Dim changelog As String = "W8 Sidebar change log: " & """9.9.9.9""".PadRight(30, "_"c) & vbLf & "- G18 change"
-        ' The update site: its package's program is no program here, so starting it stops at
-        ' Process.Start and the sidebar stays.
+        ' The update site: its package's program is no program here, so starting it fails at
+        ' Process.Start, the sidebar says so and stays.
         Dim site As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "G18 update site")
         Directory.CreateDirectory(Path.Combine(site, "package"))
         File.WriteAllText(Path.Combine(site, "changelog.txt"), changelog)
@@ -51,8 +51,17 @@ Public Class Gadget1VersionTests
                     Assert.Equal("A new version of W8 Sidebar is ready (v.9.9.9.9)", vc.Label4.Text)
                     Assert.Equal("W8 Sidebar version on this computer : v.1.0.0.0", vc.Label2.Text)
                     Assert.EndsWith("- G18 change", vc.RichTextBox3.Text)
-                    vc.Button2.PerformClick()
                 End Sub)
+            Dim clicking = Threading.Tasks.Task.Run(Sub() Run(Sub() vc.Button2.PerformClick()))
+            Dim box As Form = Nothing
+            Assert.True(Threading.SpinWait.SpinUntil(Function()
+                                                         box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                                                         Return box IsNot Nothing
+                                                     End Function, 60000))
+            Dim said As String = CStr(box.Invoke(Function() box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box)))
+            box.Invoke(Sub() box.Close())
+            clicking.Wait()
+            Assert.Equal("The update could not be started.", said)
             Assert.Equal("G18 package", File.ReadAllText(Path.Combine(docs, "Updates", "W8 Sidebar v.9.9.9.9", "W8 Sidebar.exe")))
             Assert.True(File.Exists(Path.Combine(docs, "TMPEXE.txt")))
             Run(Sub()

@@ -237,8 +237,8 @@ Public Class Version_Changes
                 RichTextBox3.Visible = False
                 RichTextBox2.Visible = True
                 Label2.Text = "W8 Sidebar version on this computer : " & myVersionLocal
-                Label4.Text = "You are using the latest version : v." & myVersionLocal
-                Label4.ForeColor = Color.DeepSkyBlue
+                Label4.Text = "Can't check for the latest version !"
+                Label4.ForeColor = Color.Orange
                 Button2.Visible = False
             End If
             Button1.Text = "Check"
@@ -321,7 +321,12 @@ Public Class Version_Changes
 
     Private Sub DownloadWebArchive(ByRef destfl As String)
         Dim wClient As New WebClient
-        wClient.DownloadFile(Form1.DownLinkStr, destfl & "\W8 Sidebar.zip")
+        Try
+            wClient.DownloadFile(Form1.DownLinkStr, destfl & "\W8 Sidebar.zip")
+        Catch ex As Exception
+            MessageBox.Show("The update could not be downloaded.")
+            Exit Sub
+        End Try
         Dim shellApp As New Shell32.Shell
         Dim Fldr1, Fldr2 As Shell32.Folder
 
@@ -333,12 +338,18 @@ Public Class Version_Changes
             Threading.Thread.Sleep(2000)
         End If
         Dim mydestep As String = destfl & "\W8 Sidebar.exe"
+        Dim extractUntil As Date = Now.AddSeconds(30)
+        While Not File.Exists(mydestep) AndAlso Fldr1.Items.Count <= Fldr2.Items.Count AndAlso Now < extractUntil
+            Application.DoEvents()
+            Threading.Thread.Sleep(2000)
+        End While
         Dim psinfo As New ProcessStartInfo(mydestep)
         psinfo.Verb = "runas"
         Try
             Process.Start(psinfo)
             Form1.Close()
         Catch ex As Exception
+            MessageBox.Show("The update could not be started.")
         End Try
 
     End Sub

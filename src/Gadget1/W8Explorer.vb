@@ -62,7 +62,8 @@ Public Class W8Explorer
     Private Sub WebBrowser1_Navigating(sender As Object, e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles WebBrowser1.Navigating
         Try
             Dim br As String = e.Url.ToString
-            TextBox1.Text = br.Substring(8)
+            Dim n As Integer = If(br.StartsWith("http://", StringComparison.OrdinalIgnoreCase), 7, 8)
+            TextBox1.Text = br.Substring(Math.Min(n, br.Length))
         Catch ex As Exception
         End Try
     End Sub

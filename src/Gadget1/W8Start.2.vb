@@ -295,6 +295,7 @@ Partial Public Class W8Start
     End Sub
 
     Public Sub AddMMClk()
+        RemoveMMCLK()
         Try
 
             ' A failure to subclass is ignored, and the form then simply lacks this message

@@ -21,11 +21,10 @@ Partial Public Class W8Start
         Try
 
             Dim userDoc = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData.ToString()
-            ' This keeps everything before the first uppercase R, so the path's first R must be
-            ' the one in "Roaming". For example, C:\Users\x\AppData\Roaming\... gives
-            ' C:\Users\x\AppData\, and the combine then adds Roaming\Microsoft\Windows\Libraries.
-            Dim corden As String = userDoc.Split("R"c)(0)
-            Dim libFolder = "Roaming\Microsoft\Windows\Libraries"
+            ' This takes the roaming application data folder, for example
+            ' C:\Users\x\AppData\Roaming, and the combine then adds Microsoft\Windows\Libraries.
+            Dim corden As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
+            Dim libFolder = "Microsoft\Windows\Libraries"
             Dim Libres As String = System.IO.Path.Combine(corden, libFolder)
             Return Libres
         Catch ex As Exception
@@ -601,11 +600,11 @@ Partial Public Class W8Start
                 ' A line with fewer than four fields throws an IndexOutOfRangeException here,
                 ' which the outer Catch turns into ending the whole search.
                 Dim reb() As String = pthb.Split(","c)
-                ' Outside the folders that CheckIfAccesories lists, field 2 must contain the
+                ' Outside the folders that CheckIfAccesories lists, field 3 must contain the
                 ' parent node's name, which separates same-named programs. In the listed folders
                 ' and at root level, the first name match wins.
                 If reb(0) = nTxt And (CheckIfAccesories(parTxt) = False) Then
-                    If reb(2).Contains(parTxt) Then 'ParentNameOfItem
+                    If reb(3).Contains(parTxt) Then 'ParentNameOfItem
                         If reb(3) IsNot Nothing Then 'If param sous Dossier Select L'emplacement
                             TryLaunchFileLocation(reb(3))
                             Exit Sub

@@ -393,6 +393,7 @@ Partial Public Class W8Start
         Try
             If W8_Orb.wexplorerPanelOpt = "Show Mini Explorer" Or W8_Orb.wexplorerPanelOpt = "" Then
                 CheckBoxMExplorer.CheckState = CheckState.Checked
+                Dim rs As Boolean = RemovingLLabelHandlers()
                 Dim cs As Boolean = AddLinkLabelHandler()
             ElseIf W8_Orb.wexplorerPanelOpt = "NoExplorer" Then
                 CheckBoxMExplorer.CheckState = CheckState.Unchecked
@@ -458,7 +459,9 @@ Partial Public Class W8Start
     ''' no further event, which ends the recursion.
     ''' </summary>
     Private Sub Panel3_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelTransparency.ForeColorChanged, LabelTransparency.BackColorChanged, Panel3.VisibleChanged
-        ChangeForeAndBackColorSettingsLabel()
+        If sender Is Panel3 OrElse Panel3.Visible Then
+            ChangeForeAndBackColorSettingsLabel()
+        End If
     End Sub
     Private Sub ChangeForeAndBackColorSettingsLabel()
         If Panel3.Visible = True Then

@@ -447,7 +447,7 @@ Partial Public Class W8Start
         Dim Zx As Integer = 0
         Try
             Dim fInfoA As New FileInfo(pth)
-            Dim extx As String = fInfoA.Extension
+            Dim extx As String = fInfoA.Extension.ToLowerInvariant()
             If extx = ".exe" Or extx = ".msc" Then
                 Zx = 1
             ElseIf extx = ".lnk" Or extx = ".url" Then

@@ -132,9 +132,11 @@ Public Class W8_Orb
                 Dim removehand As Boolean = W8Start.RemovingLLabelHandlers
             End If
 
-            PrepareAllLoad()
 
         Catch ex As Exception
+            System.Diagnostics.Debug.WriteLine(ex.ToString())
+        Finally
+            PrepareAllLoad()
         End Try
     End Sub
 

@@ -261,10 +261,11 @@ Module AdaptersTraffic
                 Next
 
             Catch ex As Exception
+                _netTraffc.Clear()
 
             Finally
-                ' Runs even after an exception, so the file is overwritten with only the lines
-                ' collected before the failing adapter. When nothing was collected, the file is
+                ' Runs even after an exception, but the collected lines are dropped then, so the
+                ' file keeps its earlier totals. When nothing was collected, the file is
                 ' left untouched.
                 If _netTraffc.Count > 0 Then
                     Using sw As New StreamWriter(_sr, False)

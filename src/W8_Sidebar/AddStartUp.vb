@@ -121,6 +121,10 @@ Class AddStartUp
         Dim _mName As String = TextBox1.Text
         Dim _mPath As String = TextBox2.Text
         Dim _mRes As Boolean = WriteToRegistry(RegistryHive.LocalMachine, "SOFTWARE\Microsoft\Windows\CurrentVersion\Run\", _mName, _mPath)
+        If Not _mRes Then
+            System.Windows.Forms.MessageBox.Show(sException)
+            Exit Sub
+        End If
         Threading.Thread.Sleep(500)
         RecheckStartUpEntries()
     End Sub
@@ -175,6 +179,8 @@ Class AddStartUp
             myShortcut.Save()
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
+            Exit Sub
 
         Finally
 
@@ -196,6 +202,8 @@ Class AddStartUp
             myShortcut.TargetPath = _mPath
             myShortcut.Save()
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
+            Exit Sub
 
         End Try
         Threading.Thread.Sleep(500)
@@ -203,8 +211,8 @@ Class AddStartUp
     End Sub
 
     ''' <summary>
-    ''' Returns True once the value is set and False on any exception; callers close the dialog
-    ''' either way.
+    ''' Returns True once the value is set and False on any exception; callers decide whether to
+    ''' close the dialog.
     ''' </summary>
     Public Function WriteToRegistry(ByVal ParentKeyHive As Microsoft.Win32.RegistryHive, _
                                   ByVal SubKeyName As System.String, _
@@ -241,9 +249,14 @@ Class AddStartUp
 
             ' An existing value with the same name is overwritten; a string value is stored as
             ' REG_SZ.
-            objSubKey.SetValue(ValueName, Value)
+            Try
+                objSubKey.SetValue(ValueName, Value)
+            Finally
+                objSubKey.Close()
+            End Try
             Return True
         Catch ex As System.Exception
+            sException = ex.Message
             Return False
         End Try
         Return True

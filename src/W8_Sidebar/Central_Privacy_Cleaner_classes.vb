@@ -30,29 +30,29 @@ Namespace W8_Sidebar
     Private Shared filinf As IO.FileInfo
     ''' <summary>
     ''' Suffixes tested against the lowercased path, so each entry must be lowercase and include its
-    ''' leading dot.
+    ''' leading dot, or a leading backslash when it names a whole file.
     ''' </summary>
-    Private Shared dsz As String() = {".tmp", ".bak", ".chk", ".dmp", ".old", ".err", ".errorlog", ".thumbs.db", ".db$", ".$db", ".temp"}
+    Private Shared dsz As String() = {".tmp", ".bak", ".chk", ".dmp", ".old", ".err", ".errorlog", "\thumbs.db", ".db$", ".$db", ".temp"}
 
     Private NotInheritable Class GetNumerSize
 
         ''' <summary>
         ''' This private helper hides the Visual Basic IsNumeric inside this class. It accepts only
-        ''' strings that parse as a 32-bit Integer.
+        ''' strings that parse as a 64-bit Long.
         ''' </summary>
         Private Shared Function IsNumeric(ByVal dstr As String) As Boolean
 
-            Dim dComp = 0
+            Dim dComp As Long = 0
 
-            Return Integer.TryParse(dstr, dComp)
+            Return Long.TryParse(dstr, dComp)
 
         End Function
 
         Public Shared Function TryLong(ByVal sb As String) As Long
             Dim sba As Long = 0
 
-            ' Integer.TryParse accepts at most 2,147,483,647. A byte column above that, or an
-            ' empty one as in folder rows, yields 0 here, so such rows add nothing to XSZ.
+            ' Long.TryParse accepts any 64-bit value. An empty byte column, as in folder rows,
+            ' yields 0 here, so such rows add nothing to XSZ.
             If IsNumeric(sb) Then
 
                 Try
@@ -554,8 +554,8 @@ Namespace W8_Sidebar
         readable = (readable / 1024)
 
         ' The "0.### " pattern keeps up to three decimals and drops trailing zeros, then a space
-        ' precedes the suffix. The decimal separator follows the current culture.
-        Return (CStr((sign & readable.ToString("0.### "))) & suffix)
+        ' precedes the suffix. The decimal separator is always a dot, so it never adds a comma.
+        Return (CStr((sign & readable.ToString("0.### ", Globalization.CultureInfo.InvariantCulture))) & suffix)
 
     End Function
 
@@ -2097,7 +2097,7 @@ Namespace W8_Sidebar
             Try
 
                 For Each fil As String In My.Computer.FileSystem.GetFiles("C:\Windows\ServiceProfiles\LocalService\AppData\Local", FileIO.SearchOption.SearchTopLevelOnly)
-                    If fil.StartsWith("~") = True Then
+                    If IO.Path.GetFileName(fil).StartsWith("~") = True Then
                         Try
                             ARYNT.Add(GetLGAlF.LogMain(fil))
                             If IsMVisible Then
@@ -2213,7 +2213,7 @@ Namespace W8_Sidebar
 
             Try
 
-                For Each ds As String In System.IO.Directory.GetDirectories("C:\Windows\Temp", 3)
+                For Each ds As String In System.IO.Directory.GetDirectories("C:\Windows\Temp")
 
                     Try
 

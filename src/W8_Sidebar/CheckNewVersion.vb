@@ -194,7 +194,8 @@ Public NotInheritable Class CheckNewVersion
             If File.Exists(_firstuseFile) Then
                 File.Delete(_firstuseFile)
             End If
-            Form1.TimerCheckNewVersion.Stop()
+            Dim mainForm As Form1 = System.Windows.Forms.Application.OpenForms.OfType(Of Form1)().FirstOrDefault()
+            If mainForm IsNot Nothing Then mainForm.Invoke(New System.Windows.Forms.MethodInvoker(Sub() mainForm.TimerCheckNewVersion.Stop()))
         Catch ex As Exception
         End Try
     End Sub

@@ -81,12 +81,13 @@ Public Class W8UpdateTests
     End Sub
 
     ''' <summary>
-    ''' Versions are compared as their digits run together; a file without a version counts as 0.
+    ''' Versions are compared part by part; a file without a version counts as 0.
     ''' </summary>
     <Fact>
     Public Sub ANewVersionMustBeHigherThanTheFilesVersion()
         Dim exe As String = GetType(Form1).Assembly.Location
         Assert.True(CompareFilesVersions.CheckIfNewVersionBiggerThanOld("1.0.0.1", exe))
+        Assert.True(CompareFilesVersions.CheckIfNewVersionBiggerThanOld("2.0", exe))
         Assert.False(CompareFilesVersions.CheckIfNewVersionBiggerThanOld("1.0.0.0", exe))
         Assert.False(CompareFilesVersions.CheckIfNewVersionBiggerThanOld("0.9.9.9", exe))
         Assert.True(CompareFilesVersions.CheckIfNewVersionBiggerThanOld("0.0.0.1", Path.Combine(docs, "no such file.exe")))

@@ -14,8 +14,8 @@ Public NotInheritable Class CompareFilesVersions
     End Function
     ''' <summary>Compare only the ProductVersion/FileVersion of each file.</summary>
     Private Shared Function CompareFileVersions(myfilePath As String, defaultPath As String) As Boolean
-        Dim VersionOfMyFile As Integer = GetFileVersion(myfilePath)
-        Dim VersionOfDefaultFile As Integer = GetFileVersion(defaultPath)
+        Dim VersionOfMyFile As Version = GetFileVersionValue(myfilePath)
+        Dim VersionOfDefaultFile As Version = GetFileVersionValue(defaultPath)
         Dim namesAreSame As Boolean = GetFileDescription(myfilePath, defaultPath)
         Select Case VersionOfMyFile > VersionOfDefaultFile AndAlso namesAreSame
             Case True : Return True
@@ -24,8 +24,8 @@ Public NotInheritable Class CompareFilesVersions
     End Function
     Public Shared Function CheckIfNewVersionBiggerThanOld(newvers As String, myvers As String) As Boolean
         ' Not guarded: a malformed newvers throws to the caller.
-        Dim VersionOfNewFile As Integer = CheckVersionAsInteger(newvers)
-        Dim VersionOfMyFile As Integer = GetFileVersion(myvers)
+        Dim VersionOfNewFile As Version = System.Version.Parse(newvers)
+        Dim VersionOfMyFile As Version = GetFileVersionValue(myvers)
         Select Case VersionOfNewFile > VersionOfMyFile
             Case True : Return True
             Case False : Return False
@@ -45,6 +45,14 @@ Public NotInheritable Class CompareFilesVersions
         Catch ex As Exception
         End Try
         Return VersionOfFile
+    End Function
+    ''' <summary>Read the file version; any failure returns 0.0, which compares as older.</summary>
+    Private Shared Function GetFileVersionValue(filePath As String) As Version
+        Try
+            Return System.Version.Parse(FileVersionInfo.GetVersionInfo(filePath).FileVersion)
+        Catch ex As Exception
+            Return New Version()
+        End Try
     End Function
     Private Shared Function GetFileDescription(myfilePath As String, defaultPath As String) As Boolean
         ' Unlike GetFileVersion, this throws if either file is missing.

@@ -31,7 +31,8 @@ Module ConfirmationOption
                     _confirmOption = sr.ReadLine
                 End Using
             Catch ex As Exception
-
+                SetConfirmationProperties("Always")
+                Exit Sub
             End Try
 
             If Not String.IsNullOrWhiteSpace(_confirmOption) Then

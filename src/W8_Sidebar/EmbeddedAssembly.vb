@@ -33,6 +33,7 @@ Namespace W8_Sidebar
 
             assemblyData = New Byte(CInt(inStream.Length) - 1) {}
             inStream.Read(assemblyData, 0, assemblyData.Length)
+            inStream.Dispose()
             Try
                 ' The bytes are loaded straight from memory first. If that succeeds, the temp file
                 ' is never read or written.
@@ -82,6 +83,8 @@ Namespace W8_Sidebar
                 fileFound = False
             End If
 
+            provider.Dispose()
+
             ' If we didn't find the file or it was old then update the cache.
             If Not fileFound Then
                 System.IO.File.WriteAllBytes(fileLocation, assemblyData)
@@ -90,7 +93,7 @@ Namespace W8_Sidebar
             ' The assembly is loaded from the temp path, so the file must exist and be readable at
             ' this point.
             loadedAssembly = Assembly.LoadFile(fileLocation)
-            dic.Add(loadedAssembly.FullName, loadedAssembly)
+            dic(loadedAssembly.FullName) = loadedAssembly
 
 
         End Sub

@@ -682,12 +682,16 @@ Public Class FSWOnCreatedOnDeletion
 
             Shared CAPtureLST As New Generic.List(Of String)
 
+            Shared pendingRows As New Generic.List(Of Object())
+
             Private Sub New()
             End Sub
 
             Public Shared Sub PreOnCreated(source As Object, e As System.IO.FileSystemEventArgs)
                 Try
-                    GENLBLST.Add(e.FullPath)
+                    SyncLock GENLBLST
+                        GENLBLST.Add(e.FullPath)
+                    End SyncLock
                 Catch ex As Exception
                 End Try
             End Sub
@@ -699,14 +703,18 @@ Public Class FSWOnCreatedOnDeletion
             ''' </summary>
             Public Shared Sub OnPreDeleted(source As Object, e As System.IO.FileSystemEventArgs)
                 Try
-                    GENLBLST.Add("Y:\______X_____.WXPzF")
+                    SyncLock GENLBLST
+                        GENLBLST.Add("Y:\______X_____.WXPzF")
+                    End SyncLock
                 Catch ex As Exception
                 End Try
             End Sub
 
             Public Shared Sub OnCreated(source As Object, e As System.IO.FileSystemEventArgs)
                 Try
-                    GENLBLST.Add(e.FullPath)
+                    SyncLock GENLBLST
+                        GENLBLST.Add(e.FullPath)
+                    End SyncLock
 
                 Catch ex As Exception
                 End Try
@@ -793,9 +801,11 @@ Public Class FSWOnCreatedOnDeletion
                             ' The queue is copied and emptied before the worker starts, so event
                             ' handlers keep adding to a fresh list while the worker reads its own
                             ' copy.
-                            CAPtureLST.AddRange(GENLBLST)
-                            GENLBLST.Clear()
-                            GENLBLST.TrimExcess()
+                            SyncLock GENLBLST
+                                CAPtureLST.AddRange(GENLBLST)
+                                GENLBLST.Clear()
+                                GENLBLST.TrimExcess()
+                            End SyncLock
                             FSWOnCreatedOnDeletion.bgrStartFSW.RunWorkerAsync()
                         End If
                     Catch ex As Exception
@@ -828,7 +838,7 @@ Public Class FSWOnCreatedOnDeletion
                                 ' the byte length as text.
                                 If IO.File.Exists(lbl) Then
                                     _fsinf = New IO.FileInfo(lbl)
-                                    Form1.BKKDgv.Rows.Add("", lbl, "", "", _fsinf.Length.ToString)
+                                    pendingRows.Add(New Object() {"", lbl, "", "", _fsinf.Length.ToString})
                                 End If
                             Case Else
                         End Select
@@ -847,7 +857,6 @@ Public Class FSWOnCreatedOnDeletion
                     Case True
                         FSWOnCreatedOnDeletion.bgrStartFSW.CancelAsync()
                     Case Else
-                        CalculateLongJunkSize()
                 End Select
 
             End Sub
@@ -855,6 +864,15 @@ Public Class FSWOnCreatedOnDeletion
 
                 ' Resets the tick counters, so the next batch again needs two fresh ticks of an
                 ' unchanged queue.
+                Try
+                    For Each pRow As Object() In pendingRows
+                        Form1.BKKDgv.Rows.Add(pRow)
+                    Next
+                    pendingRows.Clear()
+                    If Not CheckBlockDetect Then CalculateLongJunkSize()
+                Catch ex As Exception
+                    pendingRows.Clear()
+                End Try
                 reserveLST.Clear()
                 _partCounter = 0
                 _LBPart = 0

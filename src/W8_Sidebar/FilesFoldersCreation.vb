@@ -134,13 +134,16 @@ Public NotInheritable Class FilesFoldersCreation
                         If inflat <> "Refresh=0" Then
                             ' Substring(8) skips the eight characters of "Refresh=", so
                             ' "Refresh=5" gives 5. A line that is shorter or isn't a whole number
-                            ' throws, and the outer Catch then skips every later step.
-                            Dim tets As Integer = CInt(inflat.Substring(8))
-                            Form1.refresh__usrSettings = CDec(tets)
-                            ' Minutes to milliseconds: 5 gives 300000. Above 35791 minutes the
-                            ' Integer product overflows and throws.
-                            Form1.TimerRefreshMe.Interval = tets * 60000
-                            Form1.TimerRefreshMe.Start()
+                            ' throws, and the timer is then left stopped while later steps still run.
+                            Try
+                                Dim tets As Integer = CInt(inflat.Substring(8))
+                                Form1.refresh__usrSettings = CDec(tets)
+                                ' Minutes to milliseconds: 5 gives 300000. Above 35791 minutes the
+                                ' Integer product overflows and throws.
+                                Form1.TimerRefreshMe.Interval = tets * 60000
+                                Form1.TimerRefreshMe.Start()
+                            Catch ex As Exception
+                            End Try
                         End If
                     End If
                 End If

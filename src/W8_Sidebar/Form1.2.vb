@@ -637,6 +637,8 @@ Partial Public Class Form1
 
         Finally
             format.Dispose()
+            backbrush.Dispose()
+            forebrush.Dispose()
 
         End Try
     End Sub
@@ -700,6 +702,10 @@ Partial Public Class Form1
 
         Using manifestResourceStream As System.IO.Stream = _
             System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(dllFullName)  'ResourceFilename is fully qualified: "OpenHardwareMonitorLib.OpenHardwareMonitorLib.dll"  
+
+            If manifestResourceStream Is Nothing Then
+                Return Nothing
+            End If
 
 
             ' The upper bound is Length - 1, so the buffer holds exactly Length bytes.

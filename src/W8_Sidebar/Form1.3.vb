@@ -28,8 +28,8 @@ Partial Public Class Form1
         ' ends the drag so the panel stays where it was clamped.
         If xLocTemp < monitorLimit Then Me.Location = New Point(monitorLimit, yLocTemp) : LeftClick(0, 0)
         If xLocTemp > xportwidth Then Me.Location = New Point(xportwidth, yLocTemp) : LeftClick(0, 0)
-        If yLocTemp < monitorLimit Then Me.Location = New Point(xLocTemp, monitorLimit) : LeftClick(0, 0)
-        If yLocTemp > whatLeftUp Then Me.Location = New Point(xLocTemp, whatLeftUp) : LeftClick(0, 0)
+        If yLocTemp < monitorLimit Then Me.Location = New Point(Me.Location.X, monitorLimit) : LeftClick(0, 0)
+        If yLocTemp > whatLeftUp Then Me.Location = New Point(Me.Location.X, whatLeftUp) : LeftClick(0, 0)
     End Sub
 
     ''' <summary>
@@ -583,7 +583,7 @@ Partial Public Class Form1
             If WindUpdatesAvailable = 0 Then
                 fin = "Junk Files" & vbNewLine & GarbSize
             Else
-                ToolTip1.SetToolTip(PictureBoxCleaner, disabledForUpdates)
+                fin = disabledForUpdates
             End If
         End If
         Return fin

@@ -249,7 +249,11 @@ Partial Public Class Form1
         ' stay stopped.
         If proviz.Count > 0 Then
             NumGarbSize = 0L
-            BKKDgv.Rows.Clear()
+            If InvokeRequired Then
+                Invoke(New MethodInvoker(Sub() BKKDgv.Rows.Clear()))
+            Else
+                BKKDgv.Rows.Clear()
+            End If
             ' ktbh must be 0 before the refill starts, so that the single increment in SOBWRK
             ' brings it to 1 and lets FSWRK finish.
             ktbh = 0

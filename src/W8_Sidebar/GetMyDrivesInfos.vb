@@ -28,10 +28,17 @@ Public Class GetMyDrivesInfos
                 ' Unready drives are skipped before VolumeLabel is read.
                 If hdd.IsReady Then
 
+                    Dim label As String
+                    Try
+                        label = hdd.VolumeLabel
+                    Catch
+                        label = ""
+                    End Try
+
                     Dim letter As String = GetLetter(hdd.Name)
                     Form1.AllComputerDrives.Items.Add(letter)
 
-                    Form1.AllVolumeNames.Items.Add(hdd.VolumeLabel)
+                    Form1.AllVolumeNames.Items.Add(label)
                     letter = Nothing
 
 

@@ -89,7 +89,7 @@ Module HardwareTemperature
                 MsgBox(ns(1))
             End If
 
-            Using stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(name)
+            Using stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("W8_Sidebar.OpenHardwareMonitorLib.dll")
                 ' An upper bound of Length - 1 gives exactly Length bytes. Returning inside Using
                 ' still disposes the stream.
                 Dim buf = New Byte(CInt(stream.Length - 1)) {}
@@ -570,11 +570,6 @@ Module HardwareTemperature
                     Try
                         proc.Dispose()
                     Catch ex As Exception
-                    Finally
-                        Try
-                            proc.Kill()
-                        Catch ex As Exception
-                        End Try
                     End Try
                 End If
             Next

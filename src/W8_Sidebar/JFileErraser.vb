@@ -80,8 +80,8 @@ Public NotInheritable Class JFileErraser
         Return IsNotInUse
     End Function
     Private Shared Function JFilesExclusion(ByVal ser As String) As Boolean
-        ' String.StartsWith here is a case-sensitive, culture-sensitive prefix match.
-        Dim withEx As Boolean = ser.StartsWith(ExcludedDir)
+        ' String.StartsWith here is a case-insensitive, ordinal prefix match.
+        Dim withEx As Boolean = ser.StartsWith(ExcludedDir, StringComparison.OrdinalIgnoreCase)
         Return withEx
     End Function
     'Kontroller filennavnet og check om filen er i bruge ved at åbne den med fs. Der tjekkes kun en fil ad gangen men kan laves
@@ -130,10 +130,10 @@ Public NotInheritable Class JFileErraser
                             filesizel = Nothing
                         ElseIf Directory.Exists(readstring) Then
                             Try
-                                ' This overload has no recycle option and deletes the folder
-                                ' permanently. The recycle bin is tried only if it throws.
+                                ' This overload sends the folder to the recycle bin. The
+                                ' wrapper is tried only if it throws.
                                 My.Computer.FileSystem.
-                                    DeleteDirectory(readstring, FileIO.DeleteDirectoryOption.DeleteAllContents)
+                                    DeleteDirectory(readstring, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                             Catch ex As Exception
                                 Try
                                     FileOperationAPIWrapper.MoveToRecycleBin(readstring)

@@ -462,7 +462,7 @@ Module MySysInfos
         If CheckIfNoThreadRunning() = False Then
 
             ' Paired with the EndUpdate that EndWork calls at the end of MainClone.
-            actlist.BeginUpdate()
+            If actlist IsNot Nothing Then actlist.BeginUpdate()
 
             LVWClone.MainClone(False)
         End If
@@ -593,11 +593,11 @@ Module MySysInfos
 
 
     ''' <summary>
-    ''' actlist must not be Nothing, because EndUpdate runs outside any Try. The "OK" texts set here
+    ''' EndUpdate runs outside any Try and is skipped when actlist is Nothing. The "OK" texts set here
     ''' are what ShowStopTHRButton and WatchForEnabledButtons test for.
     ''' </summary>
     Public Sub EndWork(disableBuff As Boolean)
-        actlist.EndUpdate()
+        If actlist IsNot Nothing Then actlist.EndUpdate()
         Try
 
             actlist.Select()

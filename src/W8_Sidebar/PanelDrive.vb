@@ -48,6 +48,8 @@ Public Class PanelDrive
         Catch ex As Exception
         Finally
             tipFormat.Dispose()
+            backBrush.Dispose()
+            textBrush.Dispose()
         End Try
     End Sub
 
@@ -246,7 +248,7 @@ Public Class PanelDrive
             If IsDriveReadable Then
                 ' When the drive is unreadable this returns 0 without calling DRV_NONFREESPACE, so
                 ' _X_FREE and _X_FULL keep older values.
-                Return 0.5F + (100.0F * DRV_NONFREESPACE) / _X_TOTAL
+                Return (100.0F * DRV_NONFREESPACE) / _X_TOTAL
             Else : Return 0
             End If
         End Get

@@ -545,8 +545,8 @@ Public Class PanelInternetSpeed
 
 
     Private Sub GetLastDayTraffic()
-        ' __lastController is set once and never cleared here, so the snapshot is taken at most
-        ' once per panel instance. Each entry holds the adapter description and its received +
+        ' __lastController is cleared outside the last seconds of the month, so the snapshot is
+        ' taken at most once per month end. Each entry holds the adapter description and its received +
         ' sent total as text. An exception ends the loop and keeps the entries already added.
         If Not __lastController Then
 
@@ -577,7 +577,7 @@ Public Class PanelInternetSpeed
             ' then run before AnounceTrafficLimitCondition, which tests __stillraffic.
             Form1.MonthlyTrafficValue = xNetSizeReadable(AdapterMonthlyTraffic)
             __stillraffic = StillTraffic
-            If IsLastMonthSeconds Then GetLastDayTraffic()
+            If IsLastMonthSeconds Then GetLastDayTraffic() Else __lastController = False
             If ShowMonthTraffic Then
                 _trafficSum = xNetSizeReadable(__adaptMonthTraff)
             Else
@@ -1663,8 +1663,9 @@ Public Class PanelInternetSpeed
         NetUpInstanceName = adp
         Set__NetSpeedUpAndDown()
 
-        ' Compares the names just assigned, so this is True whenever the counters were created.
+        ' True only when the named adapter was found in AdapterList and the counters were created.
         Return If( _
+            SelectedNetAdapter IsNot Nothing AndAlso _
             xNetSpeedDown.InstanceName = NetDownInstanceName _
             AndAlso _
             xNetSpeedUp.InstanceName = NetUpInstanceName, True, False)
@@ -1879,10 +1880,10 @@ Public Class PanelInternetSpeed
 
     Private ReadOnly Property KiloMegaDownDiff As Boolean
         Get
-            ' SplitedDownDiff ≥ 1024 means at least 1,048,576 bytes/s. That is the same boundary
+            ' _diffDown / 1024 ≥ 1024 means at least 1,048,576 bytes/s. That is the same boundary
             ' where GetSizeShort moves from its KB branch to its MB branch, so the unit label and
             ' the number agree. Both must change together.
-            Return If(SplitedDownDiff >= 1024, True, False)
+            Return If(_diffDown / 1024 >= 1024, True, False)
         End Get
 
     End Property

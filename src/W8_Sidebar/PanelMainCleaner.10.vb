@@ -40,6 +40,7 @@ Partial Public Class PanelMainCleaner
                 Try ' first level
                     ' The key is opened read-only (False). The search never writes to the
                     ' registry.
+                    If RegSearch1 IsNot Nothing Then RegSearch1.Close()
                     RegSearch1 = clase.OpenSubKey(MyKeys, False)
                     Try
                         ' Any exception while reading values lands in the Catch below. This
@@ -78,6 +79,7 @@ Partial Public Class PanelMainCleaner
                             ' loop then throws, and its Catch moves on to the next sibling. If
                             ' access is denied, the exception goes to this level's empty Catch,
                             ' which also moves on to the next sibling.
+                            If RegSearch2 IsNot Nothing Then RegSearch2.Close()
                             RegSearch2 = clase.OpenSubKey(SubKeys1, False)
                             Try
                                 For Each value As String In RegSearch2.GetValueNames
@@ -108,6 +110,7 @@ Partial Public Class PanelMainCleaner
                                 Try ' Third Level
                                     ' The third level is opened read-only from clase with its full
                                     ' relative path, in the same way as the second.
+                                    If RegSearch3 IsNot Nothing Then RegSearch3.Close()
                                     RegSearch3 = clase.OpenSubKey(SubKeys2, False)
                                     Try
                                         For Each value As String In RegSearch3.GetValueNames
@@ -132,6 +135,7 @@ Partial Public Class PanelMainCleaner
                                         Try ' Fourth Level
                                             ' The fourth level uses the same read-only open from
                                             ' clase with the longer path.
+                                            If RegSearch4 IsNot Nothing Then RegSearch4.Close()
                                             RegSearch4 = clase.OpenSubKey(SubKeys3, False)
                                             Try
                                                 For Each value As String In RegSearch4.GetValueNames
@@ -156,6 +160,7 @@ Partial Public Class PanelMainCleaner
                                                 Try ' Fifth Level
                                                     ' The fifth level uses the same read-only open from
                                                     ' clase.
+                                                    If RegSearch5 IsNot Nothing Then RegSearch5.Close()
                                                     RegSearch5 = clase.OpenSubKey(SubKeys4, False)
                                                     Try
                                                         For Each value As String In RegSearch5.GetValueNames
@@ -180,6 +185,7 @@ Partial Public Class PanelMainCleaner
                                                         Try 'Sixth Level
                                                             ' The sixth level uses the same read-only open from
                                                             ' clase.
+                                                            If RegSearch6 IsNot Nothing Then RegSearch6.Close()
                                                             RegSearch6 = clase.OpenSubKey(SubKeys5, False)
                                                             Try
                                                                 For Each value As String In RegSearch6.GetValueNames
@@ -204,6 +210,7 @@ Partial Public Class PanelMainCleaner
                                                                 Try 'Seventh Level
                                                                     ' The seventh level uses the same read-only open
                                                                     ' from clase.
+                                                                    If RegSearch7 IsNot Nothing Then RegSearch7.Close()
                                                                     RegSearch7 = clase.OpenSubKey(SubKeys6, False)
                                                                     Try
                                                                         For Each value As String In RegSearch7.GetValueNames
@@ -228,6 +235,7 @@ Partial Public Class PanelMainCleaner
                                                                         Try 'Eighth Level
                                                                             ' The eighth level uses the same read-only open from
                                                                             ' clase.
+                                                                            If RegSearch8 IsNot Nothing Then RegSearch8.Close()
                                                                             RegSearch8 = clase.OpenSubKey(SubKeys7, False)
                                                                             Try
                                                                                 For Each value As String In RegSearch8.GetValueNames
@@ -256,6 +264,7 @@ Partial Public Class PanelMainCleaner
                                                                                     ' This is the deepest level. Only its value names
                                                                                     ' and data are searched. Anything below it is never
                                                                                     ' visited.
+                                                                                    If RegSearch9 IsNot Nothing Then RegSearch9.Close()
                                                                                     RegSearch9 = clase.OpenSubKey(SubKeys8, False)
                                                                                     Try
                                                                                         For Each value As String In RegSearch9.GetValueNames
@@ -308,15 +317,15 @@ Partial Public Class PanelMainCleaner
 
                 End Try
             Next
-            RegSearch9.Close()
-            RegSearch8.Close()
-            RegSearch7.Close()
-            RegSearch6.Close()
-            RegSearch5.Close()
-            RegSearch4.Close()
-            RegSearch3.Close()
-            RegSearch2.Close()
-            RegSearch1.Close()
+            If RegSearch9 IsNot Nothing Then RegSearch9.Close()
+            If RegSearch8 IsNot Nothing Then RegSearch8.Close()
+            If RegSearch7 IsNot Nothing Then RegSearch7.Close()
+            If RegSearch6 IsNot Nothing Then RegSearch6.Close()
+            If RegSearch5 IsNot Nothing Then RegSearch5.Close()
+            If RegSearch4 IsNot Nothing Then RegSearch4.Close()
+            If RegSearch3 IsNot Nothing Then RegSearch3.Close()
+            If RegSearch2 IsNot Nothing Then RegSearch2.Close()
+            If RegSearch1 IsNot Nothing Then RegSearch1.Close()
         Catch ex As Exception
 
         End Try

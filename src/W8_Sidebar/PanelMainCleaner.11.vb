@@ -37,6 +37,7 @@ Partial Public Class PanelMainCleaner
                 Try
                     ' Opened read-only. Denied access throws here, and the Catch at the end of
                     ' this loop body moves on to the next key.
+                    If CurSubKey IsNot Nothing Then CurSubKey.Close()
                     CurSubKey = clase.OpenSubKey(subKeyName, False)
                     Try
                         For Each subValueName In CurSubKey.GetValueNames
@@ -74,6 +75,7 @@ Partial Public Class PanelMainCleaner
                             DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & XCurSubKey, String.Empty, String.Empty})
                         End If
                         Try
+                            If CurSubSubKey IsNot Nothing Then CurSubSubKey.Close()
                             CurSubSubKey = clase.OpenSubKey(XCurSubKey, False)
                             Try
                                 For Each subValueName In CurSubSubKey.GetValueNames
@@ -96,6 +98,7 @@ Partial Public Class PanelMainCleaner
                                     DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & BCurSubKey, String.Empty, String.Empty})
                                 End If
                                 Try
+                                    If BCurSubSubSubKey IsNot Nothing Then BCurSubSubSubKey.Close()
                                     BCurSubSubSubKey = clase.OpenSubKey(BCurSubKey, False)
                                     Try
                                         For Each subValueName In BCurSubSubSubKey.GetValueNames
@@ -118,6 +121,7 @@ Partial Public Class PanelMainCleaner
                                             DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & CCurSubKey, String.Empty, String.Empty})
                                         End If
                                         Try
+                                            If DCurSubSubSubSubKey IsNot Nothing Then DCurSubSubSubSubKey.Close()
                                             DCurSubSubSubSubKey = clase.OpenSubKey(CCurSubKey, False)
                                             Try
                                                 For Each subValueName In DCurSubSubSubSubKey.GetValueNames
@@ -140,6 +144,7 @@ Partial Public Class PanelMainCleaner
                                                     DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & DCurSubKey, String.Empty, String.Empty})
                                                 End If
                                                 Try
+                                                    If ECurSubSubSubSubSubKey IsNot Nothing Then ECurSubSubSubSubSubKey.Close()
                                                     ECurSubSubSubSubSubKey = clase.OpenSubKey(DCurSubKey, False)
                                                     Try
                                                         For Each subValueName In ECurSubSubSubSubSubKey.GetValueNames
@@ -162,6 +167,7 @@ Partial Public Class PanelMainCleaner
                                                             DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & ECurSubKey, String.Empty, String.Empty})
                                                         End If
                                                         Try
+                                                            If GCurSubSubSubSubSubSubKey IsNot Nothing Then GCurSubSubSubSubSubSubKey.Close()
                                                             GCurSubSubSubSubSubSubKey = clase.OpenSubKey(ECurSubKey, False)
                                                             Try
                                                                 For Each subValueName In GCurSubSubSubSubSubSubKey.GetValueNames
@@ -184,6 +190,7 @@ Partial Public Class PanelMainCleaner
                                                                     DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & FCurSubKey, String.Empty, String.Empty})
                                                                 End If
                                                                 Try
+                                                                    If FCurSubSubSubSubSubSubSubKey IsNot Nothing Then FCurSubSubSubSubSubSubSubKey.Close()
                                                                     FCurSubSubSubSubSubSubSubKey = clase.OpenSubKey(FCurSubKey, False)
                                                                     Try
                                                                         For Each subValueName In FCurSubSubSubSubSubSubSubKey.GetValueNames
@@ -206,6 +213,7 @@ Partial Public Class PanelMainCleaner
                                                                             DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & GCurSubKey, String.Empty, String.Empty})
                                                                         End If
                                                                         Try
+                                                                            If HCurSubSubSubSubSubSubSubSubKey IsNot Nothing Then HCurSubSubSubSubSubSubSubSubKey.Close()
                                                                             HCurSubSubSubSubSubSubSubSubKey = clase.OpenSubKey(GCurSubKey, False)
                                                                             Try
                                                                                 For Each subValueName In HCurSubSubSubSubSubSubSubSubKey.GetValueNames
@@ -231,6 +239,7 @@ Partial Public Class PanelMainCleaner
                                                                                     ' Ninth and last level: its values are searched but
                                                                                     ' its subkeys are never listed, so anything deeper
                                                                                     ' is not seen.
+                                                                                    If ICurSubSubSubSubSubSubSubSubSubKey IsNot Nothing Then ICurSubSubSubSubSubSubSubSubSubKey.Close()
                                                                                     ICurSubSubSubSubSubSubSubSubSubKey = clase.OpenSubKey(HCurSubKey, False)
                                                                                     Try
                                                                                         For Each subValueName In ICurSubSubSubSubSubSubSubSubSubKey.GetValueNames
@@ -272,15 +281,15 @@ Partial Public Class PanelMainCleaner
                 Catch ex As Exception
                 End Try
             Next
-            ICurSubSubSubSubSubSubSubSubSubKey.Close()
-            HCurSubSubSubSubSubSubSubSubKey.Close()
-            FCurSubSubSubSubSubSubSubKey.Close()
-            GCurSubSubSubSubSubSubKey.Close()
-            ECurSubSubSubSubSubKey.Close()
-            DCurSubSubSubSubKey.Close()
-            BCurSubSubSubKey.Close()
-            CurSubSubKey.Close()
-            CurSubKey.Close()
+            If ICurSubSubSubSubSubSubSubSubSubKey IsNot Nothing Then ICurSubSubSubSubSubSubSubSubSubKey.Close()
+            If HCurSubSubSubSubSubSubSubSubKey IsNot Nothing Then HCurSubSubSubSubSubSubSubSubKey.Close()
+            If FCurSubSubSubSubSubSubSubKey IsNot Nothing Then FCurSubSubSubSubSubSubSubKey.Close()
+            If GCurSubSubSubSubSubSubKey IsNot Nothing Then GCurSubSubSubSubSubSubKey.Close()
+            If ECurSubSubSubSubSubKey IsNot Nothing Then ECurSubSubSubSubSubKey.Close()
+            If DCurSubSubSubSubKey IsNot Nothing Then DCurSubSubSubSubKey.Close()
+            If BCurSubSubSubKey IsNot Nothing Then BCurSubSubSubKey.Close()
+            If CurSubSubKey IsNot Nothing Then CurSubSubKey.Close()
+            If CurSubKey IsNot Nothing Then CurSubKey.Close()
 
         Catch ex As Exception
         End Try

@@ -139,7 +139,8 @@ Public Class W8CleanerTests
     Public Sub RegistrySearchFindsAValueThatDeleteSelectedValueRemoves()
         Using key As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\W8CleanSearch")
             key.SetValue("w8cleanfindme", "one")
-            key.SetValue("kept", "two")
+            ' Its data is the empty text that the found row shows: only the name chooses the value.
+            key.SetValue("kept", "")
         End Using
         Dim pan As PanelMainCleaner = OpenCleaner(True)
         Run(Sub()

@@ -120,11 +120,12 @@ Partial Public Class PanelMainCleaner
                     DGVmCleaner.Rows.Add(words)
                     LabelCFoundBytes.Text = DGVmCleaner.Rows.Count.ToString() & " Invalid Registry Keys"
                 Next
-                ' An exception in the restore is swallowed here, which skips the remaining rows
-                ' and the "Restore OK" label.
+                ' An exception in the restore ends it here, which skips the remaining rows and the
+                ' "Restore OK" label, and its message is shown to the user.
                 RestoreRegFromBackUp()
                 Fllnmne.Clear()
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
@@ -250,12 +251,16 @@ Partial Public Class PanelMainCleaner
                 ' as a whole tree.
                 objSubKey = objParentKey.CreateSubKey(SubKeyName)
             End If
-            objSubKey.SetValue(ValueName, Value)
+            Try
+                objSubKey.SetValue(ValueName, Value)
+            Finally
+                objSubKey.Close()
+            End Try
             WriteOK = True
         Catch ex As Exception
             WriteOK = False
         End Try
-        Return True
+        Return WriteOK
     End Function
 #End Region
 
@@ -327,9 +332,8 @@ Partial Public Class PanelMainCleaner
                     Names = regKeyToDel.GetValueNames()
                     For Each nnmmee As String In Names
                         Dim vllaalu As String = regKeyToDel.GetValue(nnmmee).ToString()
-                        ' A value is deleted when its name matches or its data text equals truval,
-                        ' so other values in the key with the same data are deleted too.
-                        If nnmmee = vval Or vllaalu = truval Then
+                        ' A value is deleted only when its name matches.
+                        If nnmmee = vval Then
                             regKeyToDel.DeleteValue(nnmmee)
                         End If
                         vllaalu = Nothing
@@ -344,7 +348,7 @@ Partial Public Class PanelMainCleaner
                     Names = regKeyToDel.GetValueNames()
                     For Each nnmmee As String In Names
                         Dim vllaalu As String = regKeyToDel.GetValue(nnmmee).ToString()
-                        If nnmmee = vval Or vllaalu = truval Then
+                        If nnmmee = vval Then
                             regKeyToDel.DeleteValue(nnmmee)
                         End If
                         vllaalu = Nothing
@@ -359,11 +363,12 @@ Partial Public Class PanelMainCleaner
                     Names = regKeyToDel.GetValueNames()
                     For Each nnmmee As String In Names
                         Dim vllaalu As String = regKeyToDel.GetValue(nnmmee).ToString()
-                        If nnmmee = vval Or vllaalu = truval Then
+                        If nnmmee = vval Then
                             ' A key that holds both "lastTryDate" and "Port" values is deleted as
                             ' a whole tree instead of the single value.
                             If Names.Contains("lastTryDate") AndAlso Names.Contains("Port") Then
                                 Microsoft.Win32.Registry.Users.DeleteSubKeyTree(KKK)
+                                Exit For
                             Else
                                 regKeyToDel.DeleteValue(nnmmee)
                             End If
@@ -380,7 +385,7 @@ Partial Public Class PanelMainCleaner
                     Names = regKeyToDel.GetValueNames()
                     For Each nnmmee As String In Names
                         Dim vllaalu As String = regKeyToDel.GetValue(nnmmee).ToString()
-                        If nnmmee = vval Or vllaalu = truval Then
+                        If nnmmee = vval Then
                             regKeyToDel.DeleteValue(nnmmee)
                         End If
                         vllaalu = Nothing

@@ -424,7 +424,7 @@ Public Class clearJMemory
         ' Passing -1 for both sizes asks Windows to remove as many pages as it can from this
         ' process's working set. The pages are trimmed, not freed, and come back on their next
         ' use.
-        NativeMethods.SetProcessWorkingSetSize(MainHandle, -1, -1)
+        NativeMethods.SetProcessWorkingSetSize(MainHandle, New IntPtr(-1), New IntPtr(-1))
     End Sub
 
     Private Class NativeMethods
@@ -440,8 +440,8 @@ Public Class clearJMemory
         <DllImport("KERNEL32.DLL", EntryPoint:="SetProcessWorkingSetSize", _
         SetLastError:=True, CallingConvention:=CallingConvention.StdCall)> _
         Friend Shared Function SetProcessWorkingSetSize(ByVal pProcess As IntPtr, _
-                                                        ByVal dwMinimumWorkingSetSize As Integer,
-                                                        ByVal dwMaximumWorkingSetSize As Integer) As Boolean
+                                                        ByVal dwMinimumWorkingSetSize As IntPtr,
+                                                        ByVal dwMaximumWorkingSetSize As IntPtr) As Boolean
         End Function
 
         '<summary>

@@ -15,6 +15,7 @@ Partial Public Class PanelMainCleaner
         With Me.CreateGraphics()
             Dim pn As System.Drawing.Pen = New Pen(Color.FromArgb(64, 64, 64), 1)
             .DrawLine(pn, 3, 36, Me.Width - 3, 36)
+            pn.Dispose()
             .Dispose()
         End With
         MyBase.OnPaint(e)
@@ -30,6 +31,7 @@ Partial Public Class PanelMainCleaner
         ' first paint.
         Dim brush As New SolidBrush(SetDGVBackColor)
         Dim sf As New StringFormat()
+        Dim wf As New Font("Wingdings", Me.Font.Size, FontStyle.Bold)
         sf.Alignment = StringAlignment.Center
         sf.LineAlignment = StringAlignment.Center
         ' The measure width is the panel's width, so wrapping is judged against the whole panel
@@ -40,14 +42,14 @@ Partial Public Class PanelMainCleaner
             ' The mark cell is shifted down by a tenth of the height (13 \ 10 = 1 px) to centre
             ' the glyph in the box. Checked boxes get a red mark when enabled and a gray mark when
             ' disabled.
-            pevent.Graphics.DrawString(Chr(252), New Font("Wingdings", Me.Font.Size, FontStyle.Bold), Brushes.Red, New Rectangle(0, height \ 10, height, height), sf)
+            pevent.Graphics.DrawString(Chr(252), wf, Brushes.Red, New Rectangle(0, height \ 10, height, height), sf)
             pevent.Graphics.DrawRectangle(SystemPens.ControlDarkDark, New Rectangle(0, 0, height - 1, height - 1))
             pevent.Graphics.DrawString(cb.Text, cb.Font, Brushes.White, height, 0)
         ElseIf cb.Enabled Then
             pevent.Graphics.DrawRectangle(SystemPens.ControlDarkDark, New Rectangle(0, 0, height - 1, height - 1))
             pevent.Graphics.DrawString(cb.Text, cb.Font, Brushes.Gray, height, 0)
         ElseIf cb.Checked And Not (cb.Enabled) Then
-            pevent.Graphics.DrawString(Chr(252), New Font("Wingdings", Me.Font.Size, FontStyle.Bold), Brushes.Gray, New Rectangle(0, height \ 10, height, height), sf)
+            pevent.Graphics.DrawString(Chr(252), wf, Brushes.Gray, New Rectangle(0, height \ 10, height, height), sf)
             pevent.Graphics.DrawRectangle(SystemPens.ControlDarkDark, New Rectangle(0, 0, height - 1, height - 1))
             pevent.Graphics.DrawString(cb.Text, cb.Font, Brushes.Gray, height, 0)
         Else
@@ -55,6 +57,8 @@ Partial Public Class PanelMainCleaner
             pevent.Graphics.DrawString(cb.Text, cb.Font, Brushes.Gray, height, 0)
         End If
         brush.Dispose()
+        wf.Dispose()
+        sf.Dispose()
     End Sub
 #End Region
 #Region "Constructor"
@@ -132,6 +136,10 @@ Partial Public Class PanelMainCleaner
         ' Waits 200 ms so the constructor has returned before the scan begins. The scan runs on
         ' the UI thread whenever InvokeRequired reports it is needed.
         System.Threading.Thread.Sleep(200)
+        Do While Not Me.IsHandleCreated AndAlso Me.Parent IsNot Nothing
+            If Me.IsDisposed Then Return
+            System.Threading.Thread.Sleep(50)
+        Loop
         Try
             If Me.InvokeRequired Then
                 Dim d As New MethodInvoker(AddressOf rCheckEnabledTask)

@@ -291,8 +291,8 @@ Partial Public Class PanelMainCleaner
 
             Try
 
-                ' Quotes are added only when the path already contains a double quote. A failure
-                ' to open Explorer is ignored.
+                ' Quotes are added when the path contains a space or a comma. A failure to open
+                ' Explorer is ignored.
                 cnt = GetDoublequotesString(DGVmCleaner.Rows(e.RowIndex).Cells(1).Value.ToString)
 
                 Process.Start("Explorer.exe", String.Format("/select,{0}", cnt))
@@ -469,7 +469,7 @@ Partial Public Class PanelMainCleaner
 
     Private Function GetDoublequotesString(wstr As String) As String
 
-        If wstr.Contains(Chr(34)) Then
+        If wstr.Contains(" ") OrElse wstr.Contains(",") Then
 
             Try
 

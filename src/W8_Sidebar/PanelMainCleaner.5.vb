@@ -208,6 +208,7 @@ Partial Public Class PanelMainCleaner
             AddwMouseEnterHandlers()
         ElseIf Me.Visible = False Then
             checkerwho = 1
+            RegSearchTime.Reset()
         End If
         Application.DoEvents()
         RegSearchTime.Start()

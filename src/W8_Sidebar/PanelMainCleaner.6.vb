@@ -34,6 +34,7 @@ Partial Public Class PanelMainCleaner
                 Dim RegKeyOfFileExtsSubKeys As String() = RegKeyOfFileExts.GetSubKeyNames    'Getting all subkay names in folder
                 ' CountA is the number of per-program subkeys under this extension.
                 CountA = RegKeyOfFileExtsSubKeys.Count 'Counting stringts in folder
+                CountB = 0
                 For Each _openWShub In RegKeyOfFileExts.GetSubKeyNames
                     Dim StringWithAppName As String = _openWShub
                     Dim CuNewAppName As Microsoft.Win32.RegistryKey = Registry.CurrentUser.OpenSubKey(keytoexfileexts + "\" + StringWithFileExt + "\" + StringWithAppName, False)
@@ -92,12 +93,12 @@ Partial Public Class PanelMainCleaner
                     If RegKeyOfMountPoints2.SubKeyCount > 1 Then
                         ' The "" default covers a missing value. Only values containing a
                         ' backslash are treated as paths and checked.
-                        Dim MountPointsDefaultIcon = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\" + keytoexMountPoints2 + "\" + StringWithMountPoints2Name + "\_Autorun\DefaultIcon", "", "").ToString
-                        Dim MountPointsutoRunCommand = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\" + keytoexMountPoints2 + "\" + StringWithMountPoints2Name + "\shell\AutoRun\command", "", "").ToString
+                        Dim MountPointsDefaultIcon = Convert.ToString(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\" + keytoexMountPoints2 + "\" + StringWithMountPoints2Name + "\_Autorun\DefaultIcon", "", ""))
+                        Dim MountPointsutoRunCommand = Convert.ToString(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\" + keytoexMountPoints2 + "\" + StringWithMountPoints2Name + "\shell\AutoRun\command", "", ""))
                         If MountPointsDefaultIcon.Contains("\") Then
                             If Not CheckPathFunction(MountPointsDefaultIcon) Then
                                 ListOfJunkRegForMain.Add(New String() {"HKCU: " + keytoexMountPoints2 + "\" + StringWithMountPoints2Name + "\_Autorun\DefaultIcon\", "Empty", MountPointsDefaultIcon.ToString})
-                                DGVmCleaner.Invoke(New JunkRegClbck(AddressOf DGVFillRegistry), "HKCU: " + keytoexMountPoints2 + "\" + StringWithMountPoints2Name + "\_Autorun\DefaultIcon\", "Empty", MountPointsDefaultIcon.ToString)
+                                If checkerwho = 0 Then DGVmCleaner.Invoke(New JunkRegClbck(AddressOf DGVFillRegistry), "HKCU: " + keytoexMountPoints2 + "\" + StringWithMountPoints2Name + "\_Autorun\DefaultIcon\", "Empty", MountPointsDefaultIcon.ToString)
                             End If
                         End If
                         If MountPointsutoRunCommand.Contains("\") Then
@@ -220,13 +221,13 @@ Partial Public Class PanelMainCleaner
                             If NewString.Contains("%") Then NewString = NewString.Substring(0, NewString.IndexOf("%") - 1)
                             ' A second c:\ found after index 1 is taken as an argument path. The
                             ' string is cut one character before it.
-                            If (NewString.ToLower.LastIndexOf("c:\") > 1) Then NewString = NewString.Substring(0, NewString.LastIndexOf("c:\") - 1)
+                            If (NewString.ToLower.LastIndexOf("c:\") > 1) Then NewString = NewString.Substring(0, NewString.ToLower.LastIndexOf("c:\") - 1)
                             ' A space after the last backslash is taken to start the arguments,
                             ' and the string is trimmed at that space.
                             If (NewString.LastIndexOf(" ") > NewString.LastIndexOf("\")) Then
-                                Dim NewNewString As String = NewString.Substring(NewString.LastIndexOf("\"), NewString.LastIndexOf(" "))
+                                Dim NewNewString As String = NewString.Substring(NewString.LastIndexOf("\"))
                                 Dim SpaceIndex As Integer = NewNewString.IndexOf(" ")
-                                NewString = NewString.Substring(0, SpaceIndex)
+                                NewString = NewString.Substring(0, NewString.LastIndexOf("\") + SpaceIndex)
                             End If
                             ' The entry is listed only when the path is on c:\ and both
                             ' CheckPathFunction and GetRealStringFunction return False.
@@ -288,11 +289,11 @@ Partial Public Class PanelMainCleaner
                             If NewAppString.Contains("""") Then NewAppString = NewAppString.Substring(0, NewAppString.IndexOf(""""))
                             If NewAppString.Contains("/") Then NewAppString = NewAppString.Substring(0, NewAppString.IndexOf("/") - 1)
                             If NewAppString.Contains("%") Then NewAppString = NewAppString.Substring(0, NewAppString.IndexOf("%") - 1)
-                            If (NewAppString.ToLower.LastIndexOf("c:\") > 1) Then NewAppString = NewAppString.Substring(0, NewAppString.LastIndexOf("c:\") - 1)
+                            If (NewAppString.ToLower.LastIndexOf("c:\") > 1) Then NewAppString = NewAppString.Substring(0, NewAppString.ToLower.LastIndexOf("c:\") - 1)
                             If (NewAppString.LastIndexOf(" ") > NewAppString.LastIndexOf("\")) Then
-                                Dim NewNewAppString As String = NewAppString.Substring(NewAppString.LastIndexOf("\"), NewAppString.LastIndexOf(" "))
+                                Dim NewNewAppString As String = NewAppString.Substring(NewAppString.LastIndexOf("\"))
                                 Dim SpaceAppIndex As Integer = NewNewAppString.IndexOf(" ")
-                                NewAppString = NewAppString.Substring(0, SpaceAppIndex)
+                                NewAppString = NewAppString.Substring(0, NewAppString.LastIndexOf("\") + SpaceAppIndex)
                             End If
                             If NewAppString.ToLower.StartsWith("c:\") AndAlso (Not CheckPathFunction(NewAppString)) AndAlso (Not GetRealStringFunction(NewAppString)) Then
                                 ListOfJunkRegForMain.Add(New String() {"HKCR: " + Applications + "\" + _SubKey_App + "\" + _App_in_sub_key + "\Open\Command", "", StringToDefault2Open})
@@ -429,10 +430,10 @@ Partial Public Class PanelMainCleaner
                 If StringWithMountPoints2UserName.Length = 1 Then
                     Dim RegKeyOfMountPoints2 As Microsoft.Win32.RegistryKey = RegUserMountPoints2.OpenSubKey(StringWithMountPoints2UserName, False) 'Opening first subkey (SearchName)
                     If RegKeyOfMountPoints2.SubKeyCount > 1 Then
-                        ' CStr is used here instead of ToString. Only values containing a
+                        ' Convert.ToString is used here instead of ToString. Only values containing a
                         ' backslash are path-checked.
-                        Dim MountPointsDefaultIcon = CStr(My.Computer.Registry.GetValue("HKEY_USERS\" + keytoUserMountPoints2 + "\" + StringWithMountPoints2UserName + "\_Autorun\DefaultIcon", "", ""))
-                        Dim MountPointsutoRunCommand = CStr(My.Computer.Registry.GetValue("HKEY_USERS\" + keytoUserMountPoints2 + "\" + StringWithMountPoints2UserName + "\shell\AutoRun\command", "", ""))
+                        Dim MountPointsDefaultIcon = Convert.ToString(My.Computer.Registry.GetValue("HKEY_USERS\" + keytoUserMountPoints2 + "\" + StringWithMountPoints2UserName + "\_Autorun\DefaultIcon", "", ""))
+                        Dim MountPointsutoRunCommand = Convert.ToString(My.Computer.Registry.GetValue("HKEY_USERS\" + keytoUserMountPoints2 + "\" + StringWithMountPoints2UserName + "\shell\AutoRun\command", "", ""))
                         If MountPointsDefaultIcon.Contains("\") Then
                             If Not CheckPathFunction(MountPointsDefaultIcon) Then
                                 ListOfJunkRegForMain.Add(New String() {"HKUS: " + keytoUserMountPoints2 + "\" + StringWithMountPoints2UserName + "\_Autorun\DefaultIcon\", "Empty", MountPointsDefaultIcon.ToString})

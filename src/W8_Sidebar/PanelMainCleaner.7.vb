@@ -160,10 +160,12 @@ Partial Public Class PanelMainCleaner
     Private Function GetRealStringFunction(ByRef apath As String) As Boolean
         Dim strarr As String() = New String() {".exe", ".msc", ".dll"}
         For Each strv As String In strarr
-            apath = apath & strv
-            If File.Exists(apath) = True Then Exit For
+            If File.Exists(apath & strv) = True Then
+                apath = apath & strv
+                Return True
+            End If
         Next
-        Return File.Exists(apath)
+        Return False
     End Function
     <Security.Permissions.PermissionSet(Security.Permissions.SecurityAction.Demand, Name:="FullTrust")>
     Private Function CheckPathFunction(ByRef path As String) As Boolean

@@ -121,6 +121,7 @@ Partial Public Class PanelMainCleaner
                         Next
                     Catch ex As Exception
                         EX1 = ex
+                        If G1 IsNot Nothing Then G1.Close()
                         ' Any failure while reading this key's values skips its remaining values
                         ' and its whole subtree, and continues with the next first-level subkey.
                         Continue For
@@ -151,6 +152,7 @@ Partial Public Class PanelMainCleaner
                                 Next
                             Catch ex As Exception
                                 EX2 = ex
+                                If G2 IsNot Nothing Then G2.Close()
                                 ' This continues the AR4 loop, so a second-level key whose values
                                 ' fail is skipped with its subtree while its siblings are still
                                 ' searched. Each deeper level's Continue For does the same on its
@@ -182,6 +184,7 @@ Partial Public Class PanelMainCleaner
                                         Next
                                     Catch ex As Exception
                                         EX3 = ex
+                                        If G3 IsNot Nothing Then G3.Close()
                                         Continue For
                                     End Try
 
@@ -208,6 +211,7 @@ Partial Public Class PanelMainCleaner
                                                 Next
                                             Catch ex As Exception
                                                 EX4 = ex
+                                                If G4 IsNot Nothing Then G4.Close()
                                                 Continue For
                                             End Try
                                             If G4.SubKeyCount = 0 Then
@@ -233,6 +237,7 @@ Partial Public Class PanelMainCleaner
                                                         Next
                                                     Catch ex As Exception
                                                         EX5 = ex
+                                                        If G5 IsNot Nothing Then G5.Close()
                                                         Continue For
                                                     End Try
                                                     If G5.SubKeyCount = 0 Then
@@ -258,6 +263,7 @@ Partial Public Class PanelMainCleaner
                                                                 Next
                                                             Catch ex As Exception
                                                                 EX6 = ex
+                                                                If G6 IsNot Nothing Then G6.Close()
                                                                 Continue For
                                                             End Try
                                                             If G6.SubKeyCount = 0 Then
@@ -283,6 +289,7 @@ Partial Public Class PanelMainCleaner
                                                                         Next
                                                                     Catch ex As Exception
                                                                         EX7 = ex
+                                                                        If G7 IsNot Nothing Then G7.Close()
                                                                         Continue For
                                                                     End Try
                                                                     If G7.SubKeyCount = 0 Then
@@ -308,6 +315,7 @@ Partial Public Class PanelMainCleaner
                                                                                 Next
                                                                             Catch ex As Exception
                                                                                 EX8 = ex
+                                                                                If G8 IsNot Nothing Then G8.Close()
                                                                                 Continue For
                                                                             End Try
                                                                             If G8.SubKeyCount = 0 Then
@@ -340,6 +348,7 @@ Partial Public Class PanelMainCleaner
                                                                                         ' follows the value loop at this level.
                                                                                         EX18 = ex
                                                                                     End Try
+                                                                                    If G9 IsNot Nothing Then G9.Close()
 
                                                                                 Catch ex As Exception
                                                                                     ' A ninth-level key that cannot be opened is
@@ -349,37 +358,44 @@ Partial Public Class PanelMainCleaner
                                                                                 End Try
 
                                                                             Next
+                                                                            G8.Close()
 
                                                                         Catch ex As Exception
                                                                             EX9 = ex
                                                                         End Try
 
                                                                     Next
+                                                                    G7.Close()
 
                                                                 Catch ex As Exception
                                                                     EX10 = ex
                                                                 End Try
                                                             Next
+                                                            G6.Close()
 
                                                         Catch ex As Exception
                                                             EX11 = ex
                                                         End Try
                                                     Next
+                                                    G5.Close()
 
                                                 Catch ex As Exception
                                                     EX12 = ex
                                                 End Try
                                             Next
+                                            G4.Close()
 
                                         Catch ex As Exception
                                             EX13 = ex
                                         End Try
                                     Next
+                                    G3.Close()
 
                                 Catch ex As Exception
                                     EX14 = ex
                                 End Try
                             Next
+                            G2.Close()
 
                         Catch ex As Exception
                             ' A failure opening or walking a second-level key drops only that
@@ -387,6 +403,7 @@ Partial Public Class PanelMainCleaner
                             EX15 = ex
                         End Try
                     Next
+                    G1.Close()
 
                 Catch ex As Exception
                     ' A failure on a first-level key drops only that key, and the loop goes on
@@ -394,15 +411,15 @@ Partial Public Class PanelMainCleaner
                     EX16 = ex
                 End Try
             Next
-            G9.Close()
-            G8.Close()
-            G7.Close()
-            G6.Close()
-            G5.Close()
-            G4.Close()
-            G3.Close()
-            G2.Close()
-            G1.Close()
+            If G9 IsNot Nothing Then G9.Close()
+            If G8 IsNot Nothing Then G8.Close()
+            If G7 IsNot Nothing Then G7.Close()
+            If G6 IsNot Nothing Then G6.Close()
+            If G5 IsNot Nothing Then G5.Close()
+            If G4 IsNot Nothing Then G4.Close()
+            If G3 IsNot Nothing Then G3.Close()
+            If G2 IsNot Nothing Then G2.Close()
+            If G1 IsNot Nothing Then G1.Close()
 
         Catch ex As Exception
             ' Any exception that escapes the loops ends the walk but is not passed to the caller,

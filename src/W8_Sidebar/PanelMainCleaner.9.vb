@@ -36,6 +36,7 @@ Partial Public Class PanelMainCleaner
                 ' Try and ends the whole search.
                 If entrada.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & entrada, "", ""})
                 Try
+                    If clsid IsNot Nothing Then clsid.Close()
                     clsid = clase.OpenSubKey(entrada, False)
                     Try
                         Dim entrada0 As String
@@ -71,6 +72,7 @@ Partial Public Class PanelMainCleaner
                             ' than from its parent key. With entrada "Software" and sknc "Classes"
                             ' this opens "Software\Classes". The False argument opens it
                             ' read-only.
+                            If clsid1 IsNot Nothing Then clsid1.Close()
                             clsid1 = clase.OpenSubKey(serv2, False)
                             Try
                                 Dim entrada3 As String
@@ -92,6 +94,7 @@ Partial Public Class PanelMainCleaner
 
                                 If sknc3.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv3, "", ""})
                                 Try
+                                    If clsid2 IsNot Nothing Then clsid2.Close()
                                     clsid2 = clase.OpenSubKey(serv3, False)
                                     Try
                                         Dim entrada4 As String
@@ -114,6 +117,7 @@ Partial Public Class PanelMainCleaner
 
                                         If sknc4.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv4, "", ""})
                                         Try
+                                            If clsid3 IsNot Nothing Then clsid3.Close()
                                             clsid3 = clase.OpenSubKey(serv4, False)
 
                                             Try
@@ -137,6 +141,7 @@ Partial Public Class PanelMainCleaner
 
                                                 If sknc5.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv5, "", ""})
                                                 Try
+                                                    If clsid4 IsNot Nothing Then clsid4.Close()
                                                     clsid4 = clase.OpenSubKey(serv5, False)
                                                     Try
                                                         Dim entrada6 As String
@@ -159,6 +164,7 @@ Partial Public Class PanelMainCleaner
 
                                                         If sknc6.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv6, "", ""})
                                                         Try
+                                                            If clsid5 IsNot Nothing Then clsid5.Close()
                                                             clsid5 = clase.OpenSubKey(serv6, False)
                                                             Try
                                                                 Dim entrada7 As String
@@ -181,6 +187,7 @@ Partial Public Class PanelMainCleaner
 
                                                                 If sknc7.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv7, "", ""})
                                                                 Try
+                                                                    If clsid6 IsNot Nothing Then clsid6.Close()
                                                                     clsid6 = clase.OpenSubKey(serv7, False)
                                                                     Try
                                                                         Dim entrada8 As String
@@ -203,6 +210,7 @@ Partial Public Class PanelMainCleaner
 
                                                                         If sknc8.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv8, "", ""})
                                                                         Try
+                                                                            If clsid8 IsNot Nothing Then clsid8.Close()
                                                                             clsid8 = clase.OpenSubKey(serv8, False)
                                                                             Try
                                                                                 Dim entrada9 As String
@@ -228,6 +236,7 @@ Partial Public Class PanelMainCleaner
                                                                                     ' clsid9 is the ninth level below clase, counting
                                                                                     ' entrada as the first. Its own subkeys are never
                                                                                     ' listed, so nothing deeper is searched.
+                                                                                    If clsid9 IsNot Nothing Then clsid9.Close()
                                                                                     clsid9 = clase.OpenSubKey(serv9, False)
                                                                                     Try
                                                                                         Dim entrada10 As String
@@ -281,15 +290,15 @@ Partial Public Class PanelMainCleaner
 
             Next
 
-            clsid9.Close()
-            clsid8.Close()
-            clsid6.Close()
-            clsid5.Close()
-            clsid4.Close()
-            clsid3.Close()
-            clsid2.Close()
-            clsid1.Close()
-            clsid.Close()
+            If clsid9 IsNot Nothing Then clsid9.Close()
+            If clsid8 IsNot Nothing Then clsid8.Close()
+            If clsid6 IsNot Nothing Then clsid6.Close()
+            If clsid5 IsNot Nothing Then clsid5.Close()
+            If clsid4 IsNot Nothing Then clsid4.Close()
+            If clsid3 IsNot Nothing Then clsid3.Close()
+            If clsid2 IsNot Nothing Then clsid2.Close()
+            If clsid1 IsNot Nothing Then clsid1.Close()
+            If clsid IsNot Nothing Then clsid.Close()
         Catch
 
         End Try

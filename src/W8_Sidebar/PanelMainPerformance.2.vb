@@ -484,8 +484,8 @@ Partial Public Class PanelMainPerformance
         Dim mCbx As CheckBox = DirectCast(sender, CheckBox)
         Dim mRect As Rectangle = GetInnerRectangle(e.ClipRectangle)
         Dim gr As Graphics = e.Graphics
-        Using bb As New SolidBrush(Color.DimGray)
-            mDrawRoundedRectangle(gr, mRect, New Pen(bb, 1), 5)
+        Using bb As New SolidBrush(Color.DimGray), pn As New Pen(bb, 1)
+            mDrawRoundedRectangle(gr, mRect, pn, 5)
             bb.Dispose()
         End Using
     End Sub
@@ -494,8 +494,8 @@ Partial Public Class PanelMainPerformance
         Dim mCbx As Label = DirectCast(sender, Label)
         Dim mRect As Rectangle = GetInnerRectangle(e.ClipRectangle)
         Dim gr As Graphics = e.Graphics
-        Using bb As New SolidBrush(Color.DimGray)
-            mDrawRoundedRectangle(gr, mRect, New Pen(bb, 1), 5)
+        Using bb As New SolidBrush(Color.DimGray), pn As New Pen(bb, 1)
+            mDrawRoundedRectangle(gr, mRect, pn, 5)
             bb.Dispose()
         End Using
     End Sub
@@ -674,8 +674,10 @@ Partial Public Class PanelMainPerformance
     ''' </summary>
     Public Function GetLastSystemShutdown() As DateTime
         Dim tDate As DateTime
-        Dim Key As RegistryKey = Registry.LocalMachine.OpenSubKey("System\CurrentControlSet\Control\Windows")
-        Dim BinaryValue As Byte() = DirectCast(Key.GetValue("ShutdownTime"), Byte())
+        Dim BinaryValue As Byte()
+        Using Key As RegistryKey = Registry.LocalMachine.OpenSubKey("System\CurrentControlSet\Control\Windows")
+            BinaryValue = DirectCast(Key.GetValue("ShutdownTime"), Byte())
+        End Using
         Dim longValue As Long = BitConverter.ToInt64(BinaryValue, 0)
         tDate = DateTime.FromFileTime(longValue)
         ' Rebuilding the value through the long date and time strings drops fractions of a second.

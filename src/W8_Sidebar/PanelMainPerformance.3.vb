@@ -93,15 +93,15 @@ Partial Public Class PanelMainPerformance
             'take extension
             Dim lastIndex As Integer = _w.LastIndexOf(".")
             ' The extension is everything after the last dot. For example, "C:\App\run.exe -min"
-            ' gives "exe -min", which holds a space, so the text is cut at the last space to
-            ' "C:\App\run.exe". Only the text after the last space is dropped, so "run.exe /a /b"
-            ' keeps "/a".
+            ' gives "exe -min", which holds a space, so the text is cut at the first space after
+            ' the last dot to "C:\App\run.exe". All text from that space on is dropped, so
+            ' "run.exe /a /b" keeps neither argument.
             _extension = _w.Substring(lastIndex + 1)
             'check for any arguments in extension
             'has ectension prob some arguments
             If _extension.Contains(_posspace) Then
                 'yes prob arguments   
-                Dim lastIndexSpace = _w.LastIndexOf(_posspace)  'start of extr.arg.
+                Dim lastIndexSpace = _w.IndexOf(_posspace, lastIndex)  'start of extr.arg.
                 _rtrn1 = _w.Substring(0, lastIndexSpace)        'only what is needed
             Else
                 'no arguments
@@ -172,18 +172,20 @@ Partial Public Class PanelMainPerformance
             For Each foundFile As String In My.Computer.FileSystem.GetFiles(tempSplit)
                 Dim _Name As String = IO.Path.GetFileNameWithoutExtension(foundFile)
                 Dim _Ext As String = IO.Path.GetExtension(foundFile)
-                ' "desktop" is matched case-insensitively, but the ".lnk" compare is
-                ' case-sensitive, so ".LNK" files go to the plain-file branch.
+                ' "desktop" and ".lnk" are both matched case-insensitively.
                 If _Name.ToLower <> "desktop" Then
-                    If _Ext = ".lnk" Then
-                        ' The Try wraps the whole loop, so an exception here ends the listing for
-                        ' the rest of this folder.
-                        Dim rowfile0 As String() = {"", _Name & _Ext, GetShortcutTarget(foundFile), "StartUp Folder"}
-                        DGVmPerformance.Rows.Add(rowfile0)
+                    If _Ext.ToLower = ".lnk" Then
+                        ' A shortcut that cannot be read is skipped, and the rest of this folder
+                        ' is still listed.
+                        Try
+                            Dim rowfile0 As String() = {"", _Name & _Ext, GetShortcutTarget(foundFile), "StartUp Folder"}
+                            DGVmPerformance.Rows.Add(rowfile0)
+                        Catch ex As Exception
+                        End Try
                     End If
                     ' Files that are not shortcuts show the folder label in place of a command
                     ' line.
-                    If _Ext <> ".lnk" Then
+                    If _Ext.ToLower <> ".lnk" Then
                         Dim rowfile1 As String() = {"", _Name & _Ext, "StartUp Folder", "StartUp Folder"}
                         DGVmPerformance.Rows.Add(rowfile1)
                     End If
@@ -228,6 +230,8 @@ Partial Public Class PanelMainPerformance
     'this code lists all installed programs (list in the form of ninidw list of every program)
 
     Private Sub SetDGVforInstalledPrograms()
+        ' A scan still filling the grid is ended before a new one starts.
+        If InstSoftDGV IsNot Nothing AndAlso InstSoftDGV.IsAlive Then InstSoftDGV.Abort()
         CloseTricksPanel()
         Try
             DGVmPerformance.Rows.Clear()
@@ -374,7 +378,9 @@ Partial Public Class PanelMainPerformance
                     DGVmPerformance.Invoke(New InstalledSoftFullClbck(AddressOf DGVInsalledSFT), regInstalledPrograms.GetValue("DisplayName").ToString, BField, CField, GField, DField, EField)
                 Catch ex As Exception
                 End Try
+                regInstalledPrograms.Close()
             Next
+            regKey.Close()
         Catch ex As Exception
         End Try
         '___________________________
@@ -423,7 +429,9 @@ Partial Public Class PanelMainPerformance
                     DGVmPerformance.Invoke(New InstalledSoftFullClbck(AddressOf DGVInsalledSFT), regInstalledPrograms.GetValue("DisplayName").ToString, BField, CField, GField, DField, EField)
                 Catch ex As Exception
                 End Try
+                regInstalledPrograms.Close()
             Next
+            regKey.Close()
         Catch ex As Exception
         End Try
         '_____________sort the raw data____________

@@ -411,12 +411,14 @@ Partial Public Class PanelMainPerformance
         End Set
     End Property
 
+    Private _xmSavedShutDownValue As DateTime
+
     Public Property mSavedShutDown() As DateTime
         Get
-            Return _xmLastedRestart
+            Return _xmSavedShutDownValue
         End Get
         Set(value As DateTime)
-            _xmLastedRestart = value
+            _xmSavedShutDownValue = value
         End Set
     End Property
 

@@ -57,6 +57,7 @@ Public Class PanelMainSearcher
       Dim cbx As CheckBox = DirectCast(sender, CheckBox)
       Dim sld As New SolidBrush(MainSCHBackColors)
       Dim sf As New StringFormat
+      Dim wf As New Font("Wingdings", Font.Size, FontStyle.Bold)
       sf.Alignment = StringAlignment.Center
       sf.LineAlignment = StringAlignment.Center
       ' sx is the height of the text line, so the box grows with the font and the label starts at
@@ -65,8 +66,7 @@ Public Class PanelMainSearcher
       pevent.Graphics.FillRectangle(sld, 0, 0, Me.Width, Me.Height)
 
       If cbx.Checked And cbx.Enabled Then
-         pevent.Graphics.DrawString(Chr(252), New Font("Wingdings", Font.Size,
-                             FontStyle.Bold), Brushes.Red,
+         pevent.Graphics.DrawString(Chr(252), wf, Brushes.Red,
                                     (New Rectangle(0, sx \ 10, sx, sx)), sf)
          pevent.Graphics.DrawRectangle(SystemPens.ControlDarkDark, (New Rectangle(0, 0, sx - 1, sx - 1)))
 
@@ -78,8 +78,7 @@ Public Class PanelMainSearcher
          pevent.Graphics.DrawString(cbx.Text, cbx.Font, Brushes.LightSlateGray,
                                     sx, 0)
       ElseIf cbx.Checked And Not cbx.Enabled Then
-         pevent.Graphics.DrawString(Chr(252), New Font("Wingdings", Font.Size,
-                             FontStyle.Bold), Brushes.Gray,
+         pevent.Graphics.DrawString(Chr(252), wf, Brushes.Gray,
                                    (New Rectangle(0, sx \ 10, sx, sx)), sf)
          pevent.Graphics.DrawRectangle(SystemPens.ControlDarkDark, (New Rectangle(0, 0, sx - 1, sx - 1)))
 
@@ -90,6 +89,8 @@ Public Class PanelMainSearcher
          pevent.Graphics.DrawString(cbx.Text, cbx.Font, Brushes.Gray, sx, 0)
       End If
       sld.Dispose()
+      wf.Dispose()
+      sf.Dispose()
    End Sub
 #End Region
 End Class
@@ -487,8 +488,7 @@ Partial Public Class PanelMainSearcher
                   Else
                      ButtonFourPerform()
                   End If
-               ElseIf Not File.Exists(cdbstr) And
-                      Not File.Exists(cdbautstr) Then
+               Else
                   LabelRFRSHdatabase.Text = "Create Database"
                   LabelWithWinFil.Text = "No Database"
                   LabelRFRSHdatabase.Enabled = True
@@ -739,6 +739,8 @@ Partial Public Class PanelMainSearcher
                btn4execute()
             End If
          Catch ex As Exception
+            CtrlEna()
+            MessageBox.Show(ex.Message)
          End Try
       ElseIf dlgResult = Windows.Forms.DialogResult.Cancel Then
          CtrlEna()
@@ -940,7 +942,7 @@ Partial Public Class PanelMainSearcher
       Try
          ' This runs once per finished drive. The merge below waits until the count reaches
          ' DrvCount.
-         ThreadsCount += 1
+         If Interlocked.Increment(ThreadsCount) <> DrvCount Then Exit Sub
          If Me.InvokeRequired Then
             Try
                Me.Invoke(Sub() ENDCOUNTDRIV())

@@ -567,6 +567,14 @@ Public Class W8SidebarPanelRulesTests
                     Assert.Equal("--:--:--", p.LabelSHDat.Text)
                 End Sub)
             Assert.Equal("none", File.ReadAllLines(settings)(0))
+            ' Set today before its time, it has run: it is dropped too, not set for tomorrow.
+            File.WriteAllText(settings, "00:01(restart)-once")
+            File.SetLastWriteTime(settings, Date.Today.AddSeconds(30))
+            Run(Sub()
+                    f.TryCallPanelPowerRestoreTimers()
+                    Assert.Equal("--:--:--", p.LabelSHDat.Text)
+                End Sub)
+            Assert.Equal("none", File.ReadAllLines(settings)(0))
         Finally
             File.WriteAllText(settings, "none")
             Run(Sub() f.TryCallPanelPowerRestoreTimers())

@@ -261,8 +261,8 @@ Partial Public Class PanelPowerCommand
             FutureDate = DiffFirstDate 'inform our full future date event
             Return DiffFirstDate
         Catch ex As Exception
-            ' On an unparsable date the countdown is set ten seconds from now.
-            Return Now().AddSeconds(10)
+            ' On an unparsable date the error is passed on to the caller.
+            Throw
         End Try
     End Function
 
@@ -310,10 +310,12 @@ Partial Public Class PanelPowerCommand
                     Case "00:00:30"
                         'display a mini txtlblbox
                         ShutdownMessage.Show()
-                    ' The action fires when the display reads 00:00:01, one second before
-                    ' FutureDate, and only on the tick that produces exactly that text.
-                    Case "00:00:01"
+                    ' The action fires when the display first reads 00:00:01 or 00:00:00, and
+                    ' CancelingShutDownEvent then switches the label to SlateGray so it fires only
+                    ' once, and reloads the schedule once the target has passed.
+                    Case "00:00:01", "00:00:00"
                         'shutdown request is in order
+                        CancelingShutDownEvent()
                         Dim ALKO As String = LabelKindOfAutoSHD.Text
                         ' These strings must match the ones TimeEventPassed writes, character for
                         ' character. The default "Computer shut down in :" matches none of them,
@@ -546,12 +548,12 @@ Partial Public Class PanelPowerCommand
                                         End If
 
                                         ' A passed "once" schedule counts as spent if the settings
-                                        ' file was not written today. The display is then cleared
+                                        ' file was not written today after its time. The display is then cleared
                                         ' and the file is overwritten with "none", so later
                                         ' reloads stop at Case "none".
                                         If fullrestore.Contains("once") Then ' once time shut down?
                                             'date has pass, so check last modified date and compare with today, if today ignore.
-                                            Dim bool As Boolean = CheckLastModifiedSettingsDate()
+                                            Dim bool As Boolean = CheckLastModifiedSettingsDate() AndAlso File.GetLastWriteTime(UserPowerOpt) >= FutureDate
                                             Select Case bool
                                                 Case False 'not good
                                                     'last modified date passed!
@@ -567,7 +569,7 @@ Partial Public Class PanelPowerCommand
                                                     sw.Flush() 'write away
                                                     sw.Close() 'close file (critical)
                                                 ' as_bool is always True, so this branch runs when
-                                                ' the settings file was last written today. The time
+                                                ' the settings file was last written today after that time. The time
                                                 ' is then rolled to tomorrow by CheckForFutureDate.
                                                 Case as_bool 'let set by user
                                                     Dim CheckVals = CheckForFutureDate()

@@ -145,9 +145,9 @@ Public Class PanelScheduler
         End If
     End Function
     Private Sub LblMainFormTime_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LblMainFormTime.TextChanged
-        ' Whenever the label text changes and the remaining span has passed, the label shows
+        ' While the next task is shown and the remaining span has passed, the label shows
         ' "00:00:00" instead of a negative countdown.
-        If CheckIfMinusString() Then LblMainFormTime.Text = "00:00:00"
+        If show__next_task AndAlso CheckIfMinusString() Then LblMainFormTime.Text = "00:00:00"
     End Sub
     Private Function CheckIfMinusString() As Boolean
         ' Each part of the remaining span turns negative once the target time has passed, and
@@ -242,6 +242,7 @@ Public Class PanelScheduler
                 Try
                     If GetFileNameWithoutExtension(vfil) = taskName Then My.Computer.FileSystem.RenameFile(vfil, crs)
                 Catch ex As Exception
+                    Exit Sub
                 End Try
             Next
             If Remember.Visible Then

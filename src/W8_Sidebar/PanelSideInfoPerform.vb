@@ -194,6 +194,8 @@ Public Class PanelSideInfoPerform
 
         Finally
             stringFormatter.Dispose()
+            backColorBrush.Dispose()
+            foreColorBrush.Dispose()
         End Try
     End Sub
     Private Sub TimerKeepAlive_Tick(sender As System.Object, e As System.EventArgs) Handles TimerKeepAlive.Tick

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Windows.Forms
 
 Namespace W8_Sidebar
 ''' <summary>
@@ -296,7 +297,8 @@ Public NotInheritable Class PanelsChoice
             End Using
 
         Catch ex As Exception
-
+            MessageBox.Show("The sidebar settings could not be saved." & Environment.NewLine & ex.Message,
+                            "Settings", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub

@@ -23,12 +23,13 @@ Module ReadAdapterSettingsFile
 
                 Dim _savedAdapter As String = Nothing
 
-                ' A missing settings file throws here, and the outer Catch then leaves no adapter
-                ' selected. Only an existing file with a blank first line leads to the default
-                ' pick below.
-                Using sr As New StreamReader(_sfile)
-                    _savedAdapter = sr.ReadLine
-                End Using
+                ' A missing settings file is not read, so it leads to the default pick below,
+                ' as does an existing file with a blank first line.
+                If File.Exists(_sfile) Then
+                    Using sr As New StreamReader(_sfile)
+                        _savedAdapter = sr.ReadLine
+                    End Using
+                End If
 
                 If Not String.IsNullOrWhiteSpace(_savedAdapter) Then
                     Try

@@ -352,6 +352,8 @@ Public Class Remember
         Private Sub New()
         End Sub
 
+        Private Shared startedTasks As New List(Of String())
+
         Public Shared Function MainPrg() As Boolean 'Zwraca czy ok uruch tsk.
             Try
                 If allPendingTasks.Count > 0 Then
@@ -360,6 +362,8 @@ Public Class Remember
                     ' are started for every entry. A failure on one file is swallowed so the rest
                     ' still run.
                     For Each rTask In allPendingTasks
+                        If startedTasks.Contains(rTask) Then Continue For
+                        startedTasks.Add(rTask)
                         Dim procScr As String = rTask(4)
                         Dim procSnd As String = rTask(5)
                         Try
@@ -391,6 +395,7 @@ Public Class Remember
                             allPendingTasks.RemoveAt(idx)
                         End If
                     Next
+                    startedTasks.RemoveAll(Function(s) Not allPendingTasks.Contains(s))
                     'End-Of-Reset
                 Else
                     'If from last opened day + own rep 

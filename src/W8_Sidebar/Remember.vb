@@ -21,11 +21,11 @@ Public Class Remember
         If mWindow = FormWindowState.Maximized Then
             Me.WindowState = FormWindowState.Normal
             For cntr As Integer = 0 To 255 Step 15
-                Me.Opacity = (cntr / 255) * 100
+                Me.Opacity = cntr / 255
             Next
         ElseIf mWindow = FormWindowState.Normal Then
             For cntr As Integer = 0 To 255 Step 15
-                Me.Opacity = (cntr / 255) * 100
+                Me.Opacity = cntr / 255
             Next
         End If
     End Sub
@@ -38,7 +38,7 @@ Public Class Remember
         ' The fade ends at 0, so the window is hidden fully transparent; the Activated handler
         ' raises opacity again on the next activation. Button2 hides without changing opacity.
         For trans As Integer = 255 To 0 Step -15
-            Me.Opacity = trans / 255 * 100
+            Me.Opacity = trans / 255
         Next
         Me.Hide()
     End Sub

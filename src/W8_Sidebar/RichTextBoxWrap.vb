@@ -124,8 +124,8 @@ Public Class WrapString
     ''' </summary>
     Private Shared Function PixelMeasureStringWidth(sr As String) As Integer
         Dim sz As System.Drawing.SizeF
-        Using g As Graphics = Graphics.FromImage(New Bitmap(1, 1))
-            sz = g.MeasureString(sr, New Font("Verdana", 8.25, FontStyle.Regular, GraphicsUnit.Point))
+        Using bmp As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(bmp), fnt As New Font("Verdana", 8.25, FontStyle.Regular, GraphicsUnit.Point)
+            sz = g.MeasureString(sr, fnt)
         End Using
         Return CInt(sz.Width)
     End Function
@@ -141,9 +141,9 @@ Public Class WrapString
         Dim NewStringLenght As Integer = 0
         Dim sfr As New SizeF
         Try
-            Using g As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+            Using bmp As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(bmp), fnt As New Font("Verdana", 8.25, FontStyle.Regular, GraphicsUnit.Point)
                 sfr = g.MeasureString(rtbt, _
-                        New Font("Verdana", 8.25, FontStyle.Regular, GraphicsUnit.Point), _
+                        fnt, _
                                      LayoutArea, NewStringFormat, _
                                      intCharactersFitted, intLinesFilled)
             End Using
@@ -170,12 +170,13 @@ Public Class WrapString
 
                 Dim intCharactersFitted, intLinesFilled As Integer
                 LayoutArea = New SizeF
-                Dim NewStringFormat As New StringFormat
+                Using NewStringFormat As New StringFormat
                 ' NoWrap stops the fitted count at the width limit instead of carrying on to
                 ' further lines.
                 NewStringFormat.FormatFlags = StringFormatFlags.NoWrap
                 LayoutArea.Width = zxzLimit
                 ruleline = GetStringLength(rtbt, LayoutArea, NewStringFormat, intCharactersFitted, intLinesFilled)
+                End Using
 
             Catch ex As Exception
                 ruleline = 0

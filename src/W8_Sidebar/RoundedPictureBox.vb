@@ -34,7 +34,10 @@ Partial Public Class RoundedPictureBox
         gpath.AddArc(rect.X, rect.Y + rect.Height - iRadius, iRadius, iRadius, 90, 90)
 
 
+        Dim oldRegion As Region = Me.Region
         Me.Region = New Region(gpath)
+        gpath.Dispose()
+        If oldRegion IsNot Nothing Then oldRegion.Dispose()
         MyBase.OnPaint(e)
 
     End Sub

@@ -30,7 +30,7 @@ Friend Class ScheduleTimerRunning
                         Form1.reminder__Pan.mTasksDGV.Rows(cnt).Cells(3).Value = wsp
 
                         ' Actions fire only with under one minute left. An overdue task has
-                        ' negative components, so it never matches the 10, 5 or 1 second checks.
+                        ' negative components, so once over a second late it matches no check.
                         If tspan.Days = 0 Then
                             If tspan.Hours = 0 Then
                                 If tspan.Minutes = 0 Then
@@ -62,13 +62,11 @@ Friend Class ScheduleTimerRunning
                                     End If
 
 
-                                    ' Seconds is truncated, so this fires while 1 to just under 2
-                                    ' seconds remain. A pass must land in that window, or the
-                                    ' reminder is not shown.
-                                    If tspan.Seconds = 1 Then
-                                        ' When there are waiting messages, the window lists them,
-                                        ' but torun, toweb and toplay are neither started nor
-                                        ' cleared here.
+                                    ' Seconds is truncated toward zero, so this fires from just
+                                    ' under 2 seconds left until just under 1 second past due.
+                                    ' A pass must land in that window, or the reminder is not shown.
+                                    If tspan.Seconds >= 0 AndAlso tspan.Seconds <= 1 Then
+                                        ' When there are waiting messages, the window lists them.
                                         If Form1.reminder__Pan.waitingList.Count > 0 Then
 
                                             Dim wmindex As String = GetDGVCellValueString(cnt, 8)
@@ -84,6 +82,31 @@ Friend Class ScheduleTimerRunning
 
                                             Dim dg As String = GetDGVCellValueString(cnt, 2)
                                             RichTextBoxWrap.WrapString.Main(dg, Remember.RichTextBox1, 240)
+
+                                            ' Tasks listed in allPendingTasks are started by
+                                            ' Remember's RunTSKSch.MainPrg; with none listed, this
+                                            ' task's files are started here.
+                                            Try
+                                                If Remember.allPendingTasks.Count = 0 Then Process.Start(Form1.reminder__Pan.torun).Dispose()
+                                            Catch Exrun As Exception
+
+                                            Finally
+                                                Form1.reminder__Pan.torun = ""
+                                            End Try
+                                            Try
+                                                If Remember.allPendingTasks.Count = 0 Then Process.Start(Form1.reminder__Pan.toweb).Dispose()
+                                            Catch ExWeb As Exception
+
+                                            Finally
+                                                Form1.reminder__Pan.toweb = ""
+                                            End Try
+                                            Try
+                                                If Remember.allPendingTasks.Count = 0 Then My.Computer.Audio.Play(Form1.reminder__Pan.toplay, AudioPlayMode.BackgroundLoop)
+                                            Catch ExPlay As Exception
+
+                                            Finally
+                                                Form1.reminder__Pan.toplay = ""
+                                            End Try
 
                                             Remember.Show()
 
@@ -236,7 +259,7 @@ Friend Class ScheduleTimerRunning
     ''' </summary>
     Public Shared Function SetCountOfPendingTasks(ByVal cnt As Integer) As String
         If cnt >= 1 Then
-            If cnt = 1 Then
+            If cnt = 2 Then
                 Return "You have " & (cnt - 1).ToString & " more message"
             Else
                 Return "You have " & (cnt - 1).ToString & " more messages"
@@ -549,7 +572,7 @@ Friend Class ScheduleTimerRunning
     End Function
 
     Private Function formnum(ByVal num As Integer) As String
-        If num < 10 Then
+        If num >= 0 AndAlso num < 10 Then
             Return "0" & num.ToString
         Else
             Return num.ToString

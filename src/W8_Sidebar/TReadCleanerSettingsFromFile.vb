@@ -54,7 +54,7 @@ Public NotInheritable Class TReadCleanerSettingsFromFile
             End If
 
         Catch ex As System.Exception
-
+            SetCleanerDefaults()
         End Try
         savedLST = Nothing
 

@@ -90,10 +90,12 @@ Public Class TabControlVertical
         Next
 
 
-        e.Graphics.DrawImage(B.Clone(), 0, 0)
+        e.Graphics.DrawImage(B, 0, 0)
 
         G.Dispose()
         B.Dispose()
+        LighterSolidBrush.Dispose()
+        DarkerSolidBrush.Dispose()
         ' Called after the custom drawing so that Paint handlers draw over the tabs.
         MyBase.OnPaint(e)
 

@@ -33,9 +33,10 @@ Public NotInheritable Class TryGetWMIdata
         ' Key must be a WMI class name. For example, "Win32_Processor" gives "select * from
         ' Win32_Processor".
         wmisearcher = New ManagementObjectSearcher(Convert.ToString("select * from ") + Key)
+        Dim wmiResults As ManagementObjectCollection = Nothing
         Try
-
-            For Each searchInfo As ManagementObject In wmisearcher.Get
+            wmiResults = wmisearcher.Get
+            For Each searchInfo As ManagementObject In wmiResults
 
                 ' These waits add 10 ms per object and per property. For example, 5 objects with
                 ' 40 properties each spend about 2.05 s sleeping.
@@ -172,6 +173,7 @@ hereifwewasrunning:
                     End If
 
                 End If
+                searchInfo.Dispose()
             Next
             W8_Main_Info.myprobTxTbox.Text = "OK"
             If tgwmStopper = 1 Then
@@ -188,6 +190,13 @@ hereifwewasrunning:
 ' Cleanup is reached on a normal end, on a stop and after an error. The status box is reset to
 ' "OK" on every path.
 here2:
+        Try
+            If wmiResults IsNot Nothing Then
+                wmiResults.Dispose()
+            End If
+        Catch ex As Exception
+
+        End Try
         Try
             wmisearcher.Dispose()
 

@@ -50,7 +50,7 @@ Partial Public Class W8_Main_Info
             For Each c As CheckBox In PanelSetTskWeekky.Controls
                 Dim ckb As String = c.Text
                 For indx = 0 To jk.Items.Count - 1
-                    If jk.Items(indx).ToString.Contains(ckb) Then
+                    If jk.Items(indx).ToString.StartsWith("zDay") AndAlso jk.Items(indx).ToString.Contains(ckb) Then
                         If c.Text = ckb Then c.CheckState = CheckState.Checked
                     End If
                 Next
@@ -69,7 +69,7 @@ Partial Public Class W8_Main_Info
             For Each c As CheckBox In PanelSetTskMonthly.Controls
                 Dim ckb As String = c.Text
                 For indx = 0 To jk.Items.Count - 1
-                    If jk.Items(indx).ToString.Contains(ckb) Then
+                    If jk.Items(indx).ToString.StartsWith("Month") AndAlso jk.Items(indx).ToString.Contains(ckb) Then
                         If c.Text = ckb Then c.CheckState = CheckState.Checked
                     End If
                 Next
@@ -261,9 +261,12 @@ Partial Public Class W8_Main_Info
         Else
             lab = reg
         End If
-        If lab.Length > 4 AndAlso lab.IndexOf(".") = lab.LastIndexOf(".") _
-            AndAlso lab.LastIndexOf(".") < lab.Length - 4 Then
-            lab += ".com"
+        Dim hostEnd As Integer = If(lab.Length > 4, lab.IndexOf("/", lab.IndexOf("://") + 3), -1)
+        If hostEnd < 0 Then hostEnd = lab.Length
+        Dim host As String = lab.Substring(0, hostEnd)
+        If lab.Length > 4 AndAlso host.IndexOf(".") = host.LastIndexOf(".") _
+            AndAlso host.LastIndexOf(".") < host.Length - 4 Then
+            lab = lab.Insert(hostEnd, ".com")
 
         End If
         ' Four characters or fewer count as no site, so an empty box is saved as a bare "Web*".

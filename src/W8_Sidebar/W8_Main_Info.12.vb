@@ -115,9 +115,9 @@ Partial Public Class W8_Main_Info
         ' valid row.
         Dim myTaskFileName As String = DGVTasks.Rows(tsk__indx).Cells(6).Value.ToString
         If myTaskFileName.Contains("-Disabled") Then
-            ' The name is cut at the first '-', so "Meeting-Disabled" becomes
+            ' The name is cut at the last "-Disabled", so "Meeting-Disabled" becomes
             ' "Meeting-Enabled.txt".
-            Dim myLength As String = myTaskFileName.Split(CChar("-"))(0)
+            Dim myLength As String = myTaskFileName.Substring(0, myTaskFileName.LastIndexOf("-Disabled"))
             Dim myNewFileName As String = myLength & "-Enabled.txt"
             Dim alltasks As ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(schedule__txt)
             For Each txtFile In alltasks
@@ -127,6 +127,7 @@ Partial Public Class W8_Main_Info
                         My.Computer.FileSystem.RenameFile(txtFile, myNewFileName)
                     End If
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             ' The task list is reloaded so the grid shows the renamed file.

@@ -128,6 +128,7 @@ Partial Public Class W8_Main_Info
     Private Sub CBoxx_Paint(ByVal sender As Object, ByVal pevent As System.Windows.Forms.PaintEventArgs)
         Dim cbox As CheckBox = CType(sender, CheckBox)
         Dim sb As New SolidBrush(Me.BackColor)
+        Dim wf As New Font("Wingdings", Me.Font.Size, FontStyle.Bold)
         Dim sf As New StringFormat
         sf.Alignment = StringAlignment.Center
         sf.LineAlignment = StringAlignment.Center
@@ -139,7 +140,7 @@ Partial Public Class W8_Main_Info
         pevent.Graphics.FillRectangle(sb, 0, 0, Me.Width, Me.Height)
         If cbox.Checked And cbox.Enabled Then
             ' The mark is drawn before the border so the border stays on top.
-            pevent.Graphics.DrawString(Chr(252), New Font("Wingdings", Me.Font.Size, FontStyle.Bold), Brushes.Red, New Rectangle(0, length \ 10, length, length), sf)
+            pevent.Graphics.DrawString(Chr(252), wf, Brushes.Red, New Rectangle(0, length \ 10, length, length), sf)
             pevent.Graphics.DrawRectangle(SystemPens.ControlDarkDark, New Rectangle(0, 0, length - 1, length - 1))
             pevent.Graphics.DrawString(cbox.Text, cbox.Font, Brushes.White, length, 0)
         Else
@@ -147,7 +148,7 @@ Partial Public Class W8_Main_Info
                 pevent.Graphics.DrawRectangle(SystemPens.ControlDarkDark, New Rectangle(0, 0, length - 1, length - 1))
                 pevent.Graphics.DrawString(cbox.Text, cbox.Font, Brushes.Silver, length, 0)
             ElseIf cbox.Checked And Not cbox.Enabled Then
-                pevent.Graphics.DrawString(Chr(252), New Font("Wingdings", Me.Font.Size, FontStyle.Bold), Brushes.Gray, New Rectangle(0, length \ 10, length, length), sf)
+                pevent.Graphics.DrawString(Chr(252), wf, Brushes.Gray, New Rectangle(0, length \ 10, length, length), sf)
                 pevent.Graphics.DrawRectangle(SystemPens.ControlDarkDark, New Rectangle(0, 0, length - 1, length - 1))
                 pevent.Graphics.DrawString(cbox.Text, cbox.Font, Brushes.Gray, length, 0)
             Else
@@ -155,6 +156,7 @@ Partial Public Class W8_Main_Info
                 pevent.Graphics.DrawString(cbox.Text, cbox.Font, Brushes.Gray, length, 0)
             End If
         End If
+        wf.Dispose()
         sb.Dispose()
     End Sub
     ''' <summary>
@@ -164,13 +166,14 @@ Partial Public Class W8_Main_Info
     Private Sub SpecialCBoxx_Paint(ByVal sender As Object, ByVal pevent As System.Windows.Forms.PaintEventArgs)
         Dim cbox As CheckBox = CType(sender, CheckBox)
         Dim sb As New SolidBrush(Me.BackColor)
+        Dim wf As New Font("Wingdings", Me.Font.Size, FontStyle.Bold)
         Dim sf As New StringFormat
         sf.Alignment = StringAlignment.Center
         sf.LineAlignment = StringAlignment.Center
         Dim length As Integer = CInt(pevent.Graphics.MeasureString(cbox.Text, cbox.Font, Me.Width).Height)
         pevent.Graphics.FillRectangle(sb, 0, 0, Me.Width, Me.Height)
         If cbox.Checked And cbox.Enabled Then
-            pevent.Graphics.DrawString(Chr(252), New Font("Wingdings", Me.Font.Size, FontStyle.Bold), Brushes.Red, New Rectangle(0, length \ 10, length, length), sf)
+            pevent.Graphics.DrawString(Chr(252), wf, Brushes.Red, New Rectangle(0, length \ 10, length, length), sf)
             pevent.Graphics.DrawRectangle(SystemPens.ControlDarkDark, New Rectangle(0, 0, length - 1, length - 1))
             pevent.Graphics.DrawString(cbox.Text, cbox.Font, Brushes.DeepSkyBlue, length, 0)
         Else
@@ -178,7 +181,7 @@ Partial Public Class W8_Main_Info
                 pevent.Graphics.DrawRectangle(SystemPens.ControlDarkDark, New Rectangle(0, 0, length - 1, length - 1))
                 pevent.Graphics.DrawString(cbox.Text, cbox.Font, Brushes.Silver, length, 0)
             ElseIf cbox.Checked And Not cbox.Enabled Then
-                pevent.Graphics.DrawString(Chr(252), New Font("Wingdings", Me.Font.Size, FontStyle.Bold), Brushes.Gray, New Rectangle(0, length \ 10, length, length), sf)
+                pevent.Graphics.DrawString(Chr(252), wf, Brushes.Gray, New Rectangle(0, length \ 10, length, length), sf)
                 pevent.Graphics.DrawRectangle(SystemPens.ControlDarkDark, New Rectangle(0, 0, length - 1, length - 1))
                 pevent.Graphics.DrawString(cbox.Text, cbox.Font, Brushes.Gray, length, 0)
             Else
@@ -186,6 +189,7 @@ Partial Public Class W8_Main_Info
                 pevent.Graphics.DrawString(cbox.Text, cbox.Font, Brushes.Gray, length, 0)
             End If
         End If
+        wf.Dispose()
         sb.Dispose()
     End Sub
 

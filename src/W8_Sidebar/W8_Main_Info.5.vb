@@ -441,6 +441,8 @@ Partial Public Class W8_Main_Info
 		Catch ex As Exception
 		Finally
 			tipFormat.Dispose()
+			backBrush.Dispose()
+			textBrush.Dispose()
 		End Try
 	End Sub
 
@@ -519,8 +521,10 @@ Partial Public Class W8_Main_Info
 	End Sub
 
 	Private Sub LaunchSysInfos()
+		RemoveHandler myprobTxTbox.TextChanged, AddressOf myprobTxTboxTextChange
 		AddHandler myprobTxTbox.TextChanged, AddressOf myprobTxTboxTextChange
 		myprobTxTbox.Text = "OK"
+		RemoveHandler errorTxTbox.TextChanged, AddressOf errorTxTboxTextChange
 		AddHandler errorTxTbox.TextChanged, AddressOf errorTxTboxTextChange
 		errorTxTbox.Text = ""
 		MySysInfos.Main()
@@ -698,6 +702,7 @@ Partial Public Class W8_Main_Info
 			' Clearing the box raises TextChanged, which can put the label back in set mode before
 			' WriteTheLimit does the same.
 			TbxTrafficValue.Text = ""
+			nTrafficValue = ""
 			WriteTheLimit()
 		End If
 	End Sub

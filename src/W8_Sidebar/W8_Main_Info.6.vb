@@ -742,6 +742,7 @@ Partial Public Class W8_Main_Info
         e.Graphics.FillRectangle(gcolor, e.Bounds)
         Dim p = New Point((e.Bounds.X) + 105, (e.Bounds.Y) + 4)
         e.Graphics.DrawString(e.Header.Text, e.Font, Brushes.MediumSeaGreen, p)
+        gcolor.Dispose()
 
     End Sub
 

@@ -62,12 +62,10 @@ Public Class W8UpdateTests
                 Run(Sub() Assert.Equal("A new version of W8 Sidebar is ready (v.2.0.0.0)", info.LabelABTLastAvailableVersion.Text))
                 Run(Sub() Assert.Equal(Changelog, info.RTBABTNewVersLog.Text.Replace(vbCrLf, vbLf)))
 
-                ' The package holds no W8 Sidebar.exe, so the update stops before it would start
-                ' the new program and close this one.
-                Run(Sub()
-                        Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Click(info.LabelABTDownAndInst))
-                        Assert.IsType(Of FileNotFoundException)(ex.InnerException)
-                    End Sub)
+                ' The package holds no W8 Sidebar.exe, so the update stops before it would copy and
+                ' start the new program and close this one.
+                Run(Sub() Click(info.LabelABTDownAndInst))
+                Run(Sub() Assert.True(app.Main.Visible))
                 Dim upd As String = Path.Combine(docs, "Updates", "W8 Sidebar v.2.0.0.0")
                 Assert.True(File.Exists(Path.Combine(upd, "W8 Sidebar.zip")))
                 Assert.Equal("W8 Sidebar 2.0.0.0", File.ReadAllText(Path.Combine(upd, "Readme.txt")))

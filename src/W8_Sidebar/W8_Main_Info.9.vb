@@ -28,6 +28,7 @@ Partial Public Class W8_Main_Info
                             Dim replaceInvoker As New MethodInvoker(AddressOf DoFolderReplacement)
                             Me.Invoke(replaceInvoker)
                         Catch ex As Exception
+                            TSTOPPER = False
                         End Try
                     End If
                 End If
@@ -373,6 +374,7 @@ Partial Public Class W8_Main_Info
             zipFolder = shellApp.NameSpace(destfl & "\W8 Sidebar.zip")
             targetFolder.CopyHere(zipFolder.Items(), 16)
         Catch ex As Exception
+            Exit Sub
         Finally
             Try
                 client.Dispose()
@@ -384,7 +386,7 @@ Partial Public Class W8_Main_Info
             IO.File.Create(tmpFile).Dispose()
             Threading.Thread.Sleep(3000)
         End If
-        If IO.File.Exists(tmpFile) Then
+        If IO.File.Exists(tmpFile) AndAlso WaitForExtractedFile(destfl & "\W8 Sidebar.exe") Then
             tempExe = My.Computer.FileSystem.SpecialDirectories.Temp & "\W8 Sidebar.exe"
             My.Computer.FileSystem.CopyFile(destfl & "\W8 Sidebar.exe", tempExe, True)
             startInfo = New ProcessStartInfo(tempExe)
@@ -401,10 +403,28 @@ Partial Public Class W8_Main_Info
         Return Not IO.Directory.EnumerateFileSystemEntries(path).Any()
     End Function
 
+    Private Function WaitForExtractedFile(filePath As String) As Boolean
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Do
+            Try
+                If IO.File.Exists(filePath) Then
+                    IO.File.Open(filePath, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.None).Dispose()
+                    Return True
+                End If
+            Catch ex As IO.IOException
+            End Try
+            Threading.Thread.Sleep(500)
+        Loop While watch.ElapsedMilliseconds < 3000
+        Return False
+    End Function
+
     Public Function DoFolderEmpty(pth As String) As Boolean
         Try
             For Each filePath As String In My.Computer.FileSystem.GetFiles(pth)
                 IO.File.Delete(filePath)
+            Next
+            For Each dirPath As String In My.Computer.FileSystem.GetDirectories(pth)
+                IO.Directory.Delete(dirPath, True)
             Next
             If IsDirectoryEmpty(pth) Then
                 Return True
@@ -446,6 +466,8 @@ Partial Public Class W8_Main_Info
     Private Sub adHandlerABTMouseEnterCMDLabels()
         For Each ctrl As Control In PanelABTwithBtns.Controls
             If TypeOf ctrl Is Label Then
+                RemoveHandler CType(ctrl, Label).MouseEnter, AddressOf ABTMouseEnterCMDLabels
+                RemoveHandler CType(ctrl, Label).MouseLeave, AddressOf ABTMouseLeaveCMDLabels
                 AddHandler CType(ctrl, Label).MouseEnter, AddressOf ABTMouseEnterCMDLabels
                 AddHandler CType(ctrl, Label).MouseLeave, AddressOf ABTMouseLeaveCMDLabels
             End If

@@ -24,6 +24,7 @@ Public NotInheritable Class cWrapExitWindows
         ' PrivilegeLuid must be filled in here before the token is adjusted.
         NativeMethods.LookupPrivilegeValue(lpSystemName, "SeShutdownPrivilege", privileges.PrivilegeLuid)
         NativeMethods.AdjustTokenPrivileges(TokenHandle, False, privileges, 0, IntPtr.Zero, IntPtr.Zero)
+        If TokenHandle <> IntPtr.Zero Then CloseHandle(TokenHandle)
 
         If Forced = False Then
             NativeMethods.ExitWindowsEx(how, 0)
@@ -47,6 +48,10 @@ Public NotInheritable Class cWrapExitWindows
     Private Const LogOffEx As Integer = 4
 
     Private Const SE_PRIVILEGE_ENABLED As Integer = 2
+
+    <DllImport("kernel32.dll", SetLastError:=True)> _
+    Private Shared Function CloseHandle(ByVal hObject As IntPtr) As Boolean
+    End Function
 
     <StructLayout(LayoutKind.Sequential, Pack:=1)> _
     Friend Structure LUID

@@ -63,8 +63,9 @@ Public Class mGetClipboardSize
         Dim pos As IntPtr
         Dim handle As GCHandle = GCHandle.Alloc(startstr, GCHandleType.Pinned)
         pos = handle.AddrOfPinnedObject()
+        Dim nameLen As Integer = CInt(NativeMethods.lstrlenW(CLng(pos)))
         handle.Free()
-        Return Left(startstr, CInt(NativeMethods.lstrlenW(CLng(pos))))
+        Return Left(startstr, nameLen)
     End Function
 
     ''' <summary>

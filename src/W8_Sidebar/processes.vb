@@ -7,7 +7,7 @@ Module RBSizeAndCount
 
     Public Sub Main()
         Form1.ActivateRecyChecker = "STOP"
-        ' The layout is chosen by the bitness of the operating system, not of the running process.
+        ' The layout is chosen by the bitness of the running process, not of the operating system.
         If CheckSystem() Then
             Dim checker64 As New RBSC
             checker64 = Nothing
@@ -19,7 +19,7 @@ Module RBSizeAndCount
 
     Private ReadOnly Property CheckSystem() As Boolean
         Get
-            Return Environment.Is64BitOperatingSystem
+            Return Environment.Is64BitProcess
         End Get
     End Property
 
@@ -301,6 +301,7 @@ Public NotInheritable Class RefillProgLists
                 xlng = fif.Length
                 Return fif.LastWriteTime.ToString()
             Catch ex As Exception
+                xlng = 0L
                 Return ""
             End Try
         End Function

@@ -68,6 +68,7 @@ Friend Class rCKRepeater
 
             Dim nxT As New Date
             If normT < Date.Now.AddSeconds(5) Then
+                If AddRepeatInterval(normT, hPlus, minPlus) <= normT Then Exit Sub
                 Do
                     nxT = AddRepeatInterval(normT, hPlus, minPlus)
                     normT = nxT

@@ -1997,7 +1997,7 @@ Public Class PanelInternetSpeed
 
     Private ReadOnly Property KiloMegaUpDiff As Boolean
         Get
-            Return If(SplitedUpDiff >= 1024, True, False)
+            Return If(_diffUP / 1024 >= 1024, True, False)
         End Get
 
     End Property

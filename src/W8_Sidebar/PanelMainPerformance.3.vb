@@ -202,11 +202,14 @@ Partial Public Class PanelMainPerformance
                 Dim _Name As String = IO.Path.GetFileNameWithoutExtension(foundFile)
                 Dim _Ext As String = IO.Path.GetExtension(foundFile)
                 If _Name.ToLower <> "desktop" Then
-                    If _Ext = ".lnk" Then
-                        Dim rowfile0 As String() = {"", _Name & _Ext, GetShortcutTarget(foundFile), "StartUp Folder All Users"}
-                        DGVmPerformance.Rows.Add(rowfile0)
+                    If _Ext.ToLower = ".lnk" Then
+                        Try
+                            Dim rowfile0 As String() = {"", _Name & _Ext, GetShortcutTarget(foundFile), "StartUp Folder All Users"}
+                            DGVmPerformance.Rows.Add(rowfile0)
+                        Catch ex As Exception
+                        End Try
                     End If
-                    If _Ext <> ".lnk" Then
+                    If _Ext.ToLower <> ".lnk" Then
                         Dim rowfile1 As String() = {"", _Name & _Ext, "StartUp Folder All Users", "StartUp Folder All Users"}
                         DGVmPerformance.Rows.Add(rowfile1)
                     End If

@@ -264,7 +264,7 @@ Partial Public Class PanelMainPerformance
             If LabelDisplayWhat.Text.Contains("Start Up Programs : ") Then
                 Try
                     Dim fVal As String = Me.DGVmPerformance.Rows(e.RowIndex).Cells(2).Value.ToString
-                    Shell("explorer /select," & fVal, AppWinStyle.NormalFocus, False)
+                    Shell("explorer /select," & Chr(34) & fVal & Chr(34), AppWinStyle.NormalFocus, False)
                 Catch ex As Exception
 
                 End Try

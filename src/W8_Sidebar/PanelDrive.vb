@@ -225,9 +225,9 @@ Public Class PanelDrive
 
         Get
             If IsDriveReadable Then
-                ' The 0.5 offset and CInt round the result to a whole percent. For example, 1 part
-                ' of 3 gives 0.5 + 33.33 = 33.83, which becomes 34.
-                Return 0.5F + (100.0F * DRV_FREESPACE) / _X_TOTAL
+                ' CInt rounds the result to a whole percent. For example, 1 part of 3 gives
+                ' 33.33, which becomes 33.
+                Return (100.0F * DRV_FREESPACE) / _X_TOTAL
             Else : Return 0
             End If
         End Get

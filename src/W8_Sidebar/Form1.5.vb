@@ -28,8 +28,8 @@ Partial Public Class Form1
         If WindUpdatesAvailable > 0 Then
             LabelWinUpdate.Text = FormatingUpdatesString(WindUpdatesAvailable)
             ' The panel is laid out only while the user has not closed it (winUpdatesChecker 0).
-            ' It also requires that the blink timer has never ticked (timUpdRun 0), so later
-            ' checks leave the layout alone.
+            ' It also requires that the blink timer has not ticked since the count was last zero
+            ' (timUpdRun 0), so later checks leave the layout alone.
             If winUpdatesChecker = 0 Then
                 If timUpdRun = 0 Then
                     ' The form grows by 35 px and the panel sits 5 px above the old bottom edge.
@@ -65,6 +65,7 @@ Partial Public Class Form1
             PanelWUpdate.Visible = False
             Me.Height = initialSidebarH
             Me.ResumeLayout()
+            timUpdRun = 0
 
             PrepareStartFSWatchersBack()
 

@@ -255,8 +255,8 @@ Partial Public Class W8_Main_Info
                 RTBABTNewVersLog.Visible = False
                 RichTextBoxAbtOldCHLG.Visible = True
                 LabelABTMachineVersion.Text = "W8 Sidebar version on this computer : " & ownVersion
-                LabelABTLastAvailableVersion.Text = "You are using the latest version : v." & ownVersion
-                LabelABTLastAvailableVersion.ForeColor = Color.DeepSkyBlue
+                LabelABTLastAvailableVersion.Text = "Can't check for the latest version !"
+                LabelABTLastAvailableVersion.ForeColor = Color.Orange
             End If
             LabelABTChkUpdt.Text = "Check for update"
             LabelABTChkUpdt.ForeColor = Color.Turquoise

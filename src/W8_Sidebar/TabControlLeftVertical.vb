@@ -74,10 +74,12 @@ Public Class TabControlLeftVertical
 
         Next
 
-        e.Graphics.DrawImage(B.Clone(), 0, 0)
+        e.Graphics.DrawImage(B, 0, 0)
 
         G.Dispose()
         B.Dispose()
+        LighterSolidBrush.Dispose()
+        DarkerSolidBrush.Dispose()
         ' Called last so that Paint event handlers draw on top of the custom tabs.
         MyBase.OnPaint(e)
 

@@ -369,6 +369,8 @@ Public Class PanelTemperature
         Finally
             'Dispose of the object when not needed
             stringFormat.Dispose()
+            backgroundBrush.Dispose()
+            textBrush.Dispose()
         End Try
     End Sub
 

@@ -152,17 +152,29 @@ Partial Public Class W8_Main_Info
         _firstShow = True
     End Sub
     Private Sub AddHandlerEnterLeaveSettingsButtons()
+        RemoveHandler LabelSettASDTatTime.MouseEnter, AddressOf EnterSettingsButtons
         AddHandler LabelSettASDTatTime.MouseEnter, AddressOf EnterSettingsButtons
+        RemoveHandler LabelSettingsSetASDinTim.MouseEnter, AddressOf EnterSettingsButtons
         AddHandler LabelSettingsSetASDinTim.MouseEnter, AddressOf EnterSettingsButtons
+        RemoveHandler ButtonSetPanViewOption.MouseEnter, AddressOf EnterSettingsButtons
         AddHandler ButtonSetPanViewOption.MouseEnter, AddressOf EnterSettingsButtons
+        RemoveHandler ButtonSetRefreshTimer.MouseEnter, AddressOf EnterSettingsButtons
         AddHandler ButtonSetRefreshTimer.MouseEnter, AddressOf EnterSettingsButtons
+        RemoveHandler ButtonSettBackUp.MouseEnter, AddressOf EnterSettingsButtons
         AddHandler ButtonSettBackUp.MouseEnter, AddressOf EnterSettingsButtons
+        RemoveHandler ButtonSettRestore.MouseEnter, AddressOf EnterSettingsButtons
         AddHandler ButtonSettRestore.MouseEnter, AddressOf EnterSettingsButtons
+        RemoveHandler LabelSettASDTatTime.MouseLeave, AddressOf LeaveSettingsButtons
         AddHandler LabelSettASDTatTime.MouseLeave, AddressOf LeaveSettingsButtons
+        RemoveHandler LabelSettingsSetASDinTim.MouseLeave, AddressOf LeaveSettingsButtons
         AddHandler LabelSettingsSetASDinTim.MouseLeave, AddressOf LeaveSettingsButtons
+        RemoveHandler ButtonSetPanViewOption.MouseLeave, AddressOf LeaveSettingsButtons
         AddHandler ButtonSetPanViewOption.MouseLeave, AddressOf LeaveSettingsButtons
+        RemoveHandler ButtonSetRefreshTimer.MouseLeave, AddressOf LeaveSettingsButtons
         AddHandler ButtonSetRefreshTimer.MouseLeave, AddressOf LeaveSettingsButtons
+        RemoveHandler ButtonSettBackUp.MouseLeave, AddressOf LeaveSettingsButtons
         AddHandler ButtonSettBackUp.MouseLeave, AddressOf LeaveSettingsButtons
+        RemoveHandler ButtonSettRestore.MouseLeave, AddressOf LeaveSettingsButtons
         AddHandler ButtonSettRestore.MouseLeave, AddressOf LeaveSettingsButtons
     End Sub
     Private Sub ButtonSetPanViewOption_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetPanViewOption.Click

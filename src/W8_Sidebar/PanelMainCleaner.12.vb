@@ -114,9 +114,9 @@ Partial Public Class PanelMainCleaner
                     Dim strSplitChar As String
                     strSplitChar = ","
                     strSplit = strLine
-                    ' Any comma inside a key, name or data value splits into extra pieces, and
-                    ' later parts shift into further columns.
-                    Dim words As String() = strSplit.Split(strSplitChar)
+                    ' The split stops at four pieces, so a comma inside the data value stays in
+                    ' it. A comma inside a key or name still shifts later parts.
+                    Dim words As String() = strSplit.Split(strSplitChar.ToCharArray(), 4)
                     DGVmCleaner.Rows.Add(words)
                     LabelCFoundBytes.Text = DGVmCleaner.Rows.Count.ToString() & " Invalid Registry Keys"
                 Next
@@ -400,8 +400,8 @@ Partial Public Class PanelMainCleaner
                 Try
                     If Not TextBoxSearchReg.Text = "" Then
                         ' With a filter, the tree is deleted only if the key path or data contains
-                        ' the search text. Contains compares case-sensitively.
-                        If KKK.Contains(TextBoxSearchReg.Text) Or truval.Contains(TextBoxSearchReg.Text) Then
+                        ' the search text. Both sides are lowercased, as the search term in qwr is.
+                        If KKK.ToLower.Contains(TextBoxSearchReg.Text.ToLower) Or truval.ToLower.Contains(TextBoxSearchReg.Text.ToLower) Then
                             Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(KKK)
                         End If
                     ElseIf TextBoxSearchReg.Text = "" Then
@@ -413,7 +413,7 @@ Partial Public Class PanelMainCleaner
             ElseIf HHIVR = "HKCR" Then
                 Try
                     If Not TextBoxSearchReg.Text = "" Then
-                        If KKK.Contains(TextBoxSearchReg.Text) Or truval.Contains(TextBoxSearchReg.Text) Then
+                        If KKK.ToLower.Contains(TextBoxSearchReg.Text.ToLower) Or truval.ToLower.Contains(TextBoxSearchReg.Text.ToLower) Then
                             Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree(KKK)
                         End If
                     ElseIf TextBoxSearchReg.Text = "" Then
@@ -425,7 +425,7 @@ Partial Public Class PanelMainCleaner
             ElseIf HHIVR = "HKUS" Then
                 Try
                     If Not TextBoxSearchReg.Text = "" Then
-                        If KKK.Contains(TextBoxSearchReg.Text) Or truval.Contains(TextBoxSearchReg.Text) Then
+                        If KKK.ToLower.Contains(TextBoxSearchReg.Text.ToLower) Or truval.ToLower.Contains(TextBoxSearchReg.Text.ToLower) Then
                             Microsoft.Win32.Registry.Users.DeleteSubKeyTree(KKK)
                         End If
                     ElseIf TextBoxSearchReg.Text = "" Then
@@ -437,7 +437,7 @@ Partial Public Class PanelMainCleaner
             ElseIf HHIVR = "HKLM" Then
                 Try
                     If Not TextBoxSearchReg.Text = "" Then
-                        If KKK.Contains(TextBoxSearchReg.Text) Or truval.Contains(TextBoxSearchReg.Text) Then
+                        If KKK.ToLower.Contains(TextBoxSearchReg.Text.ToLower) Or truval.ToLower.Contains(TextBoxSearchReg.Text.ToLower) Then
                             Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree(KKK)
                         End If
                     ElseIf TextBoxSearchReg.Text = "" Then

@@ -522,6 +522,7 @@ Module MySysInfos
 
                         If W8_Main_Info.myprobTxTbox.Text = "Wait..." Then
 
+                            W8_Main_Info.LabelWait.Text = "Wait..."
                             W8_Main_Info.TimerWatchButtons.Start()
                             W8_Main_Info.CreateWMIDataThread(Key, DontInsertNull)
                         Else

@@ -799,9 +799,8 @@ Public Class PanelScheduler
         ReThrst.Clear()
         Dim dateNow As String = Now.ToString("dd-MMM-yyyy")
         Dim killrepeat As String = ckr.RetriveDateWithRepeat(dateNow, timetorun, repeatstate)
-        Dim time As String = Convert.ToDateTime(killrepeat).ToString("HH:mm")
-        ' Only the hour and minute are kept from the computed time, and the seconds are forced to
-        ' 00.
+        Dim time As String = timetorun
+        ' Each weekday gets the task's own time, and the seconds are forced to 00.
         Dim timeshop As String = " " & time & ":00"
         Dim stemp As Date
         If Not LISTE.Items(6).ToString = "Day1*" Then
@@ -878,6 +877,10 @@ Public Class PanelScheduler
             End If
             sn = Nothing
         End If
+        ' The repeat-shifted time applies only to today, and only when today is a selected day.
+        Dim tdIx As Integer = If(Now.DayOfWeek = DayOfWeek.Sunday, 12, 5 + CInt(Now.DayOfWeek))
+        Dim rtDt As Date = Convert.ToDateTime(killrepeat)
+        If rtDt > Date.Now.AddSeconds(5) AndAlso LISTE.Items(tdIx).ToString <> "Day" & (tdIx - 5) & "*" Then ReThrst.Add(rtDt)
         ReThrst.Sort()
         Try
             ' With no selected day, or with every candidate inside the 5 second window, the list

@@ -1054,7 +1054,7 @@ Public Class SearchSched
         ''' <summary>
         ''' Walks forward from the base time in steps of hPlus hours and minPlus minutes until the
         ''' first slot at least 5 seconds ahead, and adds only that one slot to sLst. The step must
-        ''' be a positive span, or the loop never reaches the target. Example: base 08:00, step
+        ''' be a positive span, or nothing is added. Example: base 08:00, step
         ''' 01:30, now 11:10 gives 09:30, 11:00, then 12:30.
         ''' </summary>
         Private Shared Sub RecursiveCalculateDate(ByVal dat As String, ByVal hNor As Integer, ByVal minNor As Integer, ByVal hPlus As Integer, ByVal minPlus As Integer, ByVal sLst As List(Of DateTime))
@@ -1066,6 +1066,7 @@ Public Class SearchSched
 
                 If cDat < (DateTime.Now.AddSeconds(5)) Then
 
+                    If AddRepeatInterval(cDat, hPlus, minPlus) <= cDat Then Exit Sub
                     Do
                         nDat = AddRepeatInterval(cDat, hPlus, minPlus)
                         cDat = nDat

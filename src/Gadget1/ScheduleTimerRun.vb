@@ -17,11 +17,11 @@ Public Class ScheduleTimerRun
                         Gadget1.Scheduler.DataGridView1.Rows(i).Cells(3).Value = SetTimeSpanToString(spn)
                         ' Within the final minute, the seconds decide what happens: at 10 the
                         ' enabled tasks are rechecked, at 05 the program, page and sound are
-                        ' looked up, and at 01 the reminder is shown. Each step fires only if a
-                        ' tick lands in that exact second.
+                        ' looked up, and at 01 or 00 the reminder is shown. Each step fires only
+                        ' if a tick lands in that second.
                         If spn.Days.ToString = "0" Then
-                            ' An overdue row never matches here, because formnum turns negative
-                            ' parts into text such as "0-3", never "00".
+                            ' An overdue row matches no check once over a second late, because
+                            ' formnum turns negative parts into text such as "-3", never "00".
                             If (formnum(spn.Hours)) = "00" AndAlso (formnum(spn.Minutes)) = "00" Then
                                 If (formnum(spn.Seconds)) = "10" Then
                                     Form1.CheckEnabledTask()
@@ -42,7 +42,7 @@ Public Class ScheduleTimerRun
                                         Next
                                     Next
                                 End If
-                                If (formnum(spn.Seconds)) = "01" Then
+                                If (formnum(spn.Seconds)) = "01" OrElse (formnum(spn.Seconds)) = "00" Then
                                     ' When other messages are waiting, the reminder is shown
                                     ' without starting the program, page or sound. torun and
                                     ' toweb are cleared in that case; toplay is left to Remember,
@@ -408,8 +408,8 @@ Public Class ScheduleTimerRun
     End Function
 
     Private Shared Function formnum(num As Integer) As String
-        ' 7 becomes "07". Negative values get a "0" prefix too, such as -3 becoming "0-3".
-        If num < 10 Then
+        ' 7 becomes "07". Negative values get no "0" prefix, so -3 stays "-3".
+        If num >= 0 AndAlso num < 10 Then
             Return "0" & num
         Else
             Return num

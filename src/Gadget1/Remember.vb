@@ -335,6 +335,8 @@ Public Class Remember
     Public Class RunTSKSch
 
 
+        Private Shared startedTasks As New List(Of String())
+
         Public Shared Function MainPrg() As Boolean
             Dim rslt As Boolean = False
             Try
@@ -343,6 +345,8 @@ Public Class Remember
                     ' calls Audio.Stop.
                     PlayLastTaskSound()
                     For Each sh As String() In allPendingTasks
+                        If startedTasks.Contains(sh) Then Continue For
+                        startedTasks.Add(sh)
                         Dim tshName As String = sh(4)
                         Dim tmsgrtw As String = sh(5)
 
@@ -371,6 +375,7 @@ Public Class Remember
                             allPendingTasks.Remove(sh)
                         End If
                     Next
+                    startedTasks.RemoveAll(Function(s) Not allPendingTasks.Contains(s))
                     rslt = True
                 Else
                     Try

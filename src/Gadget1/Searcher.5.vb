@@ -144,7 +144,8 @@ Partial Public Class Searcher
         End Try
     End Sub
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click, Label3.Click
-        Process.Start("https://product.example/home/?ref=Searcher").Dispose()
+        Using p As Process = Process.Start("https://product.example/home/?ref=Searcher")
+        End Using
     End Sub
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         If Panel2.Visible = True Then

@@ -263,6 +263,10 @@ Public Class Version_Changes
             (pth)
                 File.Delete(strFile)
             Next
+            For Each strDir As String In My.Computer.FileSystem.GetDirectories _
+            (pth)
+                Directory.Delete(strDir, True)
+            Next
             If IsDirectoryEmpty(pth) = True Then
                 Return True
             Else
@@ -389,7 +393,8 @@ Public Class Version_Changes
     End Sub
 
     Private Sub Label6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label6.Click
-        Process.Start("https://homepage.example/home/?ref=W8_Updater").Dispose()
+        Using p As Process = Process.Start("https://homepage.example/home/?ref=W8_Updater")
+        End Using
     End Sub
 
     Private Sub ThanksButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThanksButton.Click

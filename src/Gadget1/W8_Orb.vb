@@ -126,6 +126,7 @@ Public Class W8_Orb
 
             If wexplorerPanelOpt = "Show Mini Explorer" Or wexplorerPanelOpt = "" Then
                 W8Start.CheckBoxMExplorer.CheckState = CheckState.Checked
+                Dim [removehandler] As Boolean = W8Start.RemovingLLabelHandlers
                 Dim [addhandler] As Boolean = W8Start.AddLinkLabelHandler
             ElseIf wexplorerPanelOpt = "NoExplorer" Then
                 W8Start.CheckBoxMExplorer.CheckState = CheckState.Unchecked

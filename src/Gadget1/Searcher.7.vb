@@ -32,9 +32,8 @@ Partial Public Class Searcher
                     Names = regKeyToDel.GetValueNames()
                     For Each ValueNameI In Names
                         Dim HremKKK As String = regKeyToDel.GetValue(ValueNameI).ToString()
-                        ' A value is removed if its name matches vval or its data, as text, equals
-                        ' a non-empty truval.
-                        If ValueNameI = vval Or (truval <> "" AndAlso HremKKK = truval) Then
+                        ' A value is removed only when its name matches vval.
+                        If ValueNameI = vval Then
                             regKeyToDel.DeleteValue(ValueNameI)
                         End If
                     Next
@@ -51,7 +50,7 @@ Partial Public Class Searcher
                     Names = regKeyToDel.GetValueNames()
                     For Each ValueNameI In Names
                         Dim HremKKK As String = regKeyToDel.GetValue(ValueNameI).ToString()
-                        If ValueNameI = vval Or (truval <> "" AndAlso HremKKK = truval) Then
+                        If ValueNameI = vval Then
                             regKeyToDel.DeleteValue(ValueNameI)
                         End If
                     Next
@@ -68,7 +67,7 @@ Partial Public Class Searcher
                     Names = regKeyToDel.GetValueNames()
                     For Each ValueNameI In Names
                         Dim HremKKK As String = regKeyToDel.GetValue(ValueNameI).ToString()
-                        If ValueNameI = vval Or (truval <> "" AndAlso HremKKK = truval) Then
+                        If ValueNameI = vval Then
                             ' This deletes the whole key tree, not just the one value.
                             If Names.Contains("lastTryDate") AndAlso Names.Contains("Port") Then 'Remove entire key if it is a stored FTP account entry (Opera)
                                 Registry.Users.DeleteSubKeyTree(KKK)
@@ -91,7 +90,7 @@ Partial Public Class Searcher
                     Names = regKeyToDel.GetValueNames()
                     For Each ValueNameI In Names
                         Dim HremKKK As String = regKeyToDel.GetValue(ValueNameI).ToString()
-                        If ValueNameI = vval Or (truval <> "" AndAlso HremKKK = truval) Then
+                        If ValueNameI = vval Then
                             regKeyToDel.DeleteValue(ValueNameI)
                         End If
                     Next

@@ -23,9 +23,9 @@ Public Class SetBackShutDownTimers
             GetDateDiff = dateDiff
 
         Catch ex As Exception
-            ' On a parse failure this returns ten seconds from now and leaves Form1.FutureDate
+            ' On a parse failure the error is passed on to the caller and Form1.FutureDate is left
             ' unchanged.
-            GetDateDiff = Now.AddSeconds(10)
+            Throw
         End Try
 
     End Function

@@ -672,13 +672,13 @@ Public Class FSWOnCreatedOnDeletion
     End Class
     Public Class GetNumerSize
         ''' <summary>
-        ''' Integer.TryParse accepts only 32-bit values. A byte count above 2,147,483,647 therefore
-        ''' makes TryLong return 0 and leaves NumGarbSize unchanged.
+        ''' Long.TryParse accepts any 64-bit value, so a byte count above 2,147,483,647 is
+        ''' converted by TryLong too.
         ''' </summary>
         Private Shared Function IsNumeric(ByRef dstr As String) As Boolean
             Dim result As Boolean
-            Dim outdt As Integer
-            result = Integer.TryParse(dstr, outdt)
+            Dim outdt As Long
+            result = Long.TryParse(dstr, outdt)
             Return result
         End Function
         Public Shared Function TryLong(ByVal sb As String) As Long

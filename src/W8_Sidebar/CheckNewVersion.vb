@@ -13,7 +13,7 @@ Public NotInheritable Class CheckNewVersion
     ''' ValidateNewVersion opens the update success page.
     ''' </summary>
     Private Shared _firstuseFile As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\W8 Sidebar\App Update.txt"
-    Public Shared QWHPY As String = ""
+    Public Shared ConnectionStatus As String = ""
     Public Shared PGDW As String = ""
 #End Region
     Private Sub New()
@@ -153,7 +153,7 @@ Public NotInheritable Class CheckNewVersion
         refreshMyUpdate.Start()
     End Sub
     Private Shared Sub TRCKBing()
-        QWHPY = TryBingAvailability.SearchBing
+        ConnectionStatus = TryBingAvailability.SearchBing
         ' The changelog read runs on a pool thread whatever SearchBing returned.
         System.Threading.ThreadPool.QueueUserWorkItem(AddressOf kendOfThrJSrch)
     End Sub

@@ -14,7 +14,7 @@ Public NotInheritable Class CheckNewVersion
     ''' </summary>
     Private Shared _firstuseFile As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\W8 Sidebar\App Update.txt"
     Public Shared ConnectionStatus As String = ""
-    Public Shared PGDW As String = ""
+    Public Shared ChangeLogText As String = ""
 #End Region
     Private Sub New()
     End Sub
@@ -166,11 +166,11 @@ Public NotInheritable Class CheckNewVersion
         BackGrndLogs()
     End Sub
     Private Shared Sub BackGrndLogs()
-        PGDW = TrySrchRdLog.TryReadLog
+        ChangeLogText = TrySrchRdLog.TryReadLog
         ShowChangeLogVS()
     End Sub
     Private Sub FInReadLOGS()
-        PGDW = TrySrchRdLog.TryReadLog
+        ChangeLogText = TrySrchRdLog.TryReadLog
         System.Threading.ThreadPool.QueueUserWorkItem(AddressOf TransferLogs)
     End Sub
     Private Shared Sub TransferLogs()
@@ -178,12 +178,12 @@ Public NotInheritable Class CheckNewVersion
     End Sub
     Private Shared Sub ShowChangeLogVS()
         Try
-            ' A failed download leaves PGDW as Nothing, which VB string comparison treats as "".
+            ' A failed download leaves ChangeLogText as Nothing, which VB string comparison treats as "".
             ' The version test is then skipped.
-            If PGDW <> "" Then
+            If ChangeLogText <> "" Then
                 ' Takes 30 characters from index 23. A changelog shorter than 53 characters
                 ' throws, which also skips the marker delete and timer stop below.
-                Dim newVersForwarded As String = PGDW.Substring(23, 30).Replace("_", "").Trim(""""c).Trim
+                Dim newVersForwarded As String = ChangeLogText.Substring(23, 30).Replace("_", "").Trim(""""c).Trim
                 Dim currentPath As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\W8 Sidebar\W8 Sidebar.exe"
                 ' Throws when the Documents copy is missing, which skips everything below.
                 Dim currentProgVersion As String = System.Version.Parse(FileVersionInfo.GetVersionInfo(currentPath).FileVersion).ToString()

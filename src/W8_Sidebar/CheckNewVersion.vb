@@ -148,11 +148,11 @@ Public NotInheritable Class CheckNewVersion
     Public Shared Sub ReFinalizeUpdate()
         ' A background thread keeps the connectivity probe and the changelog download off the UI
         ' thread.
-        Dim refreshMyUpdate As New System.Threading.Thread(AddressOf TRCKBing)
+        Dim refreshMyUpdate As New System.Threading.Thread(AddressOf CheckBingAndReadLog)
         refreshMyUpdate.IsBackground = True
         refreshMyUpdate.Start()
     End Sub
-    Private Shared Sub TRCKBing()
+    Private Shared Sub CheckBingAndReadLog()
         ConnectionStatus = TryBingAvailability.SearchBing
         ' The changelog read runs on a pool thread whatever SearchBing returned.
         System.Threading.ThreadPool.QueueUserWorkItem(AddressOf kendOfThrJSrch)

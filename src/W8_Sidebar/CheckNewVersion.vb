@@ -155,9 +155,9 @@ Public NotInheritable Class CheckNewVersion
     Private Shared Sub CheckBingAndReadLog()
         ConnectionStatus = TryBingAvailability.SearchBing
         ' The changelog read runs on a pool thread whatever SearchBing returned.
-        System.Threading.ThreadPool.QueueUserWorkItem(AddressOf kendOfThrJSrch)
+        System.Threading.ThreadPool.QueueUserWorkItem(AddressOf EndOfBingCheck)
     End Sub
-    Public Shared Sub kendOfThrJSrch()
+    Public Shared Sub EndOfBingCheck()
         Dim kLiSr As New kmClassOut
         Dim komputerClear As New kendJsearch(AddressOf kLiSr.subOut)
         komputerClear.Invoke()

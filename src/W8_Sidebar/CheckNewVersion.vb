@@ -158,7 +158,7 @@ Public NotInheritable Class CheckNewVersion
         System.Threading.ThreadPool.QueueUserWorkItem(AddressOf EndOfBingCheck)
     End Sub
     Public Shared Sub EndOfBingCheck()
-        Dim kLiSr As New kmClassOut
+        Dim kLiSr As New BingCheckFinisher
         Dim komputerClear As New kendJsearch(AddressOf kLiSr.subOut)
         komputerClear.Invoke()
     End Sub
@@ -223,7 +223,7 @@ Public NotInheritable Class CheckNewVersion
     Public Delegate Sub kendJsearch()
     Private Delegate Sub VERSCH()
     Private Delegate Sub counterchk(ByRef VS As String)
-    Private NotInheritable Class kmClassOut
+    Private NotInheritable Class BingCheckFinisher
         Public Sub subOut()
             BackGrndLogs()
         End Sub

@@ -159,7 +159,7 @@ Public NotInheritable Class CheckNewVersion
     End Sub
     Public Shared Sub EndOfBingCheck()
         Dim kLiSr As New BingCheckFinisher
-        Dim komputerClear As New kendJsearch(AddressOf kLiSr.subOut)
+        Dim komputerClear As New BingCheckFinishedCallback(AddressOf kLiSr.subOut)
         komputerClear.Invoke()
     End Sub
     Private Shared Sub EndAvailable()
@@ -220,7 +220,7 @@ Public NotInheritable Class CheckNewVersion
     End Sub
 #End Region
 #Region "Class"
-    Public Delegate Sub kendJsearch()
+    Public Delegate Sub BingCheckFinishedCallback()
     Private Delegate Sub VERSCH()
     Private Delegate Sub counterchk(ByRef VS As String)
     Private NotInheritable Class BingCheckFinisher

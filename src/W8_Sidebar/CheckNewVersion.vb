@@ -158,9 +158,9 @@ Public NotInheritable Class CheckNewVersion
         System.Threading.ThreadPool.QueueUserWorkItem(AddressOf EndOfBingCheck)
     End Sub
     Public Shared Sub EndOfBingCheck()
-        Dim kLiSr As New BingCheckFinisher
-        Dim komputerClear As New BingCheckFinishedCallback(AddressOf kLiSr.subOut)
-        komputerClear.Invoke()
+        Dim finisher As New BingCheckFinisher
+        Dim callback As New BingCheckFinishedCallback(AddressOf finisher.subOut)
+        callback.Invoke()
     End Sub
     Private Shared Sub EndAvailable()
         BackGrndLogs()

@@ -377,7 +377,7 @@ Public NotInheritable Class JunkFromMain
     ''' Invoke runs PartialCleanAfterJunkSearch synchronously on the calling pool thread, not on the
     ''' UI thread.
     ''' </summary>
-    Public Shared Sub endOfThrJSrch()
+    Public Shared Sub EndOfJunkSearch()
         Dim mOut As New mClassOut
         Dim mdlgt As New endJsearch(AddressOf mOut.subOut)
         mdlgt.Invoke()
@@ -516,7 +516,7 @@ Public NotInheritable Class JunkFromMain
         End Sub
     End Class
     Private Shared Sub mShowingJResult()
-        endOfThrJSrch()
+        EndOfJunkSearch()
     End Sub
     Public Shared Sub PartialCleanAfterJunkSearch()
 

@@ -378,7 +378,7 @@ Public NotInheritable Class JunkFromMain
     ''' UI thread.
     ''' </summary>
     Public Shared Sub EndOfJunkSearch()
-        Dim mOut As New mClassOut
+        Dim mOut As New JunkSearchFinisher
         Dim mdlgt As New endJsearch(AddressOf mOut.subOut)
         mdlgt.Invoke()
     End Sub
@@ -508,7 +508,7 @@ Public NotInheritable Class JunkFromMain
             End Try
         End Function
     End Class
-    Private NotInheritable Class mClassOut
+    Private NotInheritable Class JunkSearchFinisher
         Public Sub New()
         End Sub
         Public Sub subOut()

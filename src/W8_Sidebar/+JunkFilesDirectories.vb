@@ -53,7 +53,7 @@ End Class
 ''' sort into the grid, then either erasing or saving the list.
 ''' </summary>
 Public NotInheritable Class JunkFromMain
-    Public Delegate Sub endJsearch()
+    Public Delegate Sub JunkSearchFinishedCallback()
     Public Shared mFallAll As Integer = 0
     Private Shared mRemDupl As Threading.Thread
     Public Shared OptionalErraser As String = ""
@@ -379,7 +379,7 @@ Public NotInheritable Class JunkFromMain
     ''' </summary>
     Public Shared Sub EndOfJunkSearch()
         Dim mOut As New JunkSearchFinisher
-        Dim mdlgt As New endJsearch(AddressOf mOut.subOut)
+        Dim mdlgt As New JunkSearchFinishedCallback(AddressOf mOut.subOut)
         mdlgt.Invoke()
     End Sub
     Private NotInheritable Class CloseAllThreads

@@ -86,7 +86,7 @@ Namespace W8_Sidebar
     ''' at the start of each fill.
     ''' </summary>
     Public Shared XSZ As Long = 0
-    Private NotInheritable Class WRTZB
+    Private NotInheritable Class RowSplitter
 
         Private Shared rets As String() = {}
         Private Shared ensars As String() = {}
@@ -162,7 +162,7 @@ Namespace W8_Sidebar
                 End If
 
                 ' Row layout is ",path,last write time,readable size,bytes", with a leading empty
-                ' field that WRTZB relies on for the five-field count. fqr is raised before the
+                ' field that RowSplitter relies on for the five-field count. fqr is raised before the
                 ' row is returned, so it runs ahead as a live total during the scan.
                 Return Chr(44) & "" & FFIL & Chr(44) & "" & fi.LastWriteTime.ToString & Chr(44) & "" & mGetSizeReadable(fi.Length) &
                        Chr(44) & "" & fi.Length.ToString
@@ -594,7 +594,7 @@ Namespace W8_Sidebar
                                     ' identical row from two scans is kept once. Each Contains
                                     ' call is a linear search.
                                     If Not lbx.Items.Contains(se) = True Then
-                                        R = WRTZB.ReturnRealR(se)
+                                        R = RowSplitter.ReturnRealR(se)
                                         lbx.Items.Add(se)
 
                                         fdgv.Add(R)
@@ -688,7 +688,7 @@ Namespace W8_Sidebar
                                 Try
 
                                     If Not lbx.Items.Contains(se) = True Then
-                                        R = WRTZB.ReturnRealR(se)
+                                        R = RowSplitter.ReturnRealR(se)
                                         lbx.Items.Add(se)
 
                                         ' Each element of R fills one cell in order, so the grid
@@ -718,7 +718,7 @@ Namespace W8_Sidebar
                                 ' empty arrays.
                                 R = Nothing
                                 se = Nothing
-                                WRTZB.Clear__Strs()
+                                RowSplitter.Clear__Strs()
 
                                 FSWOnCreatedOnDeletion.ConstructFSW.FTMonitor._junkCount = -1
                             Next

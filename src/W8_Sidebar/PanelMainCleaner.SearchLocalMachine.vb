@@ -313,33 +313,33 @@ Partial Public Class PanelMainCleaner
     End Sub
 
     ''' <summary>
-    ''' Each of klA to klD adds one to FIXFIN and lets klk check for the finishing count.
+    ''' Each of klA to klD adds one to FIXFIN and lets FinishRegistrySearchIfAllDone check for the finishing count.
     ''' </summary>
     Private Sub klA()
         FIXFIN += 1
-        klk()
+        FinishRegistrySearchIfAllDone()
     End Sub
 
     Private Sub klB()
         FIXFIN += 1
-        klk()
+        FinishRegistrySearchIfAllDone()
     End Sub
 
     Private Sub klC()
         FIXFIN += 1
-        klk()
+        FinishRegistrySearchIfAllDone()
     End Sub
 
     Private Sub klD()
         FIXFIN += 1
-        klk()
+        FinishRegistrySearchIfAllDone()
     End Sub
 
     ''' <summary>
     ''' Touches the label, the timer and the grid directly, so it must run on the UI thread. One Try
     ''' covers every step, so any exception silently leaves the remaining steps undone.
     ''' </summary>
-    Private Sub klk()
+    Private Sub FinishRegistrySearchIfAllDone()
         Try
             ' Finishes only when the count is exactly 4, i.e. after four calls across klA to klD.
             ' FIXFIN is Shared and is never reset here, so it must be set back to 0 before a new

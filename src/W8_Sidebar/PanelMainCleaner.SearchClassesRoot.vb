@@ -343,7 +343,7 @@ Partial Public Class PanelMainCleaner
     ''' </summary>
     Private Sub SearchDone(ByVal state As Object)
         Try
-            Me.Invoke(New AllSchDoneClbck(AddressOf klC))
+            Me.Invoke(New AllSchDoneClbck(AddressOf CountHKCRSearchDone))
         Catch ex As Exception
         End Try
     End Sub

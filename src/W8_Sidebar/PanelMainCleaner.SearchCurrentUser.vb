@@ -438,7 +438,7 @@ Partial Public Class PanelMainCleaner
     ''' </summary>
     Private Sub CleanMuiRut(ByVal state As Object)
         Try
-            Me.Invoke(New AllSchDoneClbck(AddressOf klA))
+            Me.Invoke(New AllSchDoneClbck(AddressOf CountHKCUSearchDone))
         Catch ex As Exception
         End Try
     End Sub

@@ -307,30 +307,31 @@ Partial Public Class PanelMainCleaner
     ''' </summary>
     Private Sub CatchSubKeys(ByVal state As Object)
         Try
-            Me.Invoke(New AllSchDoneClbck(AddressOf klD))
+            Me.Invoke(New AllSchDoneClbck(AddressOf CountHKLMSearchDone))
         Catch ex As Exception
         End Try
     End Sub
 
     ''' <summary>
-    ''' Each of klA to klD adds one to FIXFIN and lets FinishRegistrySearchIfAllDone check for the finishing count.
+    ''' Each Count...SearchDone below adds one to FIXFIN and lets FinishRegistrySearchIfAllDone
+    ''' check for the finishing count.
     ''' </summary>
-    Private Sub klA()
+    Private Sub CountHKCUSearchDone()
         FIXFIN += 1
         FinishRegistrySearchIfAllDone()
     End Sub
 
-    Private Sub klB()
+    Private Sub CountHKUSSearchDone()
         FIXFIN += 1
         FinishRegistrySearchIfAllDone()
     End Sub
 
-    Private Sub klC()
+    Private Sub CountHKCRSearchDone()
         FIXFIN += 1
         FinishRegistrySearchIfAllDone()
     End Sub
 
-    Private Sub klD()
+    Private Sub CountHKLMSearchDone()
         FIXFIN += 1
         FinishRegistrySearchIfAllDone()
     End Sub
@@ -341,7 +342,7 @@ Partial Public Class PanelMainCleaner
     ''' </summary>
     Private Sub FinishRegistrySearchIfAllDone()
         Try
-            ' Finishes only when the count is exactly 4, i.e. after four calls across klA to klD.
+            ' Finishes only when the count is exactly 4, i.e. after all four Count...SearchDone calls.
             ' FIXFIN is Shared and is never reset here, so it must be set back to 0 before a new
             ' search, or this check never matches again.
             If FIXFIN = 4 Then

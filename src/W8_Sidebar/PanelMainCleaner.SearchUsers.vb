@@ -313,7 +313,7 @@ Partial Public Class PanelMainCleaner
     ''' </summary>
     Private Sub ch(ByVal state As Object)
         Try
-            Me.Invoke(New AllSchDoneClbck(AddressOf klB))
+            Me.Invoke(New AllSchDoneClbck(AddressOf CountHKUSSearchDone))
         Catch ex As Exception
         End Try
     End Sub

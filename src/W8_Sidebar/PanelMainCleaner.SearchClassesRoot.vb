@@ -7,7 +7,7 @@ Partial Public Class PanelMainCleaner
     ''' <summary>
     ''' Searches every key, value name and value data under clase down to nine levels of subkeys.
     ''' The values of clase itself are not examined. Each match adds one row through the UI thread,
-    ''' and SearchDone is queued once at the end.
+    ''' and ReportHKCRSearchDone is queued once at the end.
     ''' </summary>
     Private Sub SeaRegROOT(clase As RegistryKey, ByVal TTX As String) 'Full Registry Search
         Dim strSearch As String
@@ -25,7 +25,7 @@ Partial Public Class PanelMainCleaner
         Dim RegSearch9 As RegistryKey = Nothing
         Try
             ' If the subkeys of clase cannot be listed, the outer Catch takes over. Nothing is
-            ' searched, but SearchDone is still queued.
+            ' searched, but ReportHKCRSearchDone is still queued.
             For Each SubKeyName In clase.GetSubKeyNames
                 Dim MyKeys As String = SubKeyName
                 ' A key whose name matches gets a row with an empty value name and empty data.
@@ -331,7 +331,7 @@ Partial Public Class PanelMainCleaner
         End Try
         ' This runs after the outer Try no matter what was thrown inside it. The completion step
         ' is always queued once per call, on a thread-pool thread, not on the calling thread.
-        Threading.ThreadPool.QueueUserWorkItem(AddressOf SearchDone)
+        Threading.ThreadPool.QueueUserWorkItem(AddressOf ReportHKCRSearchDone)
     End Sub
 
     Private Sub AddRotRegRowToView(a As String, b As String, c As String)
@@ -341,7 +341,7 @@ Partial Public Class PanelMainCleaner
     ''' <summary>
     ''' Counts the HKCR search as finished, on the UI thread.
     ''' </summary>
-    Private Sub SearchDone(ByVal state As Object)
+    Private Sub ReportHKCRSearchDone(ByVal state As Object)
         Try
             Me.Invoke(New AllSchDoneClbck(AddressOf CountHKCRSearchDone))
         Catch ex As Exception

@@ -428,15 +428,15 @@ Partial Public Class PanelMainCleaner
         End Try
 
         ' This is queued only after the walk returns. Because every Invoke waited for its row, the
-        ' grid holds all matches found by the time CleanMuiRut starts on a pool thread. It starts
+        ' grid holds all matches found by the time ReportHKCUSearchDone starts on a pool thread. It starts
         ' whether the search finished or stopped early.
-        ThreadPool.QueueUserWorkItem(AddressOf CleanMuiRut)
+        ThreadPool.QueueUserWorkItem(AddressOf ReportHKCUSearchDone)
     End Sub
 
     ''' <summary>
     ''' Counts the HKCU search as finished, on the UI thread.
     ''' </summary>
-    Private Sub CleanMuiRut(ByVal state As Object)
+    Private Sub ReportHKCUSearchDone(ByVal state As Object)
         Try
             Me.Invoke(New AllSchDoneClbck(AddressOf CountHKCUSearchDone))
         Catch ex As Exception

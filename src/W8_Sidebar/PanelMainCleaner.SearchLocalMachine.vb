@@ -295,7 +295,7 @@ Partial Public Class PanelMainCleaner
         End Try
         ' This sits after the Try, so it is queued whether the walk finished or threw. It runs on
         ' a pool thread, not on the grid's thread.
-        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf CatchSubKeys))
+        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf ReportHKLMSearchDone))
     End Sub
 
     Private Sub Add(a As String, b As String, c As String)
@@ -305,7 +305,7 @@ Partial Public Class PanelMainCleaner
     ''' <summary>
     ''' Counts the HKLM search as finished, on the UI thread.
     ''' </summary>
-    Private Sub CatchSubKeys(ByVal state As Object)
+    Private Sub ReportHKLMSearchDone(ByVal state As Object)
         Try
             Me.Invoke(New AllSchDoneClbck(AddressOf CountHKLMSearchDone))
         Catch ex As Exception

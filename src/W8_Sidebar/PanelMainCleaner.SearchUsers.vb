@@ -9,7 +9,7 @@ Partial Public Class PanelMainCleaner
 
     ''' <summary>
     ''' Searches clase and its subkeys down to nine levels for TTX in key names, value names and
-    ''' value data. It adds one grid row per match, then queues ch.
+    ''' value data. It adds one grid row per match, then queues ReportHKUSSearchDone.
     ''' </summary>
     Private Sub SeaRegUS(ByVal clase As Microsoft.Win32.RegistryKey, ByVal TTX As String)
         ' The text is compared against lowercased names and data but is never lowered itself, so
@@ -302,16 +302,16 @@ Partial Public Class PanelMainCleaner
         Catch
 
         End Try
-        ' This is outside the outer Try, so ch is queued on a pool thread whether the search
+        ' This is outside the outer Try, so ReportHKUSSearchDone is queued on a pool thread whether the search
         ' finished or an exception cut it short.
-        ThreadPool.QueueUserWorkItem(AddressOf ch)
+        ThreadPool.QueueUserWorkItem(AddressOf ReportHKUSSearchDone)
 
     End Sub
 
     ''' <summary>
     ''' Counts the HKUS search as finished, on the UI thread.
     ''' </summary>
-    Private Sub ch(ByVal state As Object)
+    Private Sub ReportHKUSSearchDone(ByVal state As Object)
         Try
             Me.Invoke(New AllSchDoneClbck(AddressOf CountHKUSSearchDone))
         Catch ex As Exception

@@ -148,7 +148,7 @@ Partial Public Class PanelMainCleaner
             SrchAddwMuseEnterHandlers()
 
             SPBar1.ProgressBarColor = Color.PaleGreen
-            ADFG = New Thread(New ThreadStart(AddressOf bk))
+            ADFG = New Thread(New ThreadStart(AddressOf StartSearchingForJunkEntry))
             ' Background threads do not keep the process alive when the sidebar exits.
             ADFG.IsBackground = True
             ADFG.Priority = ThreadPriority.Highest
@@ -180,7 +180,7 @@ Partial Public Class PanelMainCleaner
     Private Sub StartSearchingForJunk()
 
         GetJunkFilesAndFolders.GTDRIR("C:\Users")
-        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf bl))
+        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf ConditionalRunEntry))
     End Sub
     Private Sub ConditionalRun()
         'AllTemporaryFiles
@@ -278,39 +278,39 @@ Partial Public Class PanelMainCleaner
     'If the user does not want to clean some type, for instance TemporaryInternetFiles
     Private Sub AllTempoFiles()
         GetJunkFilesAndFolders.ATFF(arrAllTemporaryFiles)
-        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf bm))
+        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf AllTempQitEntry))
     End Sub
     Private Sub TempInternetFiles()
         GetJunkFilesAndFolders.InterFF(arrTempIntFiles)
-        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf bn))
+        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf TempIntQitEntry))
     End Sub
     Private Sub HistoFiles()
         GetJunkFilesAndFolders.AllHist(arrHistoryFiles)
-        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf bo))
+        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf HistoQitEntry))
     End Sub
     Private Sub CokiesFiles()
         GetJunkFilesAndFolders.AllCoooky(arrCookiFiles)
-        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf bp))
+        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf CokieQitEntry))
 
     End Sub
     Private Sub ErrFiles()
         GetJunkFilesAndFolders.AllErrFils(arrErrorFiles)
-        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf bq))
+        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf ErrQitEntry))
 
     End Sub
     Private Sub WindowslogFiles()
         GetJunkFilesAndFolders.AllWinPlusLogs(arrWinlogFiles)
-        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf br))
+        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf WindowslogQitEntry))
 
     End Sub
     Private Sub DownloadedWinUpdateFiles()
         GetJunkFilesAndFolders.AllDownWinUpdateFiles(arrDownWinUpdateFiles)
-        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf bs))
+        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf DownWinUpdatQitEntry))
 
     End Sub
     Private Sub TempJFiles()
         GetJunkFilesAndFolders.AllFiAndFo(arrTemporaryJFiles)
-        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf bt))
+        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf TempJFilQitEntry))
 
     End Sub
     'For each type of temp after finishing searching for junk
@@ -349,7 +349,7 @@ Partial Public Class PanelMainCleaner
         ' the scans end on several threads at once; only the call that makes it 8 sorts.
         If Interlocked.Increment(FallAll) = 8 Then
 
-            SortingJunkLST = New Thread(New ThreadStart(AddressOf bu))
+            SortingJunkLST = New Thread(New ThreadStart(AddressOf SortingJunkEntry))
             SortingJunkLST.IsBackground = True
             SortingJunkLST.Priority = ThreadPriority.Highest
             SortingJunkLST.Start()
@@ -358,7 +358,7 @@ Partial Public Class PanelMainCleaner
     End Sub
     Private Sub SortingJunk()
         GetJunkFilesAndFolders.FillInPrimDGV(lbx, ListOfTempList, ResDGV)
-        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf bv))
+        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf EndSortingJunkEntry))
     End Sub
     Private Sub EndSortingJunk()
         stopfp = "100%"
@@ -366,7 +366,7 @@ Partial Public Class PanelMainCleaner
         ' thread. Errors there are ignored.
         If Me.InvokeRequired Then
             Try
-                Dim d As New MethodInvoker(AddressOf bx)
+                Dim d As New MethodInvoker(AddressOf ShowingJResultEntry)
                 Me.Invoke(d)
             Catch ex As Exception
             End Try
@@ -507,7 +507,7 @@ Partial Public Class PanelMainCleaner
     End Sub
     Private Sub bgwk_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
         If Me.InvokeRequired Then
-            Dim rc2 As New MethodInvoker(AddressOf bz)
+            Dim rc2 As New MethodInvoker(AddressOf EndOfRefillEntry)
             Me.Invoke(rc2)
         Else
             EndOfRefill()
@@ -581,7 +581,7 @@ Partial Public Class PanelMainCleaner
         ' Recycle watchers stay off while the main grid is rebuilt. EndTransfer turns them back on
         ' only if WriteJunk succeeds.
         Form1.StartRecyWatchers(False)
-        Dim TransferBGfrom As New Thread(New ThreadStart(AddressOf ca))
+        Dim TransferBGfrom As New Thread(New ThreadStart(AddressOf ExecuteBackgroundTransferEntry))
         TransferBGfrom.IsBackground = True
         TransferBGfrom.Start()
     End Sub
@@ -603,7 +603,7 @@ Partial Public Class PanelMainCleaner
                 ' thread when needed.
                 If Me.InvokeRequired Then
 
-                    Dim d As New MethodInvoker(AddressOf cb)
+                    Dim d As New MethodInvoker(AddressOf EndTransferEntry)
 
                     Me.Invoke(d)
                 Else
@@ -791,52 +791,52 @@ Partial Public Class PanelMainCleaner
         SPBar1.Visible = Not PanCleanReg.Visible
     End Sub
     'Thread and callback entry points that hand on to the search, sort and transfer steps above
-    Private Sub bk()
+    Private Sub StartSearchingForJunkEntry()
         StartSearchingForJunk()
     End Sub
-    Private Sub bl(ByVal state As Object)
+    Private Sub ConditionalRunEntry(ByVal state As Object)
         ConditionalRun()
     End Sub
-    Private Sub bm(ByVal state As Object)
+    Private Sub AllTempQitEntry(ByVal state As Object)
         AllTempQit()
     End Sub
-    Private Sub bn(ByVal state As Object)
+    Private Sub TempIntQitEntry(ByVal state As Object)
         TempIntQit()
     End Sub
-    Private Sub bo(ByVal state As Object)
+    Private Sub HistoQitEntry(ByVal state As Object)
         HistoQit()
     End Sub
-    Private Sub bp(ByVal state As Object)
+    Private Sub CokieQitEntry(ByVal state As Object)
         CokieQit()
     End Sub
-    Private Sub bq(ByVal state As Object)
+    Private Sub ErrQitEntry(ByVal state As Object)
         ErrQit()
     End Sub
-    Private Sub br(ByVal state As Object)
+    Private Sub WindowslogQitEntry(ByVal state As Object)
         WindowslogQit()
     End Sub
-    Private Sub bs(ByVal state As Object)
+    Private Sub DownWinUpdatQitEntry(ByVal state As Object)
         DownWinUpdatQit()
     End Sub
-    Private Sub bt(ByVal state As Object)
+    Private Sub TempJFilQitEntry(ByVal state As Object)
         TempJFilQit()
     End Sub
-    Private Sub bu()
+    Private Sub SortingJunkEntry()
         SortingJunk()
     End Sub
-    Private Sub bv(ByVal state As Object)
+    Private Sub EndSortingJunkEntry(ByVal state As Object)
         EndSortingJunk()
     End Sub
-    Private Sub bx()
+    Private Sub ShowingJResultEntry()
         ShowingJResult()
     End Sub
-    Private Sub bz()
+    Private Sub EndOfRefillEntry()
         EndOfRefill()
     End Sub
-    Private Sub ca()
+    Private Sub ExecuteBackgroundTransferEntry()
         ExecuteBackgroundTransfer()
     End Sub
-    Private Sub cb()
+    Private Sub EndTransferEntry()
         EndTransfer()
     End Sub
 

@@ -404,7 +404,7 @@ Partial Public Class PanelMainSearcher
    End Class
 
 #End Region
-   Private Delegate Sub dfbh(ads As String())
+   Private Delegate Sub AddResultRowCallback(ads As String())
 #End Region
 End Class
 End Namespace
@@ -1198,9 +1198,9 @@ Partial Public Class PanelMainSearcher
                      FN.ToLower = stf Then
 
                      ' The row array is wrapped in an outer array so Invoke passes it as the
-                     ' single argument of dfhsa, instead of spreading its strings as separate
+                     ' single argument of AddResultRow, instead of spreading its strings as separate
                      ' arguments. Invoke blocks the scan until the row is added on the UI thread.
-                     DGVSearchFilDir.Invoke(New dfbh(AddressOf dfhsa), {sbstrV1})
+                     DGVSearchFilDir.Invoke(New AddResultRowCallback(AddressOf AddResultRow), {sbstrV1})
                   Else
                      Exit Try
                   End If
@@ -1216,7 +1216,7 @@ Partial Public Class PanelMainSearcher
                   sbstrV1(1).LastIndexOf("\") + 1)
                      If FN.ToLower = stf Then
 
-                        DGVSearchFilDir.Invoke(New dfbh(AddressOf dfhsa), {sbstrV1})
+                        DGVSearchFilDir.Invoke(New AddResultRowCallback(AddressOf AddResultRow), {sbstrV1})
                      Else
                         Exit Try
                      End If
@@ -1270,7 +1270,7 @@ Partial Public Class PanelMainSearcher
             Dim ssz As String = sbstr(1).ToLower
             Dim aro As Boolean = CompareDBStrings(ssz, stf)
             If aro Then
-               DGVSearchFilDir.Invoke(New dfbh(AddressOf dfhsa), {sbstr})
+               DGVSearchFilDir.Invoke(New AddResultRowCallback(AddressOf AddResultRow), {sbstr})
             End If
             ssz = Nothing
             sbstr = Nothing
@@ -1309,7 +1309,7 @@ Partial Public Class PanelMainSearcher
          End Try
       End Try
    End Sub
-   Private Sub dfhsa(ByVal pds As String())
+   Private Sub AddResultRow(ByVal pds As String())
       DGVSearchFilDir.Rows.Add(pds)
    End Sub
    Private Sub fsthp()

@@ -1169,7 +1169,7 @@ Partial Public Class PanelMainSearcher
             TimerSearchTime.Start()
             StopWatch.Start()
          End If
-         ' The controls stay disabled until hhkl runs at the end of the scan.
+         ' The controls stay disabled until FinishSearch runs at the end of the scan.
          DisaCtrl()
       Else
          TextBoxSearchFor.Select()
@@ -1230,12 +1230,12 @@ Partial Public Class PanelMainSearcher
          Try
             If Me.InvokeRequired Then
                Try
-                  Me.Invoke(Sub() hhkl())
+                  Me.Invoke(Sub() FinishSearch())
                Catch ex As Exception
                End Try
             Else
                Try
-                  hhkl()
+                  FinishSearch()
                Catch exx As Exception
                End Try
             End If
@@ -1244,16 +1244,16 @@ Partial Public Class PanelMainSearcher
          End Try
       Catch exOuter As Exception
          ' A line with fewer than two fields throws at sbstrV1(1) and lands here. That ends the
-         ' whole scan, but rows already added stay and hhkl still re-enables the controls.
+         ' whole scan, but rows already added stay and FinishSearch still re-enables the controls.
          Try
             If Me.InvokeRequired Then
                Try
-                  Me.Invoke(Sub() hhkl())
+                  Me.Invoke(Sub() FinishSearch())
                Catch ex As Exception
                End Try
             Else
                Try
-                  hhkl()
+                  FinishSearch()
                Catch exx As Exception
                End Try
             End If
@@ -1278,12 +1278,12 @@ Partial Public Class PanelMainSearcher
          Try
             If Me.InvokeRequired Then
                Try
-                  Me.Invoke(Sub() hhkl())
+                  Me.Invoke(Sub() FinishSearch())
                Catch ex As Exception
                End Try
             Else
                Try
-                  hhkl()
+                  FinishSearch()
                Catch exx As Exception
                End Try
             End If
@@ -1295,12 +1295,12 @@ Partial Public Class PanelMainSearcher
          Try
             If Me.InvokeRequired Then
                Try
-                  Me.Invoke(Sub() hhkl())
+                  Me.Invoke(Sub() FinishSearch())
                Catch ex As Exception
                End Try
             Else
                Try
-                  hhkl()
+                  FinishSearch()
                Catch exx As Exception
                End Try
             End If
@@ -1312,17 +1312,17 @@ Partial Public Class PanelMainSearcher
    Private Sub AddResultRow(ByVal pds As String())
       DGVSearchFilDir.Rows.Add(pds)
    End Sub
-   Private Sub fsthp()
+   Private Sub FinishSearchOnUIThread()
       Try
          If Me.InvokeRequired Then
-            Me.Invoke(Sub() hhkl())
+            Me.Invoke(Sub() FinishSearch())
          Else
-            hhkl()
+            FinishSearch()
          End If
       Catch
       End Try
    End Sub
-   Private Sub hhkl()
+   Private Sub FinishSearch()
       TimerSearchTime.Stop()
       StopWatch.Stop()
       ' lblstopwatch holds the text from the last timer tick. A search that ends before the first

@@ -631,7 +631,7 @@ Partial Public Class PanelMainSearcher
             ' An empty stored path opens the folder dialog. A path whose database files are
             ' missing goes to TryOldFolder. Otherwise the existing files are rebuilt in place.
             If SettDBLine = "" And Not GetDBFilesExist(SettDBLine) Then
-               fbd()
+               ChooseDataBaseFolder()
             ElseIf Not SettDBLine = "" And
                Not GetDBFilesExist(SettDBLine) Then
                TryOldFolder(SettDBLine)
@@ -641,14 +641,14 @@ Partial Public Class PanelMainSearcher
                btn4execute()
             End If
          Else
-            fbd()
+            ChooseDataBaseFolder()
          End If
       Else
          If Not File.Exists(settdbpath) Then
             ' File.Create throws if the Searcher folder does not exist. The empty settings file
-            ' counts as no path until fbd writes one.
+            ' counts as no path until ChooseDataBaseFolder writes one.
             File.Create(settdbpath).Dispose()
-            fbd()
+            ChooseDataBaseFolder()
          End If
       End If
    End Sub
@@ -680,7 +680,7 @@ Partial Public Class PanelMainSearcher
                   btn4execute()
                End If
             Else
-               fbd()
+               ChooseDataBaseFolder()
             End If
          Else
             If Directory.Exists(Path.GetDirectoryName(fr)) And
@@ -695,15 +695,15 @@ Partial Public Class PanelMainSearcher
                   btn4execute()
                End If
             Else
-               fbd()
+               ChooseDataBaseFolder()
             End If
          End If
       Catch ex As Exception
-         fbd()
+         ChooseDataBaseFolder()
       End Try
    End Sub
 
-   Private Sub fbd()
+   Private Sub ChooseDataBaseFolder()
       FolderBrowserDialog1.Description = Space(32) & """Create Data Base""" & vbCrLf &
                         Space(10) & "Select a directory where you want to keep" & vbCrLf &
                         Space(30) & "W8 Searcher DataBase"

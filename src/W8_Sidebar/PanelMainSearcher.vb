@@ -638,7 +638,7 @@ Partial Public Class PanelMainSearcher
             ElseIf Not SettDBLine = "" And GetDBFilesExist(SettDBLine) Then
                cdb = SettDBLine & "\W8SearcherDB.db"
                cdbauto = SettDBLine & "\ACN DataBase.db"
-               btn4execute()
+               RefreshDataBase()
             End If
          Else
             ChooseDataBaseFolder()
@@ -670,14 +670,14 @@ Partial Public Class PanelMainSearcher
 
                cdb = svc & "W8SearcherDB.db"
                cdbauto = svc & "ACN DataBase.db"
-               ' Empty files are created so that GetDBFilesExist passes. btn4execute then
+               ' Empty files are created so that GetDBFilesExist passes. RefreshDataBase then
                ' overwrites them.
                File.Create(cdb).Dispose()
                File.Create(cdbauto).Dispose()
                Application.DoEvents()
                Thread.Sleep(100)
                If GetDBFilesExist(svc) Then
-                  btn4execute()
+                  RefreshDataBase()
                End If
             Else
                ChooseDataBaseFolder()
@@ -692,7 +692,7 @@ Partial Public Class PanelMainSearcher
                Application.DoEvents()
                Thread.Sleep(100)
                If GetDBFilesExist(fr) Then
-                  btn4execute()
+                  RefreshDataBase()
                End If
             Else
                ChooseDataBaseFolder()
@@ -736,7 +736,7 @@ Partial Public Class PanelMainSearcher
                   File.Delete(fldb)
                End If
                DisaCtrl()
-               btn4execute()
+               RefreshDataBase()
             End If
          Catch ex As Exception
             CtrlEna()
@@ -864,7 +864,7 @@ Partial Public Class PanelMainSearcher
 #End Region
 
 #Region " 4 refresh or create database and FillDataBase with files "
-   Private Sub btn4execute()
+   Private Sub RefreshDataBase()
       LabelRFRSHdatabase.Text = "Refresh Database"
       LabelWithWinFil.Text = "Wait..."
       DGVSearchFilDir.Rows.Clear()

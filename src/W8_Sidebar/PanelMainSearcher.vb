@@ -995,19 +995,19 @@ Partial Public Class PanelMainSearcher
 
          If Me.InvokeRequired Then
             Try
-               Me.Invoke(Sub() execfill())
+               Me.Invoke(Sub() WriteDataBaseFiles())
             Catch ex As Exception
             End Try
          Else
             Try
-               execfill()
+               WriteDataBaseFiles()
             Catch exx As Exception
             End Try
          End If
       End If
    End Sub
 
-   Private Sub execfill()
+   Private Sub WriteDataBaseFiles()
       Dim einstr As New StreamWriter(cdb, False)
       For Each CLK3v4 As String In ProvizFullList
          einstr.WriteLine(CLK3v4)

@@ -380,7 +380,7 @@ Partial Public Class Form1
 
         End Try
         TimerAllVolumes.Start()
-        GozPlinGol()
+        RecountRecycleBin()
     End Sub
 
     Private Function GetDriveImage(ByVal drTyp As String) As Drawing.Bitmap

@@ -577,7 +577,7 @@ Partial Public Class Form1
             End Try
         Else
         End If
-        GozPlinGol()
+        RecountRecycleBin()
         If TRANSFERKK = "ARBEIT" Then PanelMainCleaner.PrimPGB -= GozCount
         CheckRecycle()
         ' Any OptionalErraser value other than "GoErraseJunk" or "" ends here with no search and
@@ -636,15 +636,15 @@ Partial Public Class Form1
     Public Sub mRecycle_Changed(ByVal source As Object, ByVal e As FileSystemEventArgs)
         Try
             If InvokeRequired Then
-                Invoke(New mRCB(AddressOf GozPlinGol), New Object() {})
+                Invoke(New mRCB(AddressOf RecountRecycleBin), New Object() {})
             Else
-                GozPlinGol()
+                RecountRecycleBin()
             End If
         Catch ex As Exception
         End Try
     End Sub
 
-    Public Sub GozPlinGol()
+    Public Sub RecountRecycleBin()
         ' Both watcher sets are stopped while the bin is counted; VerifyBinCount starts them
         ' again.
         StartFixedWatchers(False)
@@ -782,11 +782,11 @@ Partial Public Class Form1
 
     Private Sub EmptyRecycleBinToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmptyRecycleBinToolStripMenuItem.Click
         Try
-            ' The bin is emptied on a background thread so the UI does not block. GozPlinGol runs
+            ' The bin is emptied on a background thread so the UI does not block. RecountRecycleBin runs
             ' at once, not after that thread ends, so its count may be taken before emptying
             ' finishes.
             CreateEmptyBinThread()
-            GozPlinGol()
+            RecountRecycleBin()
         Catch ex As Exception
         End Try
     End Sub

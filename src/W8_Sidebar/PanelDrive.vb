@@ -551,7 +551,7 @@ Public Class PanelDrive
     End Sub
 
     Protected Sub CallingRecycleWorker()
-        Form1.GozPlinGol()
+        Form1.RecountRecycleBin()
     End Sub
 
     Private Sub m__DriveImage_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles m__DriveImage.MouseUp

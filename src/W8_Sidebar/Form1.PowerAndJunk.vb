@@ -665,7 +665,7 @@ Partial Public Class Form1
         If i = rbchecker Then
             VerifyBinCount()
         ElseIf i <> rbchecker Then
-            BKKbin()
+            RestartBinSettleCheck()
         End If
  
     End Sub
@@ -677,7 +677,7 @@ Partial Public Class Form1
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub BKKbin()
+    Private Sub RestartBinSettleCheck()
         BinStartChekerTimer.Start()
         BinCheckTimer.Stop()
     End Sub

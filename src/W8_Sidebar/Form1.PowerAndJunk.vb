@@ -587,11 +587,11 @@ Partial Public Class Form1
             JunkFromMain.mStartSchAllTmp()
         ElseIf JunkFromMain.OptionalErraser = "" Then
 
-            searcherarbeit()
+            FinishJunkErase()
 
         End If
     End Sub
-    Private Sub searcherarbeit()
+    Private Sub FinishJunkErase()
         CLClear()
         ' "ARBEIT" means the cleaner panel drove the erase, so its timer is stopped. An empty
         ' value reloads the remaining grid rows into proviz to count them again.

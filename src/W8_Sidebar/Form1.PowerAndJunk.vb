@@ -254,8 +254,8 @@ Partial Public Class Form1
             Else
                 BKKDgv.Rows.Clear()
             End If
-            ' ktbh must be 0 before the refill starts, so that the single increment in SOBWRK
-            ' brings it to 1 and lets FSWRK finish.
+            ' ktbh must be 0 before the refill starts, so that the single increment in CountRefillDone
+            ' brings it to 1 and lets FinishRefillIfDone finish.
             ktbh = 0
             GetValidPaths = New System.Threading.Thread(AddressOf StartRefillAll)
 
@@ -266,22 +266,22 @@ Partial Public Class Form1
     End Sub
     Private Sub StartRefillAll()
         Dim pfs As Boolean = RefillProgLists.Main(proviz, BKKDgv)
-        ThreadPool.QueueUserWorkItem(AddressOf SOBWRK)
+        ThreadPool.QueueUserWorkItem(AddressOf CountRefillDone)
     End Sub
-    Public Sub SOBWRK()
+    Public Sub CountRefillDone()
 
         ktbh += 1
-        FSWRK()
+        FinishRefillIfDone()
     End Sub
 
-    Public Sub FSWRK()
+    Public Sub FinishRefillIfDone()
         ' Only the completion that brings ktbh to exactly 1 goes on to EndCountJunk.
         If ktbh = 1 Then
             Try
                 If InvokeRequired Then
-                    Invoke(New ENDofCBK(AddressOf COMPLET), New Object() {})
+                    Invoke(New ENDofCBK(AddressOf CompleteRefill), New Object() {})
                 Else
-                    COMPLET()
+                    CompleteRefill()
                 End If
             Catch ex As Exception
             End Try
@@ -289,7 +289,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub COMPLET()
+    Private Sub CompleteRefill()
         Try
             ' EndCountJunk touches controls, so it is marshalled to the UI thread.
             If InvokeRequired Then

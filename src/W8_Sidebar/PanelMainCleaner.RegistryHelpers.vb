@@ -220,7 +220,7 @@ Partial Public Class PanelMainCleaner
         If HVLM = "HKEY_LOCAL_MACHINE" Then HVLM = "HKLM: "
         Return HVLM
     End Function
-    Private Sub wd(a As String, b As String, c As String)
+    Private Sub AddRegistryRow(a As String, b As String, c As String)
         Try
             DGVmCleaner.Rows.Add(New Object() {"", a, b, c})
             DGVmCleaner.Update()

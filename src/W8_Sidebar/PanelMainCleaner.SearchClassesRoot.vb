@@ -335,7 +335,7 @@ Partial Public Class PanelMainCleaner
     End Sub
 
     Private Sub AddRotRegRowToView(a As String, b As String, c As String)
-        wd(a, b, c)
+        AddRegistryRow(a, b, c)
     End Sub
 
     ''' <summary>

@@ -10,7 +10,7 @@ Partial Public Class PanelMainCleaner
     Inherits System.Windows.Forms.UserControl
 
     ''' <summary>
-    ''' Searches the subtree under clase for TX and reports every match to the grid through wd. A
+    ''' Searches the subtree under clase for TX and reports every match to the grid through AddRegistryRow. A
     ''' matching key name gives a row with empty value name and data. A matching value name gives a
     ''' row with empty data. Matching value data gives a row with both.
     ''' </summary>
@@ -93,10 +93,10 @@ Partial Public Class PanelMainCleaner
                 ' The key name is tested before the key is opened, so a matching key is listed
                 ' even when it cannot be read afterwards.
                 If AR.ToLower.Contains(TX) Then
-                    ' Invoke runs wd on the grid's thread and waits for it to return, so this
+                    ' Invoke runs AddRegistryRow on the grid's thread and waits for it to return, so this
                     ' method can run off the UI thread and each row is in the grid before the walk
                     ' goes on.
-                    DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR, "", "")
+                    DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR, "", "")
                 End If
                 Try
                     ' OpenSubKey returns Nothing for a key that no longer exists, and the
@@ -106,7 +106,7 @@ Partial Public Class PanelMainCleaner
                     Try
                         For Each AR2 In G1.GetValueNames
                             If AR2.ToLower.Contains(TX) Then
-                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR, AR2, "")
+                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR, AR2, "")
                             End If
                             ' Data is compared through its ToString text, so binary and
                             ' multi-string values are tested against their type name rather than
@@ -116,7 +116,7 @@ Partial Public Class PanelMainCleaner
                             ' A value whose name and data both match is reported twice, once for
                             ' each rule.
                             If AR3.ToLower.Contains(TX) Then
-                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR, AR2, AR3)
+                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR, AR2, AR3)
                             End If
                         Next
                     Catch ex As Exception
@@ -135,7 +135,7 @@ Partial Public Class PanelMainCleaner
                         ' CurReturnShortHiveCurr(clase.Name) & "\Software\Microsoft".
                         AR5 = AR + "\" + AR4
                         If AR4.ToLower.Contains(TX) Then
-                            DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR5, "", "")
+                            DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR5, "", "")
                         End If
 
                         Try
@@ -143,11 +143,11 @@ Partial Public Class PanelMainCleaner
                             Try
                                 For Each AR6 In G2.GetValueNames
                                     If AR6.ToLower.Contains(TX) Then
-                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR5, AR6, "")
+                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR5, AR6, "")
                                     End If
                                     AR7 = G2.GetValue(AR6).ToString
                                     If AR7.ToLower.Contains(TX) Then
-                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR5, AR6, AR7)
+                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR5, AR6, AR7)
                                     End If
                                 Next
                             Catch ex As Exception
@@ -167,7 +167,7 @@ Partial Public Class PanelMainCleaner
                                 ' four, and so on up to AR30 with nine.
                                 AR9 = AR5 + "\" + AR8
                                 If AR8.ToLower.Contains(TX) Then
-                                    DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR9, "", "")
+                                    DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR9, "", "")
                                 End If
 
                                 Try
@@ -175,11 +175,11 @@ Partial Public Class PanelMainCleaner
                                     Try
                                         For Each AR10 In G3.GetValueNames
                                             If AR10.ToLower.Contains(TX) Then
-                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR9, AR10, "")
+                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR9, AR10, "")
                                             End If
                                             AR11 = G3.GetValue(AR10).ToString
                                             If AR11.ToLower.Contains(TX) Then
-                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR9, AR10, AR11)
+                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR9, AR10, AR11)
                                             End If
                                         Next
                                     Catch ex As Exception
@@ -194,7 +194,7 @@ Partial Public Class PanelMainCleaner
                                     For Each AR12 In G3.GetSubKeyNames
                                         AR13 = AR9 + "\" + AR12
                                         If AR12.ToLower.Contains(TX) Then
-                                            DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR13, "", "")
+                                            DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR13, "", "")
                                         End If
 
                                         Try
@@ -202,11 +202,11 @@ Partial Public Class PanelMainCleaner
                                             Try
                                                 For Each AR14 In G4.GetValueNames
                                                     If AR14.ToLower.Contains(TX) Then
-                                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR13, AR14, "")
+                                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR13, AR14, "")
                                                     End If
                                                     AR15 = G4.GetValue(AR14).ToString
                                                     If AR15.ToLower.Contains(TX) Then
-                                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR13, AR14, AR15)
+                                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR13, AR14, AR15)
                                                     End If
                                                 Next
                                             Catch ex As Exception
@@ -220,7 +220,7 @@ Partial Public Class PanelMainCleaner
                                             For Each AR16 In G4.GetSubKeyNames
                                                 AR17 = AR13 + "\" + AR16
                                                 If AR16.ToLower.Contains(TX) Then
-                                                    DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR17, "", "")
+                                                    DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR17, "", "")
                                                 End If
 
                                                 Try
@@ -228,11 +228,11 @@ Partial Public Class PanelMainCleaner
                                                     Try
                                                         For Each AR18 In G5.GetValueNames
                                                             If AR18.ToLower.Contains(TX) Then
-                                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR17, AR18, "")
+                                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR17, AR18, "")
                                                             End If
                                                             AR19 = G5.GetValue(AR18).ToString
                                                             If AR19.ToLower.Contains(TX) Then
-                                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR17, AR18, AR19)
+                                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR17, AR18, AR19)
                                                             End If
                                                         Next
                                                     Catch ex As Exception
@@ -246,7 +246,7 @@ Partial Public Class PanelMainCleaner
                                                     For Each AR20 In G5.GetSubKeyNames
                                                         AR21 = AR17 + "\" + AR20
                                                         If AR20.ToLower.Contains(TX) Then
-                                                            DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR21, "", "")
+                                                            DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR21, "", "")
                                                         End If
 
                                                         Try
@@ -254,11 +254,11 @@ Partial Public Class PanelMainCleaner
                                                             Try
                                                                 For Each AR22 In G6.GetValueNames
                                                                     If AR22.ToLower.Contains(TX) Then
-                                                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR21, AR22, "")
+                                                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR21, AR22, "")
                                                                     End If
                                                                     AR23 = G6.GetValue(AR22).ToString
                                                                     If AR23.ToLower.Contains(TX) Then
-                                                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR21, AR22, AR23)
+                                                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR21, AR22, AR23)
                                                                     End If
                                                                 Next
                                                             Catch ex As Exception
@@ -272,7 +272,7 @@ Partial Public Class PanelMainCleaner
                                                             For Each AR24 In G6.GetSubKeyNames
                                                                 AR25 = AR21 + "\" + AR24
                                                                 If AR24.ToLower.Contains(TX) Then
-                                                                    DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR25, "", "")
+                                                                    DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR25, "", "")
                                                                 End If
 
                                                                 Try
@@ -280,11 +280,11 @@ Partial Public Class PanelMainCleaner
                                                                     Try
                                                                         For Each AR26 In G7.GetValueNames
                                                                             If AR26.ToLower.Contains(TX) Then
-                                                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR25, AR26, "")
+                                                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR25, AR26, "")
                                                                             End If
                                                                             AR27 = G7.GetValue(AR26).ToString
                                                                             If AR27.ToLower.Contains(TX) Then
-                                                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR25, AR26, AR27)
+                                                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR25, AR26, AR27)
                                                                             End If
                                                                         Next
                                                                     Catch ex As Exception
@@ -298,7 +298,7 @@ Partial Public Class PanelMainCleaner
                                                                     For Each AR28 In G7.GetSubKeyNames
                                                                         AR31 = AR25 + "\" + AR28
                                                                         If AR28.ToLower.Contains(TX) Then
-                                                                            DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR31, "", "")
+                                                                            DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR31, "", "")
                                                                         End If
 
                                                                         Try
@@ -306,11 +306,11 @@ Partial Public Class PanelMainCleaner
                                                                             Try
                                                                                 For Each AR32 In G8.GetValueNames
                                                                                     If AR32.ToLower.Contains(TX) Then
-                                                                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR31, AR32, "")
+                                                                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR31, AR32, "")
                                                                                     End If
                                                                                     AR33 = G8.GetValue(AR32).ToString
                                                                                     If AR33.ToLower.Contains(TX) Then
-                                                                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR31, AR32, AR33)
+                                                                                        DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR31, AR32, AR33)
                                                                                     End If
                                                                                 Next
                                                                             Catch ex As Exception
@@ -324,7 +324,7 @@ Partial Public Class PanelMainCleaner
                                                                             For Each AR29 In G8.GetSubKeyNames
                                                                                 AR30 = AR31 + "\" + AR29
                                                                                 If AR29.ToLower.Contains(TX) Then
-                                                                                    DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR30, "", "")
+                                                                                    DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR30, "", "")
                                                                                 End If
 
                                                                                 Try
@@ -336,11 +336,11 @@ Partial Public Class PanelMainCleaner
                                                                                     Try
                                                                                         For Each AR34 In G9.GetValueNames
                                                                                             If AR34.ToLower.Contains(TX) Then
-                                                                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR30, AR34, "")
+                                                                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR30, AR34, "")
                                                                                             End If
                                                                                             AR35 = G9.GetValue(AR34).ToString
                                                                                             If AR35.ToLower.Contains(TX) Then
-                                                                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) + "\" + AR30, AR34, AR35)
+                                                                                                DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR30, AR34, AR35)
                                                                                             End If
                                                                                         Next
                                                                                     Catch ex As Exception

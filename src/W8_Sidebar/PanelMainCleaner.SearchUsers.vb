@@ -30,11 +30,11 @@ Partial Public Class PanelMainCleaner
             Dim entrada As String
             For Each entrada In clase.GetSubKeyNames
 
-                ' Invoke runs wd on the thread that owns the grid and waits for it to return, so
+                ' Invoke runs AddRegistryRow on the thread that owns the grid and waits for it to return, so
                 ' each match is in the grid before the search goes on. A key-name match passes an
                 ' empty value name and empty data. An exception on this line is outside the inner
                 ' Try and ends the whole search.
-                If entrada.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & entrada, "", ""})
+                If entrada.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & entrada, "", ""})
                 Try
                     If clsid IsNot Nothing Then clsid.Close()
                     clsid = clase.OpenSubKey(entrada, False)
@@ -45,13 +45,13 @@ Partial Public Class PanelMainCleaner
                             ' A value whose name and data both contain the text gives two rows,
                             ' first with empty data and then with the data. A key whose name
                             ' matches can also be followed by rows for its own values.
-                            If entrada0.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & entrada, entrada0, ""})
+                            If entrada0.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & entrada, entrada0, ""})
                             ' ToString decides what data is searched. A DWORD of 255 becomes "255"
                             ' and matches "25". Multi-string and binary data become their array
                             ' type name, so their contents are never compared.
                             Dim sx As String = clsid.GetValue(entrada0).ToString
 
-                            If sx.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & entrada, entrada0, sx})
+                            If sx.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & entrada, entrada0, sx})
 
                         Next
                     Catch
@@ -66,7 +66,7 @@ Partial Public Class PanelMainCleaner
                     For Each sknc In clsid.GetSubKeyNames
                         Dim serv2 As String = entrada & "\" & sknc
 
-                        If sknc.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv2, "", ""})
+                        If sknc.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv2, "", ""})
                         Try
                             ' Each level is opened from clase with the full relative path rather
                             ' than from its parent key. With entrada "Software" and sknc "Classes"
@@ -78,10 +78,10 @@ Partial Public Class PanelMainCleaner
                                 Dim entrada3 As String
                                 For Each entrada3 In clsid1.GetValueNames
 
-                                    If entrada3.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv2, entrada3, ""})
+                                    If entrada3.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv2, entrada3, ""})
                                     Dim s3 As String = clsid1.GetValue(entrada3).ToString
 
-                                    If s3.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv2, entrada3, s3})
+                                    If s3.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv2, entrada3, s3})
 
                                 Next
                             Catch
@@ -92,7 +92,7 @@ Partial Public Class PanelMainCleaner
                             For Each sknc3 In clsid1.GetSubKeyNames
                                 Dim serv3 As String = serv2 & "\" & sknc3
 
-                                If sknc3.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv3, "", ""})
+                                If sknc3.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv3, "", ""})
                                 Try
                                     If clsid2 IsNot Nothing Then clsid2.Close()
                                     clsid2 = clase.OpenSubKey(serv3, False)
@@ -100,11 +100,11 @@ Partial Public Class PanelMainCleaner
                                         Dim entrada4 As String
                                         For Each entrada4 In clsid2.GetValueNames
 
-                                            If entrada4.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv3, entrada4, ""})
+                                            If entrada4.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv3, entrada4, ""})
 
                                             Dim s4 As String = clsid2.GetValue(entrada4).ToString
 
-                                            If s4.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv3, entrada4, s4})
+                                            If s4.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv3, entrada4, s4})
 
                                         Next
                                     Catch
@@ -115,7 +115,7 @@ Partial Public Class PanelMainCleaner
                                     For Each sknc4 In clsid2.GetSubKeyNames
                                         Dim serv4 As String = serv3 & "\" & sknc4
 
-                                        If sknc4.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv4, "", ""})
+                                        If sknc4.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv4, "", ""})
                                         Try
                                             If clsid3 IsNot Nothing Then clsid3.Close()
                                             clsid3 = clase.OpenSubKey(serv4, False)
@@ -124,11 +124,11 @@ Partial Public Class PanelMainCleaner
                                                 Dim entrada5 As String
                                                 For Each entrada5 In clsid3.GetValueNames
 
-                                                    If entrada5.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv4, entrada5, ""})
+                                                    If entrada5.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv4, entrada5, ""})
 
                                                     Dim s5 As String = clsid3.GetValue(entrada5).ToString
 
-                                                    If s5.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv4, entrada5, s5})
+                                                    If s5.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv4, entrada5, s5})
 
                                                 Next
                                             Catch
@@ -139,7 +139,7 @@ Partial Public Class PanelMainCleaner
                                             For Each sknc5 In clsid3.GetSubKeyNames
                                                 Dim serv5 As String = serv4 & "\" & sknc5
 
-                                                If sknc5.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv5, "", ""})
+                                                If sknc5.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv5, "", ""})
                                                 Try
                                                     If clsid4 IsNot Nothing Then clsid4.Close()
                                                     clsid4 = clase.OpenSubKey(serv5, False)
@@ -147,11 +147,11 @@ Partial Public Class PanelMainCleaner
                                                         Dim entrada6 As String
                                                         For Each entrada6 In clsid4.GetValueNames
 
-                                                            If entrada6.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv5, entrada6, ""})
+                                                            If entrada6.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv5, entrada6, ""})
 
                                                             Dim s6 As String = clsid4.GetValue(entrada6).ToString
 
-                                                            If s6.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv5, entrada6, s6})
+                                                            If s6.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv5, entrada6, s6})
 
                                                         Next
                                                     Catch
@@ -162,7 +162,7 @@ Partial Public Class PanelMainCleaner
                                                     For Each sknc6 In clsid4.GetSubKeyNames
                                                         Dim serv6 As String = serv5 & "\" & sknc6
 
-                                                        If sknc6.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv6, "", ""})
+                                                        If sknc6.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv6, "", ""})
                                                         Try
                                                             If clsid5 IsNot Nothing Then clsid5.Close()
                                                             clsid5 = clase.OpenSubKey(serv6, False)
@@ -170,11 +170,11 @@ Partial Public Class PanelMainCleaner
                                                                 Dim entrada7 As String
                                                                 For Each entrada7 In clsid5.GetValueNames
 
-                                                                    If entrada7.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv6, entrada7, ""})
+                                                                    If entrada7.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv6, entrada7, ""})
 
                                                                     Dim s7 As String = clsid5.GetValue(entrada7).ToString
 
-                                                                    If s7.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv6, entrada7, s7})
+                                                                    If s7.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv6, entrada7, s7})
 
                                                                 Next
                                                             Catch
@@ -185,7 +185,7 @@ Partial Public Class PanelMainCleaner
                                                             For Each sknc7 In clsid5.GetSubKeyNames
                                                                 Dim serv7 As String = serv6 & "\" & sknc7
 
-                                                                If sknc7.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv7, "", ""})
+                                                                If sknc7.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv7, "", ""})
                                                                 Try
                                                                     If clsid6 IsNot Nothing Then clsid6.Close()
                                                                     clsid6 = clase.OpenSubKey(serv7, False)
@@ -193,11 +193,11 @@ Partial Public Class PanelMainCleaner
                                                                         Dim entrada8 As String
                                                                         For Each entrada8 In clsid6.GetValueNames
 
-                                                                            If entrada8.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv7, entrada8, ""})
+                                                                            If entrada8.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv7, entrada8, ""})
 
                                                                             Dim s8 As String = clsid6.GetValue(entrada8).ToString
 
-                                                                            If s8.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv7, entrada8, s8})
+                                                                            If s8.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv7, entrada8, s8})
 
                                                                         Next
                                                                     Catch
@@ -208,7 +208,7 @@ Partial Public Class PanelMainCleaner
                                                                     For Each sknc8 In clsid6.GetSubKeyNames
                                                                         Dim serv8 As String = serv7 & "\" & sknc8
 
-                                                                        If sknc8.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv8, "", ""})
+                                                                        If sknc8.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv8, "", ""})
                                                                         Try
                                                                             If clsid8 IsNot Nothing Then clsid8.Close()
                                                                             clsid8 = clase.OpenSubKey(serv8, False)
@@ -216,11 +216,11 @@ Partial Public Class PanelMainCleaner
                                                                                 Dim entrada9 As String
                                                                                 For Each entrada9 In clsid8.GetValueNames
 
-                                                                                    If entrada9.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv8, entrada9, ""})
+                                                                                    If entrada9.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv8, entrada9, ""})
 
                                                                                     Dim s9 As String = clsid8.GetValue(entrada9).ToString
 
-                                                                                    If s9.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv8, entrada9, s9})
+                                                                                    If s9.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv8, entrada9, s9})
 
                                                                                 Next
                                                                             Catch
@@ -231,7 +231,7 @@ Partial Public Class PanelMainCleaner
                                                                             For Each sknc9 In clsid8.GetSubKeyNames
                                                                                 Dim serv9 As String = serv8 & "\" & sknc9
 
-                                                                                If sknc9.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv9, "", ""})
+                                                                                If sknc9.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv9, "", ""})
                                                                                 Try
                                                                                     ' clsid9 is the ninth level below clase, counting
                                                                                     ' entrada as the first. Its own subkeys are never
@@ -242,11 +242,11 @@ Partial Public Class PanelMainCleaner
                                                                                         Dim entrada10 As String
                                                                                         For Each entrada10 In clsid9.GetValueNames
 
-                                                                                            If entrada10.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv9, entrada10, ""})
+                                                                                            If entrada10.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv9, entrada10, ""})
 
                                                                                             Dim s10 As String = clsid9.GetValue(entrada10).ToString
 
-                                                                                            If s10.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf wd), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv9, entrada10, s10})
+                                                                                            If s10.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv9, entrada10, s10})
 
                                                                                         Next
                                                                                     Catch

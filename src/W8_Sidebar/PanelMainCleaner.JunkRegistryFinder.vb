@@ -15,7 +15,7 @@ Partial Public Class PanelMainCleaner
     ''' </summary>
     <System.Security.Permissions.PermissionSet(System.Security.Permissions.SecurityAction.Demand, Name:="FullTrust")>
     Public Sub JunkRegFinder()
-        GetS()
+        FindUserSids()
         Try
             'Split .key to different names (Optional)
             'HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\.aac

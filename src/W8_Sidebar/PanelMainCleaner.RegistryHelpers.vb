@@ -10,15 +10,15 @@ Partial Public Class PanelMainCleaner
     Private Sub CheckSoftReg(ByRef dest As Integer, ByRef subkey As String)
         Try
             If dest = 1 Then
-                GetS()
+                FindUserSids()
                 regkey = Registry.CurrentUser.OpenSubKey(subkey, False)
                 kypth = "HKEY_CURRENT_USER\" & subkey & "\"
             ElseIf dest = 2 Then
-                GetS()
+                FindUserSids()
                 regkey = Registry.ClassesRoot.OpenSubKey(subkey, False)
                 kypth = "HKEY_CLASSES_ROOT\" & subkey & "\"
             ElseIf dest = 3 Then
-                GetS()
+                FindUserSids()
                 regkey = Registry.Users.OpenSubKey(usrkk & subkey, False)
                 kypth = "HKEY_USERS\" & usrkk & subkey & "\"
             End If
@@ -124,7 +124,7 @@ Partial Public Class PanelMainCleaner
         If rgk.EndsWith("\") Then rgk = rgk.Substring(0, rgk.Length - 1)
         Return rgk
     End Function
-    Private Sub GetS()
+    Private Sub FindUserSids()
         Dim skm() As String = Registry.Users.GetSubKeyNames()
         For Each us As String In skm
             ' If several SIDs match, the last one listed wins. usrkk keeps a trailing backslash so

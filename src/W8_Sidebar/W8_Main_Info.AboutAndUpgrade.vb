@@ -148,20 +148,20 @@ Partial Public Class W8_Main_Info
     Public Sub GetABTNetAvailability()
         NetABTAV = TryNetAvailability.SearchForBing()
         StartABTCheckVersionLogs()
-        Dim netThread As New Threading.Thread(AddressOf TRaABTCKBing)
+        Dim netThread As New Threading.Thread(AddressOf CheckBingForAboutTab)
         netThread.IsBackground = True
         netThread.Priority = Threading.ThreadPriority.Highest
         netThread.Start()
     End Sub
 
     Public Sub TryToSeeIfABTNetAvailable()
-        Dim netThread As New Threading.Thread(AddressOf TRaABTCKBing)
+        Dim netThread As New Threading.Thread(AddressOf CheckBingForAboutTab)
         netThread.IsBackground = True
         netThread.Priority = Threading.ThreadPriority.Highest
         netThread.Start()
     End Sub
 
-    Private Sub TRaABTCKBing()
+    Private Sub CheckBingForAboutTab()
         NetABTAV = TryNetAvailability.SearchForBing()
         Threading.ThreadPool.QueueUserWorkItem(AddressOf EndOfABTAvailable)
     End Sub

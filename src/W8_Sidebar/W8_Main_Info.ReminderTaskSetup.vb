@@ -509,8 +509,8 @@ Partial Public Class W8_Main_Info
         Try
             For Each MLSTBX As ListBox In Form1.reminder__Pan.LSTSCHDTSK
                 ' Only the first matching file is used. With no match, nothing is filled in, and
-                ' any error from wildojob is swallowed.
-                If MLSTBX.Name = ser__schl__indx Then wildojob(MLSTBX) : Exit For
+                ' any error from LoadTaskIntoEditor is swallowed.
+                If MLSTBX.Name = ser__schl__indx Then LoadTaskIntoEditor(MLSTBX) : Exit For
             Next
         Catch ex As Exception
 

@@ -9,7 +9,7 @@ Partial Public Class W8_Main_Info
 #Region "Methods_Main"
     'Edit schedule
 
-    Private Sub wildojob(ByRef jk As ListBox)
+    Private Sub LoadTaskIntoEditor(ByRef jk As ListBox)
         ' Items follow the write order of the Fill methods: 0 Frequency, 1 Time, 2 Run, 3 Web, 4
         ' Label, 5 Play. Changing that order breaks these fixed indexes.
         Dim sched As String = jk.Items.Item(0).ToString
@@ -330,7 +330,7 @@ Partial Public Class W8_Main_Info
         _sweb As String, _stitle As String, _splay As String, _sdate _
         As String, _srep As String)
 
-        ' The first six lines keep the fixed order that wildojob reads by position, and the repeat
+        ' The first six lines keep the fixed order that LoadTaskIntoEditor reads by position, and the repeat
         ' line is always last.
         mScheduleList.Add("Frequency*" + "Once")
         mScheduleList.Add("Time*" + _stime)
@@ -360,7 +360,7 @@ Partial Public Class W8_Main_Info
         _sweb As String, _stitle As String, _splay As String, _srep As String)
 
         ' Seven day lines are always written after Play. Only checked days carry the day name,
-        ' which wildojob searches for when editing.
+        ' which LoadTaskIntoEditor searches for when editing.
         mScheduleList.Add("Frequency*" + "Days of the Week")
         mScheduleList.Add("Time*" + _stime)
         mScheduleList.Add("Run*" + _srun)

@@ -230,7 +230,7 @@ Partial Public Class W8_Main_Info
     End Sub
 
     ''' <summary>
-    ''' Runs MEndOfGTIP directly on the UI thread. From any other thread it marshals eb through
+    ''' Runs MEndOfGTIP directly on the UI thread. From any other thread it marshals EndOfGTIPEntry through
     ''' Invoke. All exceptions are swallowed, so a failed update leaves the label unchanged.
     ''' </summary>
     Public Sub AvoidCrossBackThreads()
@@ -238,7 +238,7 @@ Partial Public Class W8_Main_Info
             If Me.InvokeRequired Then
                 Try
 
-                    Dim action As MethodInvoker = New MethodInvoker(AddressOf eb)
+                    Dim action As MethodInvoker = New MethodInvoker(AddressOf EndOfGTIPEntry)
                     Me.Invoke(action)
 
                 Catch ex As Exception
@@ -277,7 +277,7 @@ Partial Public Class W8_Main_Info
         Return Not String.IsNullOrWhiteSpace(tksrt)
     End Function
 
-    Private Sub eb()
+    Private Sub EndOfGTIPEntry()
         MEndOfGTIP()
     End Sub
 

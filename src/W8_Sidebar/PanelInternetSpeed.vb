@@ -1079,11 +1079,11 @@ Public Class PanelInternetSpeed
                 TimerReCheckIPsevenSec.Stop()
 
             Else
-                TryGoBing()
+                StartBingAccessCheck()
             End If
 
         Else
-            TryGoBing()
+            StartBingAccessCheck()
 
         End If
 
@@ -1092,7 +1092,7 @@ Public Class PanelInternetSpeed
 
     End Sub
 
-    Public Sub TryGoBing()
+    Public Sub StartBingAccessCheck()
 
         ' Both flags are cleared before the check so a stale True is not reported. If the worker
         ' is still busy, this round starts nothing.

@@ -1511,7 +1511,7 @@ Public Class PanelInternetSpeed
     Private Sub _bworker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
         ' Form1 and W8_Main_Info are default instances, one per thread, so the choice is made on
         ' the UI thread; on this thread it would go to instances of its own.
-        Invoke(New MethodInvoker(AddressOf xisadapok))
+        Invoke(New MethodInvoker(AddressOf UseSavedAdapter))
     End Sub
 
     Private Sub _bworker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -1578,7 +1578,7 @@ Public Class PanelInternetSpeed
 
 #Region "ADAP SET RW FILE OP:"
 
-    Public Sub xisadapok()
+    Public Sub UseSavedAdapter()
 
         Dim _netAdapNam As String = ReadFileAdapterSettings(pfc_SavedPref)
         If Not String.IsNullOrWhiteSpace(_netAdapNam) Then
@@ -1636,7 +1636,7 @@ Public Class PanelInternetSpeed
             Using sr = New System.IO.StreamReader(wdr)
 
                 ' Only the first line is used. A missing or unreadable file yields Nothing, which
-                ' leads xisadapok to call nonetadap.
+                ' leads UseSavedAdapter to call nonetadap.
                 __setAdap = sr.ReadLine()
 
             End Using

@@ -633,7 +633,7 @@ Public Class PanelScheduler
     End Function
     Private Sub TryReadAllSchedule()
         GetSchedInfos()
-        If LSTSCHDTSK.Count > 0 Then rReadT()
+        If LSTSCHDTSK.Count > 0 Then ListTasksByFrequency()
     End Sub
     ''' <summary>
     ''' Files of 20 bytes or less are deleted. Each larger file becomes a ListBox named after the
@@ -659,7 +659,7 @@ Public Class PanelScheduler
             End Try
         Next
     End Sub
-    Private Sub rReadT()
+    Private Sub ListTasksByFrequency()
         ckr = New rCKRepeater
         If LSTSCHDTSK.Count > 0 Then
             For Each pk As ListBox In LSTSCHDTSK

@@ -966,16 +966,16 @@ Public Class PanelScheduler
     Private Sub RunningTSKTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunningTSKTimer.Tick
         Try
             If Me.InvokeRequired Then
-                Dim setme As MethodInvoker = New MethodInvoker(AddressOf rRunTSKT)
+                Dim setme As MethodInvoker = New MethodInvoker(AddressOf RunScheduleTimerCheck)
                 Me.Invoke(setme)
             Else
-                rRunTSKT()
+                RunScheduleTimerCheck()
             End If
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub rRunTSKT()
+    Private Sub RunScheduleTimerCheck()
         Dim schTMRun As New ScheduleTimerRunning
         schTMRun = Nothing
     End Sub

@@ -547,7 +547,7 @@ Namespace W8_Sidebar
 
             ' Below 1024 the count prints whole with a literal " B", for example 512 gives "512
             ' B".
-            Return i.ToString((sign & CStr("0 B")))  ' Byte
+            Return i.ToString((sign & "0 B"))  ' Byte
 
         End If
 
@@ -555,7 +555,7 @@ Namespace W8_Sidebar
 
         ' The "0.### " pattern keeps up to three decimals and drops trailing zeros, then a space
         ' precedes the suffix. The decimal separator is always a dot, so it never adds a comma.
-        Return (CStr((sign & readable.ToString("0.### ", Globalization.CultureInfo.InvariantCulture))) & suffix)
+        Return ((sign & readable.ToString("0.### ", Globalization.CultureInfo.InvariantCulture)) & suffix)
 
     End Function
 

@@ -1017,7 +1017,7 @@ Public Class FSWOnCreatedOnDeletion
                 readable = readable / 1024
                 ' The format "0.### " keeps at most three decimals and puts the space before the
                 ' suffix, so 1,100 bytes gives "1.074 KB".
-                Return Convert.ToString(sign & readable.ToString("0.### ")) & suffix
+                Return (sign & readable.ToString("0.### ")) & suffix
             End Function
 
         End Class

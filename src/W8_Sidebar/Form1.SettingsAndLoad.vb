@@ -613,7 +613,7 @@ Partial Public Class Form1
 
         ' "0.### " keeps at most three decimals and leaves one space before the suffix, so 1.5
         ' becomes "1.5 GB" and 1.0 becomes "1 GB".
-        Return Convert.ToString(sign + readable.ToString("0.### ")) + suffix
+        Return (sign + readable.ToString("0.### ")) + suffix
     End Function
     Private Sub ToolTip1_Draw(sender As Object, e As DrawToolTipEventArgs) Handles ToolTip1.Draw
         Dim backbrush As New SolidBrush(Color.White)

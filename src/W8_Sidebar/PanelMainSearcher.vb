@@ -1177,7 +1177,7 @@ Partial Public Class PanelMainSearcher
    End Sub
 
    Private Sub Srchall()
-      Dim stf As String = TextBoxSearchFor.Text.ToString.ToLower
+      Dim stf As String = TextBoxSearchFor.Text.ToLower
       Try
          For Each sbstrV1 As String() In DATABASELIST
             ' Only paths containing the text reach the costlier name checks below. stf is

@@ -139,7 +139,7 @@ Partial Class Form1
         Me.LabelClosePanWU.AutoSize = True
         Me.LabelClosePanWU.Font = New System.Drawing.Font("Lucida Handwriting", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.LabelClosePanWU.ForeColor = System.Drawing.Color.Red
-        Me.LabelClosePanWU.Location = New System.Drawing.Point(WM_NCHITTEST, 0)
+        Me.LabelClosePanWU.Location = New System.Drawing.Point(132, 0)
         Me.LabelClosePanWU.Name = "LabelClosePanWU"
         Me.LabelClosePanWU.Size = New System.Drawing.Size(17, 17)
         Me.LabelClosePanWU.TabIndex = 2

@@ -160,7 +160,7 @@ Partial Public Class W8_Main_Info
                     PanelSetTskActions.Location = New Point(3, 115)
                     PanelFinalizeTask.Location = New Point(3, 205)
                     PanelDateTimeNOW.Location = New Point(3, 299)
-                    PanelRemSetNewTsk.Size = New Size(396, CB_SHOWDROPDOWN)
+                    PanelRemSetNewTsk.Size = New Size(396, 335)
                     LBLSetNewOrEditedTsk.Enabled = True
                 Case CheckState.Unchecked
                     ' The layout collapses only when no kind is left checked. Switching from one
@@ -185,7 +185,7 @@ Partial Public Class W8_Main_Info
                     PanelSetTskActions.Location = New Point(3, 115)
                     PanelFinalizeTask.Location = New Point(3, 205)
                     PanelDateTimeNOW.Location = New Point(3, 299)
-                    PanelRemSetNewTsk.Size = New Size(396, CB_SHOWDROPDOWN)
+                    PanelRemSetNewTsk.Size = New Size(396, 335)
                     LBLSetNewOrEditedTsk.Enabled = True
                 Case CheckState.Unchecked
                     If Not ChkCheckStateYN() Then

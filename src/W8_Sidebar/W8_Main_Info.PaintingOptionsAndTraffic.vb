@@ -417,7 +417,7 @@ Partial Public Class W8_Main_Info
 			Return
 		End If
 		If m.Msg = WM_NCHITTEST Then
-			If m.Result = New IntPtr(1) Then m.Result = New IntPtr(2)
+			If m.Result = New IntPtr(HTCLIENT) Then m.Result = New IntPtr(HTCAPTION)
 		End If
 		MyBase.WndProc(m)
 	End Sub
@@ -486,7 +486,7 @@ Partial Public Class W8_Main_Info
 			NativeMethods.ReleaseCapture()
 			' With capture released, a fake left-button-down on HTCAPTION (2) makes Windows start
 			' a window drag from any control wired in AddingFormHandlers.
-			NativeMethods.SendMessage(Me.Handle, WM_NCLBUTTONDOWN, New IntPtr(2), IntPtr.Zero)
+			NativeMethods.SendMessage(Me.Handle, WM_NCLBUTTONDOWN, New IntPtr(HTCAPTION), IntPtr.Zero)
 		Catch ex As Exception
 		End Try
 	End Sub

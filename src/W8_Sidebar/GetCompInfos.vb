@@ -35,8 +35,7 @@ Public Class GetCompInfos
 
         Try
             ' Keeps the first word. A name with no space is returned unchanged.
-            Dim strtr As String = proc_Name.Substring(0, proc_Name.IndexOf(" "))
-            Return strtr
+            Return proc_Name.Substring(0, proc_Name.IndexOf(" "))
         Catch ex As Exception
             Return proc_Name
         End Try

@@ -81,8 +81,7 @@ Public NotInheritable Class JFileErraser
     End Function
     Private Shared Function JFilesExclusion(ByVal ser As String) As Boolean
         ' String.StartsWith here is a case-insensitive, ordinal prefix match.
-        Dim withEx As Boolean = ser.StartsWith(ExcludedDir, StringComparison.OrdinalIgnoreCase)
-        Return withEx
+        Return ser.StartsWith(ExcludedDir, StringComparison.OrdinalIgnoreCase)
     End Function
     'Kontroller filennavnet og check om filen er i bruge ved at åbne den med fs. Der tjekkes kun en fil ad gangen men kan laves
     'uden for denne klasse som en loop.

@@ -137,8 +137,7 @@ Partial Public Class W8_Main_Info
 
     Public Function GetOwnVersion() As String
         Dim exePath As String = Application.ExecutablePath
-        Dim ver As String = Version.Parse(FileVersionInfo.GetVersionInfo(exePath).FileVersion).ToString()
-        Return ver
+        Return Version.Parse(FileVersionInfo.GetVersionInfo(exePath).FileVersion).ToString()
     End Function
 
     Public Sub StartingFirstCheckNetThread()

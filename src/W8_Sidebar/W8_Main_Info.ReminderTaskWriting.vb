@@ -564,8 +564,7 @@ Partial Public Class W8_Main_Info
         Try
             Dim frpr As String = formathm(DTPickerTskRepeater.Value.Hour)
             Dim mnpr As String = formathm(DTPickerTskRepeater.Value.Minute)
-            Dim oooo As String = frpr + ":" + mnpr
-            Return oooo
+            Return frpr + ":" + mnpr
         Catch ex As Exception
             Return "00:00"
         End Try

@@ -51,8 +51,7 @@ Friend Class rCKRepeater
     End Function
 
     Private Function AddRepeatInterval(ByVal dat As Date, ByVal a As Integer, ByVal b As Integer) As Date
-        Dim atd As Date = dat.AddHours(a).AddMinutes(b)
-        Return atd
+        Return dat.AddHours(a).AddMinutes(b)
     End Function
 
     ''' <summary>

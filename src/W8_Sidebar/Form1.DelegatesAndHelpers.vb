@@ -9,7 +9,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Delegate signatures used to marshal calls back onto the form's UI thread.
     ''' </summary>
-    Private Delegate Sub wutte()
+    Private Delegate Sub HourlyUpdateCheckCallback()
     Private Delegate Sub StartThrB()
     Public Delegate Sub mRCB()
     Public Delegate Sub ENDofCBK()

@@ -615,7 +615,7 @@ Partial Public Class Form1
         Application.DoEvents()
         If Me.InvokeRequired Then
             Try
-                Me.Invoke(New wutte(AddressOf HourlyUpdateCheckStart))
+                Me.Invoke(New HourlyUpdateCheckCallback(AddressOf HourlyUpdateCheckStart))
             Catch ex As Exception
             End Try
         Else

@@ -226,7 +226,7 @@ Public Class FSWOnCreatedOnDeletion
     ''' </summary>
     Public Shared Sub StopCalculatingJunk()
 
-        Form1.NumGarbSize = WTGqsbZ.JnkCnt
+        Form1.NumGarbSize = JunkRowsFiller.JnkCnt
         Try
             If Thread.CurrentThread.Name = "WrittingThread" And Thread.CurrentThread Is myWrittingThread Then
                 Try
@@ -708,7 +708,7 @@ Public Class FSWOnCreatedOnDeletion
             If rkw = 0 Then
                 If myWrittingThread Is Nothing And Not Thread.CurrentThread.Name = "WrittingThread" Then
                     Dim myThreadDelegate As New ThreadStart( _
-                        AddressOf WTGqsbZ.wQxz)
+                        AddressOf JunkRowsFiller.RunFillPass)
                     myWrittingThread = New Thread(myThreadDelegate)
                     myWrittingThread.Name = "WrittingThread"
 
@@ -749,7 +749,7 @@ Public Class FSWOnCreatedOnDeletion
         End Sub
 
     End Class
-    Public Class WTGqsbZ
+    Public Class JunkRowsFiller
         Public Shared JnkCnt As Long = 0
 
         ''' <summary>
@@ -757,7 +757,7 @@ Public Class FSWOnCreatedOnDeletion
         ''' one pass fills them all. Nothing happens unless the state is still 0 when the thread
         ''' starts.
         ''' </summary>
-        Public Shared Sub wQxz()
+        Public Shared Sub RunFillPass()
 
 
             If ClassInvokerStoper = 0 Then
@@ -775,7 +775,7 @@ Public Class FSWOnCreatedOnDeletion
                     ' On failure the state is reset to 0 so the recursive retry passes its own
                     ' state check again.
                     ClassInvokerStoper = 0
-                    wQxz()
+                    RunFillPass()
                 End Try
 
             Else
@@ -951,8 +951,8 @@ Public Class FSWOnCreatedOnDeletion
     Public Shared autoEvent As New AutoResetEvent(False)
     ''' <summary>
     ''' Pass state shared by every handler and worker. 0 means idle and accepting watcher events, 1
-    ''' means a fill pass (WTGqsbZ) is running, and 2 means a removal pass (CheckRunRemThread) is
-    ''' running. Each pass starts only from 0, so the two passes never overlap.
+    ''' means a fill pass (JunkRowsFiller) is running, and 2 means a removal pass (CheckRunRemThread)
+    ''' is running. Each pass starts only from 0, so the two passes never overlap.
     ''' </summary>
     Public Shared ClassInvokerStoper As Integer = 0
     ''' <summary>
@@ -1033,8 +1033,8 @@ Public Class FSWOnCreatedOnDeletion
     Public Class CheckRunRemThread
         Public Shared delJnkCnt As Long = 0
         ''' <summary>
-        ''' Same scheme as wQxz. The 3 second wait collects a burst of Deleted events into one pass,
-        ''' and state 2 keeps the fill pass and the handlers out.
+        ''' Same scheme as RunFillPass. The 3 second wait collects a burst of Deleted events into one
+        ''' pass, and state 2 keeps the fill pass and the handlers out.
         ''' </summary>
         Public Shared Sub VerifyTHRD()
             If ClassInvokerStoper = 0 Then

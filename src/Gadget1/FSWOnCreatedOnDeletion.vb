@@ -171,15 +171,15 @@ Public Class FSWOnCreatedOnDeletion
     ''' rows get "0 B" and "0" so CheckDGVValue marks them pending. Folder rows get empty size cells
     ''' so directoryDGVValue marks them pending.
     ''' </summary>
-    Public Shared Sub RORAS(ByVal qak As String)
+    Public Shared Sub AddPlaceholderRow(ByVal fullPath As String)
         Try
             Dim row0() As String
-            If File.Exists(qak) Then
-                row0 = New String() {"", qak, "", "0 B", "0"}
+            If File.Exists(fullPath) Then
+                row0 = New String() {"", fullPath, "", "0 B", "0"}
                 Form1.BKKDgv.Rows.Add(row0)
                 row0 = Nothing
-            ElseIf Directory.Exists(qak) Then
-                Dim row1() As String = {"", qak, "", "", ""}
+            ElseIf Directory.Exists(fullPath) Then
+                Dim row1() As String = {"", fullPath, "", "", ""}
                 Form1.BKKDgv.Rows.Add(row1)
                 row1 = Nothing
             End If
@@ -188,15 +188,15 @@ Public Class FSWOnCreatedOnDeletion
         End Try
     End Sub
     'directoryLastWriteDates
-    Public Shared Sub DODWAS(ByVal wqak As String)
+    Public Shared Sub AddFolderRowWithDate(ByVal fullPath As String)
         Dim Lwd As String = ""
         Try
             ' The row is added with the date already set. Its size cells are empty, so a fill pass
             ' still treats it as a folder and rewrites the date.
-            Dim dirinf As New DirectoryInfo(wqak)
+            Dim dirinf As New DirectoryInfo(fullPath)
             Dim getDat As Date = dirinf.LastWriteTime
             Lwd = getDat.ToString
-            Dim rstr() As String = {"", wqak, Lwd, "", ""}
+            Dim rstr() As String = {"", fullPath, Lwd, "", ""}
             Form1.BKKDgv.Rows.Add(rstr)
         Catch ex As Exception
         End Try
@@ -630,7 +630,7 @@ Public Class FSWOnCreatedOnDeletion
 
             If GetClassInvokerStoperValue() = True Then
 
-                RORAS(ptw)
+                AddPlaceholderRow(ptw)
                 TryCalculateAddedRows()
             End If
         End Sub
@@ -640,7 +640,7 @@ Public Class FSWOnCreatedOnDeletion
         Public Sub subWone(ByVal sptw As String)
             If GetClassInvokerStoperValue() = True Then
 
-                RORAS(sptw)
+                AddPlaceholderRow(sptw)
                 TryCalculateAddedRows()
             End If
         End Sub
@@ -785,9 +785,9 @@ Public Class FSWOnCreatedOnDeletion
         End Sub
 
         ''' <summary>
-        ''' Returns False only for a file row still holding the placeholders RORAS writes, where
-        ''' cell 3 is "0 B" and cell 4 is non-empty. That False means the row still needs its date
-        ''' and size.
+        ''' Returns False only for a file row still holding the placeholders AddPlaceholderRow
+        ''' writes, where cell 3 is "0 B" and cell 4 is non-empty. That False means the row still
+        ''' needs its date and size.
         ''' </summary>
         Public Shared Function CheckDGVValue(ByVal rwd As Integer) As Boolean
             Dim yd As String = ""
@@ -804,8 +804,9 @@ Public Class FSWOnCreatedOnDeletion
             End If
         End Function
         ''' <summary>
-        ''' True for rows whose size cells are both Nothing or both empty, which is how RORAS and
-        ''' DODWAS add folders. Such rows get their date filled on each pass.
+        ''' True for rows whose size cells are both Nothing or both empty, which is how
+        ''' AddPlaceholderRow and AddFolderRowWithDate add folders. Such rows get their date filled
+        ''' on each pass.
         ''' </summary>
         Public Shared Function directoryDGVValue(ByVal rwd As Integer) As Boolean
 

@@ -120,7 +120,7 @@ Public Class FSWOnCreatedOnDeletion
     End Function
 
 
-    Private Delegate Sub precre(ByVal str As String)
+    Private Delegate Sub PreCreatedHandler(ByVal str As String)
     Public Shared Sub ePreOnCreated(ByRef pth As String)
         If GetClassInvokerStoperValue() = True Then
             Dim performcommand As Boolean = ExclPth(pth)
@@ -128,8 +128,8 @@ Public Class FSWOnCreatedOnDeletion
                 Return
             End If
             Try
-                Dim myclass1 As New class1
-                Dim myevent As New precre(AddressOf myclass1.sub1)
+                Dim myclass1 As New PreCreatedRowAdder
+                Dim myevent As New PreCreatedHandler(AddressOf myclass1.AddRowAndRequestFill)
                 myevent.Invoke(pth)
 
             Catch ex As Exception
@@ -148,8 +148,8 @@ Public Class FSWOnCreatedOnDeletion
         Return gh
     End Function
 
-    Private Delegate Sub cre(ByVal str As String)
-    Private Delegate Sub del(ByRef str As String)
+    Private Delegate Sub CreatedHandler(ByVal str As String)
+    Private Delegate Sub DeletedHandler(ByRef str As String)
     Public Shared Sub eOnCreated(ByRef hpth As String)
         If GetClassInvokerStoperValue() = True Then
             Dim performcommand As Boolean = ExclPth(hpth)
@@ -157,8 +157,8 @@ Public Class FSWOnCreatedOnDeletion
                 Return
             End If
             Try
-                Dim myclass2 As New classtwo
-                Dim myevent As New cre(AddressOf myclass2.subWone)
+                Dim myclass2 As New CreatedRowAdder
+                Dim myevent As New CreatedHandler(AddressOf myclass2.AddRowAndRequestFill)
                 myevent.Invoke(hpth)
 
             Catch ex As Exception
@@ -202,12 +202,12 @@ Public Class FSWOnCreatedOnDeletion
         End Try
 
     End Sub
-    Private Delegate Sub predel(ByVal str As String)
+    Private Delegate Sub PreDeletedHandler(ByVal str As String)
     Public Shared Sub eOnPreDeleted(ByRef delpth As String)
         If GetClassInvokerStoperValue() = True Then
             Try
-                Dim [myclass] As New thrclass
-                Dim myevent As New predel(AddressOf [myclass].subkone)
+                Dim [myclass] As New RemovalPassRequester
+                Dim myevent As New PreDeletedHandler(AddressOf [myclass].RequestRemovalPass)
                 myevent.Invoke(delpth)
             Catch ex As Exception
             End Try
@@ -625,8 +625,8 @@ Public Class FSWOnCreatedOnDeletion
     ''' <summary>
     ''' Adds the placeholder row, then asks for a fill pass to set its date and size.
     ''' </summary>
-    Private Class class1
-        Public Sub sub1(ByVal ptw As String)
+    Private Class PreCreatedRowAdder
+        Public Sub AddRowAndRequestFill(ByVal ptw As String)
 
             If GetClassInvokerStoperValue() = True Then
 
@@ -636,8 +636,8 @@ Public Class FSWOnCreatedOnDeletion
         End Sub
 
     End Class
-    Private Class classtwo
-        Public Sub subWone(ByVal sptw As String)
+    Private Class CreatedRowAdder
+        Public Sub AddRowAndRequestFill(ByVal sptw As String)
             If GetClassInvokerStoperValue() = True Then
 
                 AddPlaceholderRow(sptw)
@@ -660,8 +660,8 @@ Public Class FSWOnCreatedOnDeletion
     End Class
 
 
-    Private Class thrclass
-        Public Sub subkone(ByVal sptw As String)
+    Private Class RemovalPassRequester
+        Public Sub RequestRemovalPass(ByVal sptw As String)
 
             If GetClassInvokerStoperValue() = True Then
                 TryCalcPreDelet(sptw)

@@ -71,7 +71,7 @@ Public Class FSWOnCreatedOnDeletion
         End If
 
     End Function
-    Public Shared Sub eOnPCr(ByVal pth As String)
+    Public Shared Sub TryPreOnCreated(ByVal pth As String)
         If GetClassInvokerStoperValue() = True Then
             Try
                 ePreOnCreated(pth)
@@ -577,7 +577,7 @@ Public Class FSWOnCreatedOnDeletion
 
                         Try
 
-                            eOnPCr(e.FullPath)
+                            TryPreOnCreated(e.FullPath)
 
                         Catch ex As Exception
 

@@ -126,7 +126,7 @@ Partial Public Class Searcher
     Private Delegate Sub LCMRegClbck(ByVal a As String, ByVal b As String, ByVal c As String)
     Private Delegate Function MySize(ByRef text As String) As Long
     Private Delegate Function MyTime(ByRef text As String) As String
-    Private Delegate Sub PLBD()
+    Private Delegate Sub LoadBKKDgvCallback()
     Private Delegate Sub ROTRegClbck(ByVal a As String, ByVal b As String, ByVal c As String)
     Private Delegate Sub RealSrcRegClbck()
 

@@ -266,7 +266,7 @@ Partial Public Class Searcher
     End Sub
 
     Private Sub PrepLoadBKKDgv()
-        RemDupl = New Thread(AddressOf aj)
+        RemDupl = New Thread(AddressOf LoadBKKDgvWorker)
         RemDupl.IsBackground = True
         RemDupl.Priority = ThreadPriority.Highest
         ' The thread object is always created, so RemDupl is set even when it is never started.
@@ -276,7 +276,7 @@ Partial Public Class Searcher
         End If
     End Sub
 
-    Private Sub aj()
+    Private Sub LoadBKKDgvWorker()
         StartLoadBKKDgv()
     End Sub
 
@@ -297,7 +297,7 @@ Partial Public Class Searcher
         Thread.Sleep(300)
         ' Invoke runs LoadBKKDgv on the thread that owns DataGridView1 and blocks this worker
         ' until it returns.
-        DataGridView1.Invoke(New PLBD(AddressOf LoadBKKDgv))
+        DataGridView1.Invoke(New LoadBKKDgvCallback(AddressOf LoadBKKDgv))
     End Sub
 
     Private Sub LoadBKKDgv()

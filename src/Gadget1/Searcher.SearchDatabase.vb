@@ -39,7 +39,7 @@ Partial Public Class Searcher
                         If witFiso.ToLower = TXB Or witFiso.ToLower & ext = TXB Or filnam.ToLower = TXB Then
                             ' Invoke runs the row add on the thread that owns the grid, so this
                             ' loop can run on a worker thread.
-                            DataGridView1.Invoke(New dfbh(AddressOf dfhsa), New Object() {es})
+                            DataGridView1.Invoke(New AddRowCallback(AddressOf AddResultRow), New Object() {es})
                         End If
 
                     Catch ex As Exception
@@ -51,7 +51,7 @@ Partial Public Class Searcher
                             Dim ext As String
                             ext = es(1).Substring(es(1).LastIndexOf("\") + 1)
                             If ext.ToLower = TXB Then
-                                DataGridView1.Invoke(New dfbh(AddressOf dfhsa), New Object() {es})
+                                DataGridView1.Invoke(New AddRowCallback(AddressOf AddResultRow), New Object() {es})
                                 Exit Try
                             End If
                         Catch ex1 As Exception
@@ -61,12 +61,12 @@ Partial Public Class Searcher
                 End If
 
             Next
-            Me.Invoke(New prg(AddressOf hhkl))
+            Me.Invoke(New ShowSummaryCallback(AddressOf ShowSearchSummary))
 
         Catch ex As Exception
             ' The summary also runs on failure, so the timers stop and the controls come back even
             ' if the loop throws.
-            Me.Invoke(New prg(AddressOf hhkl))
+            Me.Invoke(New ShowSummaryCallback(AddressOf ShowSearchSummary))
         End Try
 
     End Sub
@@ -77,33 +77,33 @@ Partial Public Class Searcher
         Try
             For Each ds As String() In DATABASELIST
                 If ds(1).ToLower.Contains(ABCD) Then
-                    DataGridView1.Invoke(New dfbh(AddressOf dfhsa), New Object() {ds})
+                    DataGridView1.Invoke(New AddRowCallback(AddressOf AddResultRow), New Object() {ds})
                 End If
             Next
-            Me.Invoke(New prg(AddressOf hhkl))
+            Me.Invoke(New ShowSummaryCallback(AddressOf ShowSearchSummary))
         Catch ex As Exception
-            Me.Invoke(New prg(AddressOf hhkl))
+            Me.Invoke(New ShowSummaryCallback(AddressOf ShowSearchSummary))
         End Try
     End Sub
 
-    Private Sub dfhsa(ByRef pds As String())
+    Private Sub AddResultRow(ByRef pds As String())
         DataGridView1.Rows.Add(pds)
     End Sub
 
 
-    Private Sub fsthp()
+    Private Sub InvokeShowSearchSummary()
         Try
             If Me.InvokeRequired Then
-                Me.Invoke(New prg(AddressOf hhkl))
+                Me.Invoke(New ShowSummaryCallback(AddressOf ShowSearchSummary))
                 Exit Sub
             End If
-            hhkl()
+            ShowSearchSummary()
         Catch ex As Exception
 
         End Try
     End Sub
 
-    Private Sub hhkl()
+    Private Sub ShowSearchSummary()
         Timer1.Stop()
         StopWatch.Stop()
 
@@ -393,7 +393,7 @@ Partial Public Class Searcher
     Private Sub PathToDBokEnding()
         Try
             If Me.InvokeRequired Then
-                Me.Invoke(New wecby(AddressOf AutoCompRefill))
+                Me.Invoke(New AutoCompRefillCallback(AddressOf AutoCompRefill))
                 Exit Sub
             End If
             AutoCompRefill()
@@ -648,7 +648,7 @@ Partial Public Class Searcher
             DirFilNames.Add(FilNamesList)
             DGVStrings.Add(DGVstr)
 
-            trt = New Thread(Sub() EWECRT(esq, DGVstr, FilNamesList))
+            trt = New Thread(Sub() ScanDriveToDataBase(esq, DGVstr, FilNamesList))
             trt.IsBackground = True
 
             trt.Priority = ThreadPriority.Highest
@@ -663,7 +663,7 @@ Partial Public Class Searcher
     End Sub
 
     <PermissionSet(SecurityAction.Demand, Name:="FullTrust")>
-    Private Sub EWECRT(ByRef GH As String, ByRef VYL As ArrayList, ByRef TZ As ArrayList)
+    Private Sub ScanDriveToDataBase(ByRef GH As String, ByRef VYL As ArrayList, ByRef TZ As ArrayList)
         SearchAndCreateDataBase.SCRDB(GH, VYL, TZ)
         ThreadPool.QueueUserWorkItem(AddressOf FILDBFILES)
 

@@ -247,16 +247,16 @@ Partial Public Class Searcher
                 FIXFIN = 0
                 ' All four threads are created but only the checked ones start. As background
                 ' threads they do not keep the process alive after the form closes.
-                SearchJRegCurentUser = New Thread(AddressOf bc)
+                SearchJRegCurentUser = New Thread(AddressOf SearchCurrentUserHive)
                 SearchJRegCurentUser.IsBackground = True
                 SearchJRegCurentUser.Priority = ThreadPriority.Highest
-                SearchJRegUsers = New Thread(AddressOf bd)
+                SearchJRegUsers = New Thread(AddressOf SearchUsersHive)
                 SearchJRegUsers.IsBackground = True
                 SearchJRegUsers.Priority = ThreadPriority.Highest
-                SearchJRegRoot = New Thread(AddressOf be)
+                SearchJRegRoot = New Thread(AddressOf SearchClassesRootHive)
                 SearchJRegRoot.IsBackground = True
                 SearchJRegRoot.Priority = ThreadPriority.Highest
-                SearchJRegLocalMachine = New Thread(AddressOf bf)
+                SearchJRegLocalMachine = New Thread(AddressOf SearchLocalMachineHive)
                 SearchJRegLocalMachine.IsBackground = True
                 SearchJRegLocalMachine.Priority = ThreadPriority.Highest
                 If CheckBox13.CheckState = CheckState.Checked Then
@@ -311,16 +311,16 @@ Partial Public Class Searcher
     ''' <summary>
     ''' One search thread a hive, each walking its hive for the shared query qwr.
     ''' </summary>
-    Private Sub bc()
+    Private Sub SearchCurrentUserHive()
         SeaRegCUR(Registry.CurrentUser, qwr)
     End Sub
-    Private Sub bd()
+    Private Sub SearchUsersHive()
         SeaRegCUR(Registry.Users, qwr)
     End Sub
-    Private Sub be()
+    Private Sub SearchClassesRootHive()
         SeaRegCUR(Registry.ClassesRoot, qwr)
     End Sub
-    Private Sub bf()
+    Private Sub SearchLocalMachineHive()
         SeaRegCUR(Registry.LocalMachine, qwr)
     End Sub
 
@@ -328,10 +328,10 @@ Partial Public Class Searcher
     ''' Queued when a hive's walk ends. On the interface thread it counts that hive; FIXFIN already
     ''' holds the unchecked ones, so at 4 every hive is done and the search is closed and sorted.
     ''' </summary>
-    Private Sub bg(ByVal state As Object)
+    Private Sub HiveSearchDone(ByVal state As Object)
         If Me.InvokeRequired Then
             Try
-                Me.Invoke(New WaitCallback(AddressOf bg), state)
+                Me.Invoke(New WaitCallback(AddressOf HiveSearchDone), state)
             Catch ex As Exception
             End Try
             Exit Sub

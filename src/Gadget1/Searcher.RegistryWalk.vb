@@ -33,7 +33,7 @@ Partial Public Class Searcher
         Dim rrv As String = TTX
 
         ' Values held directly by clase are not searched, only its subkeys and what lies below
-        ' them. If clase has no subkeys, the loop is skipped and bg is still queued.
+        ' them. If clase has no subkeys, the loop is skipped and HiveSearchDone is still queued.
         For Each subkeyName As String In clase.GetSubKeyNames()
 
             ' The key-name hit is reported before the key is opened, so it shows up even when
@@ -321,9 +321,9 @@ Partial Public Class Searcher
         Next
 
         ' Queued only after every subtree has been walked. Each Invoke has already returned by
-        ' then, so all rows are in the grid when bg starts. bg runs on a pool thread, not the
-        ' interface thread.
-        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf bg))
+        ' then, so all rows are in the grid when HiveSearchDone starts. HiveSearchDone runs on a
+        ' pool thread, not the interface thread.
+        ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf HiveSearchDone))
     End Sub
 
 End Class

@@ -65,7 +65,7 @@ Partial Public Class Searcher
     ''' Overwrites the settings file with the Text of each checked CheckBox in Panel1, one per line;
     ''' unchecked boxes leave no line.
     ''' </summary>
-    Sub chgk()
+    Sub SaveCleanerSettings()
 
 
         Dim sw As New StreamWriter(Form1.settincleaner, False)
@@ -85,7 +85,7 @@ Partial Public Class Searcher
         sw.Close()
     End Sub
     Private Sub Searcher_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        chgk()
+        SaveCleanerSettings()
     End Sub
     ''' <summary>
     ''' Unchecks every box first, so a box whose caption is not in the file ends up unchecked.

@@ -247,7 +247,7 @@ Partial Public Class Searcher
         ' Form1 gets the final total before FillGarbList hands the rows over.
         Form1.NumGarbSize = fqr
         FillGarbList()
-        kk()
+        ClearRowSelection()
 
         Form1.CleanImageChange()
 
@@ -284,7 +284,7 @@ Partial Public Class Searcher
         DataGridView1.Invoke(New FILLBACKFL(AddressOf LoadDGVFilesBackUp.Main))
         DataGridView1.Update()
 
-        kk()
+        ClearRowSelection()
 
         If CheckBox11.CheckState = CheckState.Checked Then
             Label6.Text = GetSizeReadable(fqr + Form1.GOZSZ).ToString & " in " & (DataGridView1.Rows.Count + Form1.GozCount).ToString & " items"
@@ -537,7 +537,7 @@ Partial Public Class Searcher
     ''' <summary>
     ''' Clears ItemToDelete and any row selection, so a later right click starts fresh.
     ''' </summary>
-    Private Sub kk()
+    Private Sub ClearRowSelection()
         ItemToDelete = Nothing
         For x As Integer = 0 To DataGridView1.Rows.Count - 1
             If DataGridView1.Rows(x).Selected Then

@@ -588,7 +588,7 @@ Partial Public Class Searcher
         Timer5.Stop()
         Timer7.Stop()
         Form1.NumGarbSize = fqr
-        kk()
+        ClearRowSelection()
         Form1.CleanImageChange()
         Application.DoEvents()
         SrchRemoveMuseEnterHandlers()

@@ -344,7 +344,7 @@ Partial Public Class Searcher
             Button12.ForeColor = Color.MediumSeaGreen
             RemoveMouseEnterHandlers()
             DataGridView1.Sort(New RowComparer(SortOrder.Ascending))
-            kk()
+            ClearRowSelection()
         End If
     End Sub
 

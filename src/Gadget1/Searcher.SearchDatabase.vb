@@ -110,7 +110,7 @@ Partial Public Class Searcher
 
         ' The count is of grid rows, so it includes every row added by this search.
         Label1.Text = DataGridView1.Rows.Count.ToString + "  results  from  " + DBSearchCounts.ToString + "  items  " + lblstopwatch.Text
-        kk()
+        ClearRowSelection()
         CtrlEna()
         GC.Collect()
     End Sub
@@ -149,7 +149,7 @@ Partial Public Class Searcher
         Me.Text = "W8 Sidebar Searcher"
 
         DataGridView1.Sort(New RowComparer(System.Windows.Forms.SortOrder.Ascending))
-        kk()
+        ClearRowSelection()
         CtrlEna()
         djend.Text = ""
         targetrestore.Items.Clear()

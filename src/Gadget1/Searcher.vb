@@ -314,7 +314,7 @@ Partial Public Class Searcher
         SrchAddwMuseEnterHandlers()
         fqr = Form1.NumGarbSize
         FirstLoadDGVFilesBackUp.Main(Form1.BKKDgv, DataGridView1)
-        kk()
+        ClearRowSelection()
         ' When CheckBox11 is checked, the size and count also include Form1's GOZSZ and GozCount.
         ' In the indeterminate state, Label6 and CNTER are left unchanged.
         If CheckBox11.CheckState = CheckState.Checked Then

@@ -74,7 +74,8 @@ Public Class Gadget1SearcherTests
                 s.CheckBox12.CheckState = CheckState.Checked
                 s.Button6.PerformClick()
             End Sub)
-        ' The clean erases on a thread, then analyzes again (kop clears TRANSFERKK as it starts).
+        ' The clean erases on a thread, then analyzes again (ReanalyzeAfterClean clears TRANSFERKK
+        ' as it starts).
         Assert.True(WaitFor(Function() Form1.TRANSFERKK.Text = "" AndAlso Not s.ProgBarTimer.Enabled, 20000))
         Assert.False(File.Exists(junk))
         Assert.False(Directory.Exists(junkDir))

@@ -42,7 +42,7 @@ Partial Public Class Form1
             Searcher.StopEraserTimer()
             Application.DoEvents()
             StartRecyWatchers()
-            Searcher.kop()
+            Searcher.ReanalyzeAfterClean()
         ElseIf TRANSFERKK.Text = "" Then
             StergelaGoz.Text = ""
             CopyJunkFomBKDGVtoProviz()

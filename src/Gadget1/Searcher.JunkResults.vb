@@ -514,7 +514,7 @@ Partial Public Class Searcher
 
     End Function
 
-    Public Sub kop()
+    Public Sub ReanalyzeAfterClean()
 
         ' Order: search temp, check the recycle bin, write garbage, then restore the handlers and
         ' the Clean button before the recycle watchers restart.

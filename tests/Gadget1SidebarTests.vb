@@ -81,7 +81,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G1_TheSidebarGoesOnTopDragsRefreshesAndKeepsItsPosition()
+    Public Sub TheSidebarGoesOnTopDragsRefreshesAndKeepsItsPosition()
         Dim saved As String = Home("W8 Sidebar", "Desktop Location.txt")
         Run(Sub()
                 f.Button1.PerformClick()
@@ -116,7 +116,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G2_TheTrayMenuAndTheIconsOpenEachWindowTheyName()
+    Public Sub TheTrayMenuAndTheIconsOpenEachWindowTheyName()
         Run(Sub()
                 Dim tray As Gadget1.FWIN = DefaultOf(Of Gadget1.FWIN)()
                 ToggleSettings(AddressOf tray.SettingsToolStripMenuItem.PerformClick)
@@ -156,7 +156,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G3_EachCoreHasABarAndTheLoadRamAndClockAreShown()
+    Public Sub EachCoreHasABarAndTheLoadRamAndClockAreShown()
         Run(Sub()
                 For i As Integer = 1 To 8
                     Assert.Equal(i <= Environment.ProcessorCount, f.Controls.Find("SmoothProgressBarCPU" & i, True)(0).Visible)
@@ -174,7 +174,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G4_EachDriveHasAPanelAndItsIconAnswersTheMouse()
+    Public Sub EachDriveHasAPanelAndItsIconAnswersTheMouse()
         Dim ready As String() = DriveInfo.GetDrives().Where(Function(d) d.IsReady).Select(Function(d) d.Name.Split("\"c)(0)).ToArray()
         Run(Sub()
                 Assert.Equal(ready, Gadget1.Form1.ListBox1.Items.Cast(Of String)().ToArray())
@@ -198,7 +198,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G5_PreparingAUsbDriveForEjectLetsItGoFor15Seconds()
+    Public Sub PreparingAUsbDriveForEjectLetsItGoFor15Seconds()
         Run(Sub()
                 Using usb As New FileSystemWatcher(Home()) With {.EnableRaisingEvents = True}
                     Gadget1.Form1.SafeRemoveList.Add(usb)
@@ -215,7 +215,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G5_ARemovableDriveThatIsGoneStartsANewDriveIdentification()
+    Public Sub ARemovableDriveThatIsGoneStartsANewDriveIdentification()
         Run(Sub()
                 Gadget1.Form1.CDDVDList.Items.Add(Home("pulled-out-usb"))
                 ' The gone drive's panel: the one past the drives that stay.
@@ -231,7 +231,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G6_TheCdDoorCommandsReachTheMediaControlInterface()
+    Public Sub TheCdDoorCommandsReachTheMediaControlInterface()
         Run(Sub()
                 For Each item As ToolStripMenuItem In {f.OpenCDDriveDoorToolStripMenuItem, f.CloseCDDriveDoorToolStripMenuItem}
                     Dim mci As Exception = Assert.ThrowsAny(Of Exception)(Sub() item.PerformClick())
@@ -242,7 +242,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G7_TheChosenAdapterIsMeasuredAndReported()
+    Public Sub TheChosenAdapterIsMeasuredAndReported()
         Dim chosen As String = Nothing
         Run(Sub() ToggleSettings(Sub() Raise(f.Label37, "OnClick", EventArgs.Empty)))
         Run(Sub()
@@ -271,7 +271,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G8_TheBinIsCountedInTheTrashAndEmptiedAfterConfirmation()
+    Public Sub TheBinIsCountedInTheTrashAndEmptiedAfterConfirmation()
         Dim data As String = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
         Dim trash As String = If(String.IsNullOrEmpty(data), Home(".local", "share", "Trash", "files"), Path.Combine(data, "Trash", "files"))
         Directory.CreateDirectory(trash)
@@ -312,7 +312,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G11_ShutdownIsConfirmedThenAskedOfWindows()
+    Public Sub ShutdownIsConfirmedThenAskedOfWindows()
         Dim restart As String = Home("W8 Sidebar", "Restart.txt")
         Run(Sub()
                 Dim asked As String = Nothing
@@ -335,7 +335,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G11_TheWakeUpTimerIsSetBeforeSleepAndHandledOnWaking()
+    Public Sub TheWakeUpTimerIsSetBeforeSleepAndHandledOnWaking()
         Run(Sub()
                 Raise(f.PictureBox21, "OnClick", EventArgs.Empty)
                 Dim c As Gadget1.Confirmation = CType(Shown("Confirmation"), Gadget1.Confirmation)
@@ -387,7 +387,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G12_TheAutoShutdownCountsDownWarnsAndShutsDown()
+    Public Sub TheAutoShutdownCountsDownWarnsAndShutsDown()
         ArmAutoShutdown()
         Dim refresh As String = Home("W8 Sidebar", "Refresh.txt")
         Try
@@ -430,7 +430,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G12_TheWarningCancelsTheActionAndCancelStopsTheCountdown()
+    Public Sub TheWarningCancelsTheActionAndCancelStopsTheCountdown()
         ArmAutoShutdown()
         Try
             Run(Sub() Gadget1.Form1.FutureDate = Now.AddSeconds(31.5))
@@ -450,7 +450,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G13_PreventSleepNudgesTheMouseUntilAllowedAgain()
+    Public Sub PreventSleepNudgesTheMouseUntilAllowedAgain()
         Run(Sub()
                 Raise(f.LabelPrevStandBy, "OnClick", EventArgs.Empty)
                 Assert.Equal("Allow Sleep", f.LabelPrevStandBy.Text)
@@ -469,7 +469,7 @@ Public Class Gadget1SidebarTests
     End Sub
 
     <Fact>
-    Public Sub G17_TheWindowsUpdateIconBlinksUntilClicked()
+    Public Sub TheWindowsUpdateIconBlinksUntilClicked()
         Run(Sub()
                 ' No update count here, so the check leaves the icon hidden.
                 Tick(f.Timer32)

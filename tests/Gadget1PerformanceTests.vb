@@ -3,8 +3,8 @@ Imports Microsoft.Win32
 Imports Gadget1
 
 ''' <summary>
-''' Computer Performance (G15: start-up items, AddStartUp, last boot times) and System Information
-''' (G16: MySysInfos through TryGetWMIdata).
+''' Computer Performance (start-up items, AddStartUp, last boot times) and System Information
+''' (MySysInfos through TryGetWMIdata).
 ''' </summary>
 <Collection("Gadget1")>
 Public Class Gadget1PerformanceTests

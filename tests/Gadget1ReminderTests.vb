@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' G14, the Reminder: tasks made in ScheduleSettings, saved under "$HOME/W8 Sidebar/Reminder",
+''' The Reminder: tasks made in ScheduleSettings, saved under "$HOME/W8 Sidebar/Reminder",
 ''' listed in the Scheduler by SearchSched and run by Form1's Timer15 through ScheduleTimerRun.
 ''' </summary>
 <Collection("Gadget1")>

@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 Imports Gadget1
 
 ''' <summary>
-''' Gadget1's Searcher window: the W8 Cleaner (G9) and the file search (G10).
+''' Gadget1's Searcher window: the W8 Cleaner and the file search.
 ''' </summary>
 <Collection("Gadget1")>
 Public Class Gadget1SearcherTests

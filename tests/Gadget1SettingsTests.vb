@@ -1,7 +1,7 @@
 Imports Gadget1
 
 ''' <summary>
-''' The Settings form (G19): start mode, desktop refresh, network adapter and the shutdown timer
+''' The Settings form: start mode, desktop refresh, network adapter and the shutdown timer
 ''' saved to their files and read back, and the start-elevated logon task.
 ''' </summary>
 <Collection("Gadget1")>

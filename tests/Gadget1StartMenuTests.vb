@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' G20, the start orb and the start menu: Form1 opens W8_Orb when "StartMenu StartUp.txt" says
+''' The start orb and the start menu: Form1 opens W8_Orb when "StartMenu StartUp.txt" says
 ''' "StartWith"; a left press on the orb toggles W8Start, whose pinned list is kept in
 ''' StartMenuItems.txt. Pinned programs are made scripts that leave "name.ran" when started.
 ''' </summary>

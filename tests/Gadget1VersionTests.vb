@@ -2,7 +2,7 @@ Imports System.IO.Compression
 Imports Gadget1
 
 ''' <summary>
-''' Version check, changelog, self-update and the page links (G18), against an update server on
+''' Version check, changelog, self-update and the page links, against an update server on
 ''' this machine.
 ''' </summary>
 <Collection("Gadget1")>

@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 Imports W8_Sidebar
 
 ''' <summary>
-''' The Cleaner tab (W10) and the automatic junk detection (W11), on junk that the tests make in the
+''' The Cleaner tab and the automatic junk detection, on junk that the tests make in the
 ''' user's Local\Temp under the fresh HOME (under Mono that folder is ApplicationData &amp; "Local\Temp")
 ''' and on HKCU keys that they make.
 ''' </summary>

@@ -4,8 +4,8 @@ Imports System.Net.Sockets
 Imports W8_Sidebar
 
 ''' <summary>
-''' The main window (W8_Main_Info) as the sidebar opens it, the side performance panel (W8), the Sys
-''' Info tab (W15) and the Network tab (W16).
+''' The main window (W8_Main_Info) as the sidebar opens it, the side performance panel, the Sys
+''' Info tab and the Network tab.
 ''' </summary>
 <Collection("W8_Sidebar")>
 Public Class W8MainInfoTests

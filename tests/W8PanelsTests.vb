@@ -40,7 +40,7 @@ Friend NotInheritable Class PanelsKit
     End Function
 End Class
 
-''' <summary>W1: the sidebar window.</summary>
+''' <summary>The sidebar window.</summary>
 <Collection("W8_Sidebar")>
 Public Class W8SidebarWindowTests
     Private ReadOnly app As W8SidebarFixture
@@ -137,7 +137,7 @@ Public Class W8SidebarWindowTests
     End Sub
 End Class
 
-''' <summary>W2-W5: the CPU/RAM, temperatures, drives and net panels.</summary>
+''' <summary>The CPU/RAM, temperatures, drives and net panels.</summary>
 <Collection("W8_Sidebar")>
 Public Class W8SidebarReadingPanelsTests
     Private ReadOnly app As W8SidebarFixture
@@ -317,7 +317,7 @@ Public Class W8SidebarReadingPanelsTests
     End Sub
 End Class
 
-''' <summary>W6, W7, W12 and W19: power commands, waking, the recycle bin and the update notice.</summary>
+''' <summary>Power commands, waking, the recycle bin and the update notice.</summary>
 <Collection("W8_Sidebar")>
 Public Class W8SidebarCommandsTests
     Private ReadOnly app As W8SidebarFixture

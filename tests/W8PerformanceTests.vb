@@ -4,7 +4,7 @@ Imports Microsoft.Win32
 Imports W8_Sidebar
 
 ''' <summary>
-''' The Performance tab (W14): PanelMainPerformance as the main window holds it, opened from the
+''' The Performance tab: PanelMainPerformance as the main window holds it, opened from the
 ''' sidebar's menu (W8 Tools, Performance). Start-up items, processes and services are this
 ''' machine's; the registry values and files that the tests list are made under the fresh HOME,
 ''' the installed programs in HKLM (the only place the program reads them) and removed again.

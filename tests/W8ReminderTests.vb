@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports W8_Sidebar
 
 ''' <summary>
-''' W9 Reminder: tasks made in the Reminder tab of W8_Main_Info, kept as files in the Reminder
+''' The Reminder: tasks made in the Reminder tab of W8_Main_Info, kept as files in the Reminder
 ''' folder, read by the sidebar's PanelScheduler and fired by ScheduleTimerRunning through the
 ''' Remember popup.
 ''' </summary>

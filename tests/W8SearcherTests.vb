@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports W8_Sidebar
 
 ''' <summary>
-''' The Searcher tab (W13) on files that the test makes under the fresh HOME.
+''' The Searcher tab on files that the test makes under the fresh HOME.
 ''' </summary>
 <Collection("W8_Sidebar")>
 Public Class W8SearcherTests

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports W8_Sidebar
 
 ''' <summary>
-''' W17 Settings tab: choices apply to the sidebar, are saved in "Visible Panels.txt" and read back
+''' The Settings tab: choices apply to the sidebar, are saved in "Visible Panels.txt" and read back
 ''' when the sidebar is built; start with Windows as an elevated logon task.
 ''' </summary>
 <Collection("W8_Sidebar")>

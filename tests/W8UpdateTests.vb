@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports W8_Sidebar
 
 ''' <summary>
-''' W18 About tab and updates, against an update server on this machine: the served tool that
+''' The About tab and updates, against an update server on this machine: the served tool that
 ''' stubs/UpdateServer uses (python3 -m http.server), serving a changelog and a package.
 ''' </summary>
 <Collection("W8_Sidebar")>

@@ -62,7 +62,7 @@ Public Class W8MainInfoTests
                         Assert.NotEmpty(info.TabMainInfo.SelectedTab.Controls)
                     End Sub)
             Next
-            ' The Performance tab is left before any paint (its grids are issue 6's pumping problem).
+            ' The Performance tab is left before any paint (its grids have a known pumping problem).
             Run(Sub()
                     Dim info As W8_Main_Info = CType(Application.OpenForms("W8_Main_Info"), W8_Main_Info)
                     For Each perfEntry As Action In {Sub() m.PerformanceToolStripMenuItem.PerformClick(), Sub() Raise(p.LabelComPerformance, "OnMouseClick", LeftClick)}

@@ -335,14 +335,14 @@ Namespace Gadget1
                 ' WM_NCLBUTTONDOWN with HTCAPTION (2) makes Windows drag the borderless form as if
                 ' by its title bar.
                 ReleaseCapture()
-                SendMessage(Handle, WM_NCLBUTTONDOWN, 2, 0)
+                SendMessage(Handle, WM_NCLBUTTONDOWN, HTCAPTION, 0)
             End If
         End Sub
 
         Private Sub PictureBox2_MouseDown(sender As Object, e As MouseEventArgs)
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 ReleaseCapture()
-                SendMessage(Handle, WM_NCLBUTTONDOWN, 2, 0)
+                SendMessage(Handle, WM_NCLBUTTONDOWN, HTCAPTION, 0)
             End If
         End Sub
 
@@ -377,7 +377,7 @@ Namespace Gadget1
         Private Sub LabelDragMove_MouseDown(sender As Object, e As MouseEventArgs) Handles LabelDragMove.MouseDown
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 ReleaseCapture()
-                SendMessage(Handle, WM_NCLBUTTONDOWN, 2, 0)
+                SendMessage(Handle, WM_NCLBUTTONDOWN, HTCAPTION, 0)
             End If
         End Sub
 

@@ -69,7 +69,7 @@ Public Class Version_Changes
         MyBase.WndProc(m)
         Select Case m.Msg
             Case WM_NCHITTEST
-                If m.Result = 1 Then m.Result = 2
+                If m.Result = HTCLIENT Then m.Result = HTCAPTION
         End Select
     End Sub
 

@@ -284,10 +284,10 @@ Partial Public Class W8Start
     ''' </summary>
     Private Sub mobjSubclassing_CallBackProc(ByRef m As System.Windows.Forms.Message) Handles moosMouseHandleClass.CallBackProc
         If Me.Visible Then
-            If m.Msg = 6 Then
+            If m.Msg = WM_ACTIVATE Then
                 Dim wparm As IntPtr = m.WParam
-                If wparm.ToInt32() = 0 Then
-                    PostMessage(m.HWnd.ToInt32, 16, 0, 0)
+                If wparm.ToInt32() = WA_INACTIVE Then
+                    PostMessage(m.HWnd.ToInt32, WM_CLOSE, 0, 0)
                     GC.Collect()
                 End If
             End If

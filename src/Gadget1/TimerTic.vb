@@ -382,7 +382,7 @@ Public Class DriveWatch
                 Try
                     Dim perstr As String = percentlbl.Text.ToString
                     Dim perstra() As String = perstr.Split("%"c)
-                    Dim dvalint As String = CStr(perstra(0))
+                    Dim dvalint As String = perstra(0)
                     Dim val As Integer = CInt(dvalint.Trim("%"c))
 
                     If val >= 90 Then

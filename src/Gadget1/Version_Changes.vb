@@ -334,7 +334,7 @@ Public Class Version_Changes
         Dim shellApp As New Shell32.Shell
         Dim Fldr1, Fldr2 As Shell32.Folder
 
-        Fldr1 = shellApp.NameSpace(CType(destfl, Object))
+        Fldr1 = shellApp.NameSpace(destfl)
         Fldr2 = shellApp.NameSpace(destfl & "\W8 Sidebar.zip")
         Fldr1.CopyHere(Fldr2.Items, 16)
         If File.Exists(mytempor) = False Then

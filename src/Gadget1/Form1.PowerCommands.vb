@@ -673,8 +673,7 @@ Partial Public Class Form1
         ' current time.
         Try
 
-            Dim shim As DateTime = Convert.ToDateTime(wsr)
-            Return shim
+            Return Convert.ToDateTime(wsr)
 
         Catch ex As Exception
 

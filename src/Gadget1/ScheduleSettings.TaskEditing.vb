@@ -473,8 +473,7 @@ Partial Public Class ScheduleSettings
     Public Function GetTCursY() As Integer
         Dim tp As New Point(Me.RichTextBoxTaskLab.Width, Me.RichTextBoxTaskLab.Height)
         Dim tx As Integer = Me.RichTextBoxTaskLab.GetCharIndexFromPosition(tp)
-        Dim ty As Integer = Me.RichTextBoxTaskLab.GetLineFromCharIndex(Me.RichTextBoxTaskLab.SelectionStart)
-        Return ty
+        Return Me.RichTextBoxTaskLab.GetLineFromCharIndex(Me.RichTextBoxTaskLab.SelectionStart)
     End Function
 
     Private Sub RichTextBoxTaskLab_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles RichTextBoxTaskLab.KeyPress

@@ -394,8 +394,7 @@ Public Class ScheduleTimerRun
             ' characters here.
             Dim spb As String = dfr.Substring(0, 33)
             If spb.Contains(" ") Then
-                Dim sub1 As String = spb.Substring(0, spb.LastIndexOf(" ") + 1)
-                Return sub1
+                Return spb.Substring(0, spb.LastIndexOf(" ") + 1)
             Else
                 Return spb
             End If

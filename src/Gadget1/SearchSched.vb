@@ -375,8 +375,7 @@ Public Class SearchSched
     Private Shared Function ConvertDGVCellValToDate(zx As Integer) As DateTime
 
         Dim xL As String = Scheduler.DataGridView1.Rows(zx).Cells(1).Value.ToString
-        Dim dit As DateTime = Convert.ToDateTime(xL)
-        Return dit
+        Return Convert.ToDateTime(xL)
 
     End Function
     Private Shared Function TryReadAllSchedule() As Boolean
@@ -935,8 +934,7 @@ Public Class SearchSched
 
             Dim newDt As New DateTime(Date.Now.Year, dat.Month, dat.Day, dat.Hour, dat.Minute, dat.Second)
             Dim nstrDt As String = newDt.ToString("dd-MMMM-yyyy HH:mm:ss")
-            Dim nDt As DateTime = Convert.ToDateTime(nstrDt)
-            Return nDt
+            Return Convert.ToDateTime(nstrDt)
 
         Else
             Return dat
@@ -983,8 +981,7 @@ Public Class SearchSched
     ''' </summary>
     Private Shared Function splwin(ByVal win As String) As String
         If win.ToLower.StartsWith("windows") Then
-            Dim win1 As String = win.ToString.Substring(7)
-            Return win1
+            Return win.ToString.Substring(7)
         Else
             Return win
         End If

@@ -751,11 +751,9 @@ Partial Public Class Searcher
     Private Function GetErraserSBarValue(ByVal vl As Integer, ByVal mx As Integer) As String
         Try
             Dim PerVal As Double = Math.Round(1 - (vl / mx), 2)
-            Dim perc As String = FormatPercent(PerVal, 0)
-            Return perc
+            Return FormatPercent(PerVal, 0)
         Catch ex As Exception
-            Dim perc As String = "0%"
-            Return perc
+            Return "0%"
         End Try
 
     End Function

@@ -142,8 +142,7 @@ Public Class Version_Changes
 
     Public Function GetOwnVersion() As String
         Dim myEXE As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\W8 Sidebar\W8 Sidebar.exe"
-        Dim myVersion As String = System.Version.Parse(FileVersionInfo.GetVersionInfo(myEXE).FileVersion).ToString
-        Return myVersion
+        Return System.Version.Parse(FileVersionInfo.GetVersionInfo(myEXE).FileVersion).ToString
     End Function
 
     Public Sub GetNetAvailability()

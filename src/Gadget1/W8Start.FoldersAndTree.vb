@@ -25,8 +25,7 @@ Partial Public Class W8Start
             ' C:\Users\x\AppData\Roaming, and the combine then adds Microsoft\Windows\Libraries.
             Dim corden As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
             Dim libFolder = "Microsoft\Windows\Libraries"
-            Dim Libres As String = System.IO.Path.Combine(corden, libFolder)
-            Return Libres
+            Return System.IO.Path.Combine(corden, libFolder)
         Catch ex As Exception
             Return ""
 

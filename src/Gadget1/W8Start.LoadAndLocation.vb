@@ -444,8 +444,7 @@ Partial Public Class W8Start
     Private Function CombineLibraries(ByVal dr As String) As String
         Try
             Dim usHlfDir As String = GetLibraryFolder()
-            Dim usMyDocDir As String = usHlfDir + "\" + dr + ".library-ms"
-            Return usMyDocDir
+            Return usHlfDir + "\" + dr + ".library-ms"
         Catch ex As Exception
             Return GetMyDocumentsDir()
 

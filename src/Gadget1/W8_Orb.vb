@@ -591,8 +591,7 @@ Public Class W8_Orb
                 ' Bottom-left corner. For a 1080-pixel-high primary screen, Y is 1030, which fits
                 ' the 52-pixel client height.
                 Dim ypos As Integer = W8_Orb.screenHeight - 50
-                Dim mypos As Point = New Point(xpos, ypos)
-                Return mypos
+                Return New Point(xpos, ypos)
             Catch ex As Exception
             End Try
         End Function

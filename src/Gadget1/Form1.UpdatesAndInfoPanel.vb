@@ -95,8 +95,8 @@ Namespace Gadget1
         Public Sub ReFinalizeUpdate()
             ' Cleared before the chain starts: background thread, thread pool, UI thread, then a
             ' second background thread, pool and UI thread, ending in ShowChangeLogVS.
-            QWHPY = ""
-            Dim thepath1 As New ThreadStart(AddressOf TRCKBing)
+            ConnectionStatus = ""
+            Dim thepath1 As New ThreadStart(AddressOf CheckBingAndReadLog)
             Dim theth1 As New Thread(thepath1)
             ' Background threads do not keep the process alive if the gadget exits mid-chain.
             theth1.IsBackground = True
@@ -104,7 +104,7 @@ Namespace Gadget1
             theth1.Start()
         End Sub
 
-        Private Sub TRCKBing()
+        Private Sub CheckBingAndReadLog()
             Dim myurl4 As String = Version_Changes.TryNetAvailability.SearchForBing()
             ThreadPool.QueueUserWorkItem(AddressOf EndAvailable)
         End Sub
@@ -131,7 +131,7 @@ Namespace Gadget1
         End Sub
 
         Private Sub FInReadLOGS()
-            PGDW = Version_Changes.TrySearchReadLog.TryReadLog()
+            ChangeLogText = Version_Changes.TrySearchReadLog.TryReadLog()
             ThreadPool.QueueUserWorkItem(AddressOf TransferLogs)
         End Sub
 
@@ -151,8 +151,8 @@ Namespace Gadget1
             Dim myfolderpath As String
             Dim PresntVersion As String
             Try
-                If PGDW <> "" Then
-                    MyNewVersion = PGDW.Substring(23, 30).Replace("_", "").Trim(Chr(34)).Trim
+                If ChangeLogText <> "" Then
+                    MyNewVersion = ChangeLogText.Substring(23, 30).Replace("_", "").Trim(Chr(34)).Trim
                     ' The installed version is always read from this fixed Documents path, not
                     ' from mypath.
                     myfolderpath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\W8 Sidebar\W8 Sidebar.exe"
@@ -161,7 +161,7 @@ Namespace Gadget1
                     If MyNewVersion <> PresntVersion Then
                         Version_Changes.Show()
                     End If
-                ElseIf PGDW = "" Then
+                ElseIf ChangeLogText = "" Then
                 End If
                 If File.Exists(firstuse) Then File.Delete(firstuse)
                 Timer20.Stop()

@@ -719,8 +719,8 @@ New DateTime
     Public Shared ListBox1 As New ListBox
     Shared ListBox2 As New ListBox
     Shared FIwFSWTCH As Integer = 0
-    Shared QWHPY As String = ""
-    Shared PGDW As String = ""
+    Shared ConnectionStatus As String = ""
+    Shared ChangeLogText As String = ""
 
 End Class
 End Namespace

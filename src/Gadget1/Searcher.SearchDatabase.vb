@@ -175,22 +175,22 @@ Partial Public Class Searcher
                 ' ReadLine returns Nothing on an empty file, and VB compares Nothing equal to "".
                 ' So this branch also covers a file with no lines.
                 If xdy = "" And Not GetDBFilesExist(xdy) Then
-                    fbd()
+                    ChooseDataBaseFolder()
                 ElseIf xdy <> "" And Not GetDBFilesExist(xdy) Then
                     TryOldFolder(xdy)
                 ElseIf xdy <> "" And GetDBFilesExist(xdy) Then
                     cdb = xdy + "\W8SearcherDB.db"
                     cdbauto = xdy + "\ACN DataBase.db"
-                    btn4execute()
+                    RefreshDataBase()
                 End If
             ElseIf secinfRead.Length <= 3 Then
-                fbd()
+                ChooseDataBaseFolder()
             End If
 
         ElseIf Not IO.File.Exists(settdbpath) Then
             ' A missing settings file is created empty, then the user is asked for a folder.
             IO.File.Create(settdbpath).Dispose()
-            fbd()
+            ChooseDataBaseFolder()
         End If
         Timer2.Interval = 100
         basedat.Text = ""
@@ -222,11 +222,11 @@ Partial Public Class Searcher
                     Application.DoEvents()
                     Thread.Sleep(100)
                     If GetDBFilesExist(owow) Then
-                        btn4execute()
+                        RefreshDataBase()
                     End If
 
                 Else
-                    fbd()
+                    ChooseDataBaseFolder()
                 End If
                 Exit Sub
             ElseIf Not File.Exists(fr) Then
@@ -242,11 +242,11 @@ Partial Public Class Searcher
                     Application.DoEvents()
                     Thread.Sleep(100)
                     If GetDBFilesExist(fr) Then
-                        btn4execute()
+                        RefreshDataBase()
                     End If
 
                 Else
-                    fbd()
+                    ChooseDataBaseFolder()
                 End If
 
                 Exit Sub
@@ -254,7 +254,7 @@ Partial Public Class Searcher
             End If
         Catch ex As Exception
             ' Any failure here falls back to asking the user for a folder.
-            fbd()
+            ChooseDataBaseFolder()
 
         End Try
 
@@ -487,7 +487,7 @@ Partial Public Class Searcher
         W8SidebarMessage.ShowDialog()
     End Sub
 
-    Private Sub fbd()
+    Private Sub ChooseDataBaseFolder()
         FolderBrowserDialog1.Description = Space(32) & "" & """Create Data Base""" & vbCrLf & Space(10) & "Select a directory where you want to keep" & vbCrLf & Space(30) & "W8 Searcher DataBase"
         Dim dlgres As Windows.Forms.DialogResult = FolderBrowserDialog1.ShowDialog()
         If dlgres = Windows.Forms.DialogResult.OK Then
@@ -523,7 +523,7 @@ Partial Public Class Searcher
                     cdb = cdbprov
                     cdbauto = cdbautoprov
 
-                    btn4execute()
+                    RefreshDataBase()
 
                 End If
                 ' A leftover "Searcher4 DataBase.db" in the folder is removed after the rebuild
@@ -574,7 +574,7 @@ Partial Public Class Searcher
 
     End Sub
 
-    Private Sub btn4execute()
+    Private Sub RefreshDataBase()
 
         ' All shared lists, counters and the grid are emptied before any drive thread starts.
         ' Stale entries would otherwise be merged into the new database.
@@ -710,10 +710,10 @@ Partial Public Class Searcher
             End Try
 
             If Me.InvokeRequired Then
-                Me.Invoke(New WRITEDB(AddressOf execfill))
+                Me.Invoke(New WRITEDB(AddressOf WriteDataBaseFiles))
                 Exit Sub
             Else
-                execfill()
+                WriteDataBaseFiles()
 
             End If
 
@@ -721,7 +721,7 @@ Partial Public Class Searcher
 
     End Sub
 
-    Private Sub execfill()
+    Private Sub WriteDataBaseFiles()
 
         Dim d As String
         ' Passing False overwrites the file, so it holds exactly one line per merged entry.

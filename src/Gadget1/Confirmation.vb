@@ -115,7 +115,7 @@ Private Shared Function SHEmptyRecycleBin(ByVal hwnd As IntPtr, _
         Button1.Text = "Confirm"
         Button4.Visible = False
         Button5.Visible = False
-        Form1.GozPlinGol()
+        Form1.RecountRecycleBin()
     End Sub
 
 End Class

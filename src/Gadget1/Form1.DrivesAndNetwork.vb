@@ -274,9 +274,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub PictureBox14_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox14.Click
-        GozPlinGol()
+        RecountRecycleBin()
         GarbSize = GetSizeReadable(NumGarbSize)
-        ' The confirmation dialog appears only when GozPlinGol left a nonzero item count.
+        ' The confirmation dialog appears only when RecountRecycleBin left a nonzero item count.
         If GozCount <> 0 Then
             Dim honi As Integer = CInt(GozCount)
             Confirmation.Button4.Visible = True

@@ -24,7 +24,7 @@ Partial Public Class Form1
 
         End If
 
-        GozPlinGol()
+        RecountRecycleBin()
         ' The removed count is taken off the progress total before the lists are rebuilt.
         Searcher.PrimPGB = Searcher.PrimPGB - GozCount
         searcherarbeit()

@@ -16,7 +16,7 @@ Partial Public Class Form1
     <PermissionSetAttribute(SecurityAction.Demand, Name:="FullTrust")>
     Public Shared Sub Recycle_Changed(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
         Try
-            My.Forms.Form1.GozPlinGol()
+            My.Forms.Form1.RecountRecycleBin()
         Catch ex As Exception
         End Try
         Try
@@ -46,7 +46,7 @@ Partial Public Class Form1
         Next
     End Sub
     Public rbchecker As Long
-    Sub GozPlinGol()
+    Sub RecountRecycleBin()
 
         ' Watchers are stopped first so the bin changes being counted do not raise more events
         ' while the check runs.
@@ -86,12 +86,12 @@ Partial Public Class Form1
         If ech = rbchecker Then
             VerifyBinCount()
         ElseIf ech <> rbchecker Then
-            BKKbin()
+            RestartBinSettleCheck()
         End If
 
     End Sub
 
-    Private Sub BKKbin()
+    Private Sub RestartBinSettleCheck()
 
         Timer22.Start()
         BinCheckTimer.Stop()

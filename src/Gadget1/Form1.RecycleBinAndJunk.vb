@@ -190,32 +190,32 @@ Partial Public Class Form1
     End Sub
     Private Sub StartRefillAll()
         RefillProgLists.Main(proviz, garbclean, BKKDgv)
-        ThreadPool.QueueUserWorkItem(New Threading.WaitCallback(AddressOf SOBWRK))
+        ThreadPool.QueueUserWorkItem(New Threading.WaitCallback(AddressOf CountRefillDone))
     End Sub
-    Public Sub SOBWRK()
+    Public Sub CountRefillDone()
         ktbh = ktbh + 1
-        FSWRK()
+        FinishRefillIfDone()
     End Sub
-    Public Sub FSWRK()
+    Public Sub FinishRefillIfDone()
         ' ktbh is reset to 0 before each refill and raised once on completion, so EndCountJunk
         ' runs only for the first completion after that reset.
         If ktbh = 1 Then
             Try
                 If Me.InvokeRequired Then
-                    Dim d As New ENDofCBK(AddressOf COMPLET)
+                    Dim d As New ENDofCBK(AddressOf CompleteRefill)
                     Me.Invoke(d)
                 Else
-                    COMPLET()
+                    CompleteRefill()
                 End If
             Catch ex As Exception
             End Try
         End If
     End Sub
     ''' <summary>
-    ''' Called on the UI thread from FSWRK, so InvokeRequired is normally False here and
+    ''' Called on the UI thread from FinishRefillIfDone, so InvokeRequired is normally False here and
     ''' EndCountJunk runs directly.
     ''' </summary>
-    Private Sub COMPLET()
+    Private Sub CompleteRefill()
         Try
             If Me.InvokeRequired Then
                 Dim d As New ENDofCBK(AddressOf EndCountJunk)

@@ -27,11 +27,11 @@ Partial Public Class Form1
         RecountRecycleBin()
         ' The removed count is taken off the progress total before the lists are rebuilt.
         Searcher.PrimPGB = Searcher.PrimPGB - GozCount
-        searcherarbeit()
+        FinishJunkErase()
 
     End Sub
 
-    Private Sub searcherarbeit()
+    Private Sub FinishJunkErase()
 
 
         JFileErraser.AFreeList.Clear()

@@ -34,7 +34,7 @@ Partial Public Class Searcher
     End Function
     ''' <summary>
     ''' dest selects the hive: 1 is HKEY_CURRENT_USER, 2 is HKEY_CLASSES_ROOT and 3 is HKEY_USERS
-    ''' under the SID found by GetS. Any failure, including a missing key, ends the scan of this key
+    ''' under the SID found by FindUserSids. Any failure, including a missing key, ends the scan of this key
     ''' without a message.
     ''' </summary>
     Private Sub CheckSoftReg(ByRef dest As Integer, ByRef subkey As String)
@@ -42,20 +42,20 @@ Partial Public Class Searcher
             Dim stringList As String()
             If dest = 1 Then
 
-                GetS()
+                FindUserSids()
                 regkey = Registry.CurrentUser.OpenSubKey(subkey, False)
                 kypth = "HKEY_CURRENT_USER\" + subkey + "\"
 
             End If
             If dest = 2 Then
 
-                GetS()
+                FindUserSids()
                 regkey = Registry.ClassesRoot.OpenSubKey(subkey, False)
                 kypth = "HKEY_CLASSES_ROOT\" + subkey + "\"
 
             End If
             If dest = 3 Then
-                GetS()
+                FindUserSids()
                 regkey = Registry.Users.OpenSubKey(usrkk + subkey, False)
                 kypth = "HKEY_USERS\" + usrkk + subkey + "\"
 
@@ -187,7 +187,7 @@ Partial Public Class Searcher
     ''' closes the search, only when it runs with the form shown (checkerwho 0).
     ''' </summary>
     Private Sub JunkRegFinder()
-        GetS()
+        FindUserSids()
         ' File extensions Explorer remembers whose programs left no values behind and which no
         ' class in HKEY_CLASSES_ROOT serves any more.
         Try
@@ -342,7 +342,7 @@ Partial Public Class Searcher
         End If
     End Sub
 
-    Private Sub GetS()
+    Private Sub FindUserSids()
 
         Dim stringList As String() = Registry.Users.GetSubKeyNames
 

@@ -147,7 +147,7 @@ Partial Public Class Searcher
     Private Delegate Sub UpdateDataGridViewFilesCallback(ByVal strky As String)
     Private Delegate Sub UpdateListBoxCallback(ByVal lstww As ListBox, ByVal strww As String, ByVal a As String, ByVal b As Long)
     Private Delegate Sub WRITEDB()
-    Private Delegate Sub AddRowCallback(ByRef ads As String())
+    Private Delegate Sub AddResultRowCallback(ByRef ads As String())
     Private Delegate Sub ShowSummaryCallback()
     Private Delegate Sub AutoCompRefillCallback()
 

@@ -39,7 +39,7 @@ Partial Public Class Searcher
                         If witFiso.ToLower = TXB Or witFiso.ToLower & ext = TXB Or filnam.ToLower = TXB Then
                             ' Invoke runs the row add on the thread that owns the grid, so this
                             ' loop can run on a worker thread.
-                            DataGridView1.Invoke(New AddRowCallback(AddressOf AddResultRow), New Object() {es})
+                            DataGridView1.Invoke(New AddResultRowCallback(AddressOf AddResultRow), New Object() {es})
                         End If
 
                     Catch ex As Exception
@@ -51,7 +51,7 @@ Partial Public Class Searcher
                             Dim ext As String
                             ext = es(1).Substring(es(1).LastIndexOf("\") + 1)
                             If ext.ToLower = TXB Then
-                                DataGridView1.Invoke(New AddRowCallback(AddressOf AddResultRow), New Object() {es})
+                                DataGridView1.Invoke(New AddResultRowCallback(AddressOf AddResultRow), New Object() {es})
                                 Exit Try
                             End If
                         Catch ex1 As Exception
@@ -77,7 +77,7 @@ Partial Public Class Searcher
         Try
             For Each ds As String() In DATABASELIST
                 If ds(1).ToLower.Contains(ABCD) Then
-                    DataGridView1.Invoke(New AddRowCallback(AddressOf AddResultRow), New Object() {ds})
+                    DataGridView1.Invoke(New AddResultRowCallback(AddressOf AddResultRow), New Object() {ds})
                 End If
             Next
             Me.Invoke(New ShowSummaryCallback(AddressOf ShowSearchSummary))

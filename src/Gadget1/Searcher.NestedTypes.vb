@@ -148,7 +148,7 @@ Partial Public Class Searcher
     Private Delegate Sub UpdateListBoxCallback(ByVal lstww As ListBox, ByVal strww As String, ByVal a As String, ByVal b As Long)
     Private Delegate Sub WRITEDB()
     Private Delegate Sub AddResultRowCallback(ByRef ads As String())
-    Private Delegate Sub ShowSummaryCallback()
+    Private Delegate Sub FinishSearchCallback()
     Private Delegate Sub AutoCompRefillCallback()
 
 End Class

@@ -61,12 +61,12 @@ Partial Public Class Searcher
                 End If
 
             Next
-            Me.Invoke(New ShowSummaryCallback(AddressOf ShowSearchSummary))
+            Me.Invoke(New FinishSearchCallback(AddressOf FinishSearch))
 
         Catch ex As Exception
             ' The summary also runs on failure, so the timers stop and the controls come back even
             ' if the loop throws.
-            Me.Invoke(New ShowSummaryCallback(AddressOf ShowSearchSummary))
+            Me.Invoke(New FinishSearchCallback(AddressOf FinishSearch))
         End Try
 
     End Sub
@@ -80,9 +80,9 @@ Partial Public Class Searcher
                     DataGridView1.Invoke(New AddResultRowCallback(AddressOf AddResultRow), New Object() {ds})
                 End If
             Next
-            Me.Invoke(New ShowSummaryCallback(AddressOf ShowSearchSummary))
+            Me.Invoke(New FinishSearchCallback(AddressOf FinishSearch))
         Catch ex As Exception
-            Me.Invoke(New ShowSummaryCallback(AddressOf ShowSearchSummary))
+            Me.Invoke(New FinishSearchCallback(AddressOf FinishSearch))
         End Try
     End Sub
 
@@ -91,19 +91,19 @@ Partial Public Class Searcher
     End Sub
 
 
-    Private Sub InvokeShowSearchSummary()
+    Private Sub FinishSearchOnUIThread()
         Try
             If Me.InvokeRequired Then
-                Me.Invoke(New ShowSummaryCallback(AddressOf ShowSearchSummary))
+                Me.Invoke(New FinishSearchCallback(AddressOf FinishSearch))
                 Exit Sub
             End If
-            ShowSearchSummary()
+            FinishSearch()
         Catch ex As Exception
 
         End Try
     End Sub
 
-    Private Sub ShowSearchSummary()
+    Private Sub FinishSearch()
         Timer1.Stop()
         StopWatch.Stop()
 

@@ -60,9 +60,9 @@ Public Class FSWOnCreatedOnDeletion
     Private Sub New()
     End Sub
 
-    Private Delegate Sub predel(ByVal str As String)
-    Private Delegate Sub cre(ByVal str As String)
-    Private Delegate Sub precre(ByVal str As String)
+    Private Delegate Sub PreDeletedHandler(ByVal str As String)
+    Private Delegate Sub CreatedHandler(ByVal str As String)
+    Private Delegate Sub PreCreatedHandler(ByVal str As String)
 
     ''' <summary>
     ''' Sums file lengths recursively and returns 0 for a missing folder. An access or path error

@@ -84,6 +84,8 @@ Public Class Gadget1PerformanceTests
                 AddHandler info.errLbl.TextChanged, onShown
                 info.Show()
             End Sub)
+        ' Closing ends the WMI provider host.
+        Dim provider As Process = StartWmiProviderHost()
         Try
             Assert.True(WaitFor(Function() shown.Contains(notHere & "|select * from Win32_MotherboardDevice"), 5000))
             For Each combo As ComboBox In {info.cmbxStorage, info.cmbxMemory, info.cmbxNetwork, info.cmbxSystemInfo, info.cmbxUserAccount, info.cmbxDeveloper}
@@ -107,5 +109,6 @@ Public Class Gadget1PerformanceTests
                 End Sub)
         End Try
         Run(Sub() Assert.True(info.IsDisposed))
+        Assert.True(provider.WaitForExit(5000))
     End Sub
 End Class

@@ -143,6 +143,29 @@ Public Class Gadget1SearcherTests
     End Sub
 
     <Fact>
+    Public Sub WithoutTheFullListSavedJunkComesBackFromThePlainList()
+        Dim kept As String = Path.Combine(Home, "plain junk.log")
+        File.WriteAllText(kept, New String("p"c, 2048))
+        Dim fullWas As Byte() = If(File.Exists(Form1.fulltobecleaned), File.ReadAllBytes(Form1.fulltobecleaned), {})
+        File.Delete(Form1.fulltobecleaned)
+        File.WriteAllLines(Form1.tobecleaned, {kept})
+        Try
+            Run(Sub() app.Main.ReadRecJunk())
+            Assert.True(WaitFor(Function() Form1.BKKDgv.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells(1).Value) = kept AndAlso CStr(r.Cells(4).Value) = "2048"), 10000))
+        Finally
+            ' The cleaner would load these rows as it opens, so they go with the file.
+            Run(Sub()
+                    For Each r As DataGridViewRow In Form1.BKKDgv.Rows.Cast(Of DataGridViewRow).Where(Function(x) CStr(x.Cells(1).Value) = kept).ToList()
+                        Form1.garbclean.Items.Remove(r.Cells(1).Value)
+                        Form1.BKKDgv.Rows.Remove(r)
+                    Next
+                End Sub)
+            File.WriteAllBytes(Form1.fulltobecleaned, fullWas)
+            File.Delete(kept)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheTempCategoryHandsOnEachFileAndFolderOnceWithItsBytes()
         Dim temp As String = Path.Combine(Home, "cat", "Local", "Temp")
         Directory.CreateDirectory(Path.Combine(temp, "sub"))
@@ -256,6 +279,17 @@ Public Class Gadget1SearcherTests
                 Assert.True(s.Label10.Visible)
                 Assert.Equal(0, s.DataGridView1.Rows.Count)
             End Sub)
+        ' Multi-string data is searched by its lines, not by its type's name.
+        Using k As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\G1 Made\Zeta", True)
+            k.SetValue("lines", New String() {"one", "g1lines two"})
+        End Using
+        Run(Sub()
+                s.TextBox2.Text = "G1Lines"
+                s.Button12.PerformClick()
+            End Sub)
+        Assert.True(WaitFor(Function() s.Button12.Text = "Search" AndAlso s.DataGridView1.Rows.Count = 1, 20000))
+        Assert.Equal({"lines", "one g1lines two"}, {Cells(s, 2)(0), Cells(s, 3)(0)})
+        Registry.CurrentUser.OpenSubKey("Software\G1 Made\Zeta", True).DeleteValue("lines")
     End Sub
 
     <Fact>

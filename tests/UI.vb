@@ -105,4 +105,12 @@ Public Module UI
         Dim forms As Object = GetType(T).Assembly.GetType("My.MyProject").GetProperty("Forms", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
         Return CType(forms.GetType().GetProperty(GetType(T).Name).GetValue(forms), T)
     End Function
+
+    ''' <summary>A process named as the WMI provider host, which the programs end: a copy of sleep.</summary>
+    Public Function StartWmiProviderHost() As Process
+        Dim exe As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName(), "WmiPrvSE")
+        Directory.CreateDirectory(Path.GetDirectoryName(exe))
+        File.Copy("/bin/sleep", exe)
+        Return Process.Start(exe, "60")
+    End Function
 End Module

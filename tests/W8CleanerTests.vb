@@ -166,9 +166,17 @@ Public Class W8CleanerTests
                 pan.DeleteSelectedValueToolStripMenuItem.PerformClick()
                 Assert.Equal(0, pan.DGVmCleaner.Rows.Count)
             End Sub)
-        Using key As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\W8CleanSearch")
+        Using key As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\W8CleanSearch", True)
             Assert.Equal({"kept"}, key.GetValueNames())
+            ' Multi-string data is searched by its lines, not by its type's name.
+            key.SetValue("lines", New String() {"one", "w8cleanlines two"})
         End Using
+        Run(Sub()
+                pan.TextBoxSearchReg.Text = "w8cleanlines"
+                Raise(pan.LabelSearchReg, "OnClick", EventArgs.Empty)
+            End Sub)
+        Assert.True(WaitFor(Function() pan.LabelSearchReg.Text = "Search", 60000))
+        Run(Sub() Assert.Equal({"lines", "one w8cleanlines two"}, pan.DGVmCleaner.Rows.Cast(Of DataGridViewRow)().Select(Function(r) {CStr(r.Cells(2).Value), CStr(r.Cells(3).Value)}).Single()))
         Registry.CurrentUser.DeleteSubKeyTree("Software\W8CleanSearch")
     End Sub
 
@@ -226,6 +234,19 @@ Public Class W8CleanerTests
             End Sub)
         Assert.Contains("AutomaticJunkFilesDetection=True", File.ReadAllLines(saved))
         Directory.Delete(UserTemp & "\w11", True)
+    End Sub
+
+    <Fact>
+    Public Sub TheMenusJunkSearchTakesTheUserFolderBeforeRoamingWhateverTheUsersName()
+        ' A user name with a capital R, in AppData\Roaming as Windows gives it.
+        Dim appData As String = Path.Combine(Path.GetTempPath(), "Rita", "AppData")
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(appData, "Roaming"))
+        Try
+            Run(Sub() Assert.True(JunkFromMain.SetSearcherValuesToZero()))
+            Assert.Equal(appData & "/", GetJunkFilesAndFolders.CurrUsrDirPath)
+        Finally
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
+        End Try
     End Sub
 
     <Fact>

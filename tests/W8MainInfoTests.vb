@@ -156,6 +156,18 @@ Public Class W8MainInfoTests
     End Sub
 
     <Fact>
+    Public Sub TheWindowsClosingStepAndTheSysInfoTabEndTheWmiProviderHost()
+        Dim info As W8_Main_Info = Open(Sub() app.Main.SystemInfoToolStripMenuItem.PerformClick())
+        Dim provider As Process = StartWmiProviderHost()
+        ' As the window's closing makes it.
+        Dim closing As New W8_Main_Info.TCloseWMIProvider
+        Assert.True(provider.WaitForExit(5000))
+        provider = StartWmiProviderHost()
+        Run(Sub() info.TryKillMySysInfosWMIProvider())
+        Assert.True(provider.WaitForExit(5000))
+    End Sub
+
+    <Fact>
     Public Sub TheNullValueBoxDropsRowsWithNoInformation()
         Dim info As W8_Main_Info = Open(Sub() app.Main.SystemInfoToolStripMenuItem.PerformClick())
         Run(Sub() info.chkHardware.Checked = False)

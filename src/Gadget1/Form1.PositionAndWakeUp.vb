@@ -453,11 +453,11 @@ Partial Public Class Form1
                 ' Every process with this name is targeted, not only ones this program started.
                 If p.ProcessName = "WmiPrvSE" Then
                     Try
-                        p.Dispose()
+                        p.Kill()
                     Catch ex As Exception
                     End Try
                     Try
-                        p.Kill()
+                        p.Dispose()
                     Catch ex As Exception
                     End Try
 

@@ -879,7 +879,7 @@ Partial Public Class Form1
     End Sub
 
     Public Sub WakeUpComputer()
-        Win32API.SetSuspendState(0, 0, 1)
+        Win32API.SetSuspendState(0, 0, 0)
     End Sub
 
     Public Sub OperationTimers()

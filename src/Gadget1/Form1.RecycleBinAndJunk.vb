@@ -459,6 +459,8 @@ Partial Public Class Form1
                         Dim stroygk As String
                         stroygk = stroyr.ReadLine()
                         garbclean.Items.Add(stroygk)
+                        ' As a saved row with empty cells, for ShowGarbJunk's refill.
+                        proviz.Add("," & stroygk & ",,,")
                     Loop
                     stroyr.DiscardBufferedData()
                     stroyr.Close()

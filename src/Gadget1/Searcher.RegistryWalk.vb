@@ -58,9 +58,8 @@ Partial Public Class Searcher
                         Dim value2 As String
                         ' GetValue gives Nothing for a value removed since the names were listed,
                         ' and ToString then throws into the Catch. Binary and multi-string data
-                        ' become their type names, such as "System.Byte[]", so their contents are
-                        ' never compared.
-                        value2 = subkey.GetValue(subkeyvalues).ToString
+                        ' are compared by their contents.
+                        value2 = RegistryDataText(subkey.GetValue(subkeyvalues))
                         If value2.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & subkeyName, subkeyvalues, value2)
                     Next
                 Catch ex As Exception
@@ -86,7 +85,7 @@ Partial Public Class Searcher
                                 If subkeyval.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr, subkeyval, "")
 
                                 Dim val2 As String
-                                val2 = subke.GetValue(subkeyval).ToString
+                                val2 = RegistryDataText(subke.GetValue(subkeyval))
                                 If val2.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr, subkeyval, val2)
                             Next
                         Catch ex As Exception
@@ -111,7 +110,7 @@ Partial Public Class Searcher
                                         If subkeyval3.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr3, subkeyval3, "")
 
                                         Dim val3 As String
-                                        val3 = subke3.GetValue(subkeyval3).ToString
+                                        val3 = RegistryDataText(subke3.GetValue(subkeyval3))
                                         If val3.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr3, subkeyval3, val3)
                                     Next
                                 Catch ex As Exception
@@ -134,7 +133,7 @@ Partial Public Class Searcher
                                                 If subkeyval5.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr5, subkeyval5, "")
 
                                                 Dim val5 As String
-                                                val5 = subke5.GetValue(subkeyval5).ToString
+                                                val5 = RegistryDataText(subke5.GetValue(subkeyval5))
                                                 If val5.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr5, subkeyval5, val5)
                                             Next
                                         Catch ex As Exception
@@ -157,7 +156,7 @@ Partial Public Class Searcher
                                                         If subkeyval7.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr7, subkeyval7, "")
 
                                                         Dim val7 As String
-                                                        val7 = subke7.GetValue(subkeyval7).ToString
+                                                        val7 = RegistryDataText(subke7.GetValue(subkeyval7))
                                                         If val7.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr7, subkeyval7, val7)
                                                     Next
                                                 Catch ex As Exception
@@ -180,7 +179,7 @@ Partial Public Class Searcher
                                                                 If subkeyval11.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr11, subkeyval11, "")
 
                                                                 Dim val11 As String
-                                                                val11 = subke11.GetValue(subkeyval11).ToString
+                                                                val11 = RegistryDataText(subke11.GetValue(subkeyval11))
                                                                 If val11.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr11, subkeyval11, val11)
                                                             Next
                                                         Catch ex As Exception
@@ -205,7 +204,7 @@ Partial Public Class Searcher
                                                                         If subkeyval13.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr13, subkeyval13, "")
 
                                                                         Dim val13 As String
-                                                                        val13 = subke13.GetValue(subkeyval13).ToString
+                                                                        val13 = RegistryDataText(subke13.GetValue(subkeyval13))
                                                                         If val13.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr13, subkeyval13, val13)
                                                                     Next
                                                                 Catch ex As Exception
@@ -229,7 +228,7 @@ Partial Public Class Searcher
                                                                                 If subkeyval15.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr15, subkeyval15, "")
 
                                                                                 Dim val15 As String
-                                                                                val15 = subke15.GetValue(subkeyval15).ToString
+                                                                                val15 = RegistryDataText(subke15.GetValue(subkeyval15))
                                                                                 If val15.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr15, subkeyval15, val15)
                                                                             Next
                                                                         Catch ex As Exception
@@ -255,7 +254,7 @@ Partial Public Class Searcher
                                                                                         If subkeyval17.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr17, subkeyval17, "")
 
                                                                                         Dim val17 As String
-                                                                                        val17 = subke17.GetValue(subkeyval17).ToString
+                                                                                        val17 = RegistryDataText(subke17.GetValue(subkeyval17))
                                                                                         If val17.ToLower.Contains(rrv) Then DataGridView1.Invoke(New CurRegClbck(AddressOf wd), CurReturnShortHiveCurr(clase.Name) & "\" & defstr17, subkeyval17, val17)
                                                                                     Next
 
@@ -325,6 +324,16 @@ Partial Public Class Searcher
         ' pool thread, not the interface thread.
         ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf HiveSearchDone))
     End Sub
+
+    ''' <summary>
+    ''' A value's data as searched and listed: multi-string lines joined by spaces, binary bytes as
+    ''' hex pairs, any other data through ToString.
+    ''' </summary>
+    Private Shared Function RegistryDataText(ByVal data As Object) As String
+        If TypeOf data Is String() Then Return String.Join(" ", CType(data, String()))
+        If TypeOf data Is Byte() Then Return BitConverter.ToString(CType(data, Byte())).Replace("-", " ")
+        Return data.ToString
+    End Function
 
 End Class
 End Namespace

@@ -76,10 +76,9 @@ Public NotInheritable Class JunkFromMain
         Dim mytst1x As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
         Dim untrimmedTstring As String = mytst1x
         Dim trimmedSt1ances As String()
-        ' Only the text before the first uppercase "R" anywhere in the path is kept, so
-        ' "C:\Users\x\AppData\Roaming" gives "C:\Users\x\AppData\". An earlier uppercase R in the
-        ' path cuts it there instead.
-        trimmedSt1ances = untrimmedTstring.Split(New Char() {"R"c})
+        ' Only the text before "Roaming" is kept, so "C:\Users\x\AppData\Roaming" gives
+        ' "C:\Users\x\AppData\".
+        trimmedSt1ances = untrimmedTstring.Split(New String() {"Roaming"}, StringSplitOptions.None)
 
         Dim filteredString As String
         filteredString = trimmedSt1ances(0).Trim(New Char() {"R"c})
@@ -374,13 +373,13 @@ Public NotInheritable Class JunkFromMain
         Threading.ThreadPool.QueueUserWorkItem(AddressOf mShowingJResult)
     End Sub
     ''' <summary>
-    ''' Invoke runs PartialCleanAfterJunkSearch synchronously on the calling pool thread, not on the
-    ''' UI thread.
+    ''' Runs PartialCleanAfterJunkSearch on the UI thread through the open main form; on the calling
+    ''' pool thread, Form1 would be a new form of its own.
     ''' </summary>
     Public Shared Sub EndOfJunkSearch()
         Dim mOut As New JunkSearchFinisher
         Dim mdlgt As New JunkSearchFinishedCallback(AddressOf mOut.subOut)
-        mdlgt.Invoke()
+        Application.OpenForms.OfType(Of Form1)().First().Invoke(mdlgt)
     End Sub
     Private NotInheritable Class CloseAllThreads
         Private Sub New()
@@ -391,9 +390,9 @@ Public NotInheritable Class JunkFromMain
                 ' never started throws and is skipped without stopping the checks for the rest.
                 Try
 
-                    ' Only a thread in the Running state is aborted; one that is sleeping, waiting
-                    ' or already finished is left alone.
-                    If mADFG.ThreadState = Threading.ThreadState.Running Then
+                    ' Only a thread in the Running state, background or not, is aborted; one that is
+                    ' sleeping, waiting or already finished is left alone.
+                    If (mADFG.ThreadState And Not Threading.ThreadState.Background) = Threading.ThreadState.Running Then
 
                         mADFG.Abort()
 
@@ -403,7 +402,7 @@ Public NotInheritable Class JunkFromMain
                 End Try
                 Try
 
-                    If mAllTemporaryFiles.ThreadState = Threading.ThreadState.Running Then
+                    If (mAllTemporaryFiles.ThreadState And Not Threading.ThreadState.Background) = Threading.ThreadState.Running Then
 
                         mAllTemporaryFiles.Abort()
 
@@ -414,7 +413,7 @@ Public NotInheritable Class JunkFromMain
                 End Try
                 Try
 
-                    If mTempIntFilesTH.ThreadState = Threading.ThreadState.Running Then
+                    If (mTempIntFilesTH.ThreadState And Not Threading.ThreadState.Background) = Threading.ThreadState.Running Then
 
                         mTempIntFilesTH.Abort()
 
@@ -424,7 +423,7 @@ Public NotInheritable Class JunkFromMain
                 End Try
                 Try
 
-                    If mHistoryFiles.ThreadState = Threading.ThreadState.Running Then
+                    If (mHistoryFiles.ThreadState And Not Threading.ThreadState.Background) = Threading.ThreadState.Running Then
 
                         mHistoryFiles.Abort()
 
@@ -434,7 +433,7 @@ Public NotInheritable Class JunkFromMain
                 End Try
                 Try
 
-                    If mCookiFiles.ThreadState = Threading.ThreadState.Running Then
+                    If (mCookiFiles.ThreadState And Not Threading.ThreadState.Background) = Threading.ThreadState.Running Then
 
                         mCookiFiles.Abort()
 
@@ -444,7 +443,7 @@ Public NotInheritable Class JunkFromMain
                 End Try
                 Try
 
-                    If mErrorFiles.ThreadState = Threading.ThreadState.Running Then
+                    If (mErrorFiles.ThreadState And Not Threading.ThreadState.Background) = Threading.ThreadState.Running Then
 
                         mErrorFiles.Abort()
 
@@ -454,7 +453,7 @@ Public NotInheritable Class JunkFromMain
                 End Try
                 Try
 
-                    If mWinlogFiles.ThreadState = Threading.ThreadState.Running Then
+                    If (mWinlogFiles.ThreadState And Not Threading.ThreadState.Background) = Threading.ThreadState.Running Then
 
                         mWinlogFiles.Abort()
 
@@ -464,7 +463,7 @@ Public NotInheritable Class JunkFromMain
                 End Try
                 Try
 
-                    If mDownWinUpdateFiles.ThreadState = Threading.ThreadState.Running Then
+                    If (mDownWinUpdateFiles.ThreadState And Not Threading.ThreadState.Background) = Threading.ThreadState.Running Then
 
                         mDownWinUpdateFiles.Abort()
 
@@ -473,7 +472,7 @@ Public NotInheritable Class JunkFromMain
                 End Try
                 Try
 
-                    If mTemporaryJFiles.ThreadState = Threading.ThreadState.Running Then
+                    If (mTemporaryJFiles.ThreadState And Not Threading.ThreadState.Background) = Threading.ThreadState.Running Then
 
                         mTemporaryJFiles.Abort()
 
@@ -483,7 +482,7 @@ Public NotInheritable Class JunkFromMain
                 End Try
                 Try
 
-                    If mSortingJunkLST.ThreadState = Threading.ThreadState.Running Then
+                    If (mSortingJunkLST.ThreadState And Not Threading.ThreadState.Background) = Threading.ThreadState.Running Then
 
                         mSortingJunkLST.Abort()
 
@@ -493,7 +492,7 @@ Public NotInheritable Class JunkFromMain
                 End Try
                 Try
 
-                    If mRemDupl.ThreadState = Threading.ThreadState.Running Then
+                    If (mRemDupl.ThreadState And Not Threading.ThreadState.Background) = Threading.ThreadState.Running Then
 
                         mRemDupl.Abort()
 

@@ -145,7 +145,7 @@ Partial Public Class Form1
         NativeMethods.SetSuspendState(0, 0, 0)
     End Sub
     Public Sub WakeUpComputer()
-        NativeMethods.SetSuspendState(0, 0, 1)
+        NativeMethods.SetSuspendState(0, 0, 0)
     End Sub
 
     Public Function OperationTimers() As Boolean

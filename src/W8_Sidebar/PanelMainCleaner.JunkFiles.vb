@@ -502,7 +502,7 @@ Partial Public Class PanelMainCleaner
     Private Sub bgwk_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs)
 
         For Each rufl As String() In ResDGV
-            DGVmCleaner.Rows.Add(rufl)
+            DGVmCleaner.Invoke(New MethodInvoker(Sub() DGVmCleaner.Rows.Add(rufl)))
         Next
     End Sub
     Private Sub bgwk_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)

@@ -52,7 +52,7 @@ Partial Public Class PanelMainCleaner
                             ' Value data is tested after the value name. A value whose name and
                             ' data both match therefore yields two rows: one with empty data and
                             ' one with the data.
-                            Dim valueData As String = RegSearch1.GetValue(value).ToString
+                            Dim valueData As String = RegistryDataText(RegSearch1.GetValue(value))
                             If valueData.ToLower.Contains(strSearch) Then
                                 DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & MyKeys, value, valueData)
                             End If
@@ -86,7 +86,7 @@ Partial Public Class PanelMainCleaner
                                     If value.ToLower.Contains(strSearch) Then
                                         DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys1, value, "")
                                     End If
-                                    Dim valueData As String = RegSearch2.GetValue(value).ToString
+                                    Dim valueData As String = RegistryDataText(RegSearch2.GetValue(value))
                                     If valueData.ToLower.Contains(strSearch) Then
                                         DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys1, value, valueData)
                                     End If
@@ -117,7 +117,7 @@ Partial Public Class PanelMainCleaner
                                             If value.ToLower.Contains(strSearch) Then
                                                 DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys2, value, "")
                                             End If
-                                            Dim valueData As String = RegSearch3.GetValue(value).ToString
+                                            Dim valueData As String = RegistryDataText(RegSearch3.GetValue(value))
                                             If valueData.ToLower.Contains(strSearch) Then
                                                 DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys2, value, valueData)
                                             End If
@@ -142,7 +142,7 @@ Partial Public Class PanelMainCleaner
                                                     If value.ToLower.Contains(strSearch) Then
                                                         DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys3, value, "")
                                                     End If
-                                                    Dim valueData As String = RegSearch4.GetValue(value).ToString
+                                                    Dim valueData As String = RegistryDataText(RegSearch4.GetValue(value))
                                                     If valueData.ToLower.Contains(strSearch) Then
                                                         DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys3, value, valueData)
                                                     End If
@@ -167,7 +167,7 @@ Partial Public Class PanelMainCleaner
                                                             If value.ToLower.Contains(strSearch) Then
                                                                 DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys4, value, "")
                                                             End If
-                                                            Dim valueData As String = RegSearch5.GetValue(value).ToString
+                                                            Dim valueData As String = RegistryDataText(RegSearch5.GetValue(value))
                                                             If valueData.ToLower.Contains(strSearch) Then
                                                                 DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys4, value, valueData)
                                                             End If
@@ -192,7 +192,7 @@ Partial Public Class PanelMainCleaner
                                                                     If value.ToLower.Contains(strSearch) Then
                                                                         DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys5, value, "")
                                                                     End If
-                                                                    Dim valueData As String = RegSearch6.GetValue(value).ToString
+                                                                    Dim valueData As String = RegistryDataText(RegSearch6.GetValue(value))
                                                                     If valueData.ToLower.Contains(strSearch) Then
                                                                         DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys5, value, valueData)
                                                                     End If
@@ -217,7 +217,7 @@ Partial Public Class PanelMainCleaner
                                                                             If value.ToLower.Contains(strSearch) Then
                                                                                 DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys6, value, "")
                                                                             End If
-                                                                            Dim valueData As String = RegSearch7.GetValue(value).ToString
+                                                                            Dim valueData As String = RegistryDataText(RegSearch7.GetValue(value))
                                                                             If valueData.ToLower.Contains(strSearch) Then
                                                                                 DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys6, value, valueData)
                                                                             End If
@@ -242,7 +242,7 @@ Partial Public Class PanelMainCleaner
                                                                                     If value.ToLower.Contains(strSearch) Then
                                                                                         DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys7, value, "")
                                                                                     End If
-                                                                                    Dim valueData As String = RegSearch8.GetValue(value).ToString
+                                                                                    Dim valueData As String = RegistryDataText(RegSearch8.GetValue(value))
                                                                                     If valueData.ToLower.Contains(strSearch) Then
                                                                                         DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys7, value, valueData)
                                                                                     End If
@@ -271,7 +271,7 @@ Partial Public Class PanelMainCleaner
                                                                                             If value.ToLower.Contains(strSearch) Then
                                                                                                 DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys8, value, "")
                                                                                             End If
-                                                                                            Dim valueData As String = RegSearch9.GetValue(value).ToString
+                                                                                            Dim valueData As String = RegistryDataText(RegSearch9.GetValue(value))
                                                                                             If valueData.ToLower.Contains(strSearch) Then
                                                                                                 DGVmCleaner.Invoke(New ROTRegClbck(AddressOf AddRotRegRowToView), RotReturnShortHiveRot(clase.Name) & "\" & SubKeys8, value, valueData)
                                                                                             End If

@@ -108,11 +108,9 @@ Partial Public Class PanelMainCleaner
                             If AR2.ToLower.Contains(TX) Then
                                 DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR, AR2, "")
                             End If
-                            ' Data is compared through its ToString text, so binary and
-                            ' multi-string values are tested against their type name rather than
-                            ' their contents. For example, a binary value reads as
-                            ' "System.Byte[]", so the term "byte" matches every binary value.
-                            AR3 = G1.GetValue(AR2).ToString
+                            ' Data is compared through its text; binary and multi-string values
+                            ' through their contents, as RegistryDataText gives them.
+                            AR3 = RegistryDataText(G1.GetValue(AR2))
                             ' A value whose name and data both match is reported twice, once for
                             ' each rule.
                             If AR3.ToLower.Contains(TX) Then
@@ -145,7 +143,7 @@ Partial Public Class PanelMainCleaner
                                     If AR6.ToLower.Contains(TX) Then
                                         DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR5, AR6, "")
                                     End If
-                                    AR7 = G2.GetValue(AR6).ToString
+                                    AR7 = RegistryDataText(G2.GetValue(AR6))
                                     If AR7.ToLower.Contains(TX) Then
                                         DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR5, AR6, AR7)
                                     End If
@@ -177,7 +175,7 @@ Partial Public Class PanelMainCleaner
                                             If AR10.ToLower.Contains(TX) Then
                                                 DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR9, AR10, "")
                                             End If
-                                            AR11 = G3.GetValue(AR10).ToString
+                                            AR11 = RegistryDataText(G3.GetValue(AR10))
                                             If AR11.ToLower.Contains(TX) Then
                                                 DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR9, AR10, AR11)
                                             End If
@@ -204,7 +202,7 @@ Partial Public Class PanelMainCleaner
                                                     If AR14.ToLower.Contains(TX) Then
                                                         DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR13, AR14, "")
                                                     End If
-                                                    AR15 = G4.GetValue(AR14).ToString
+                                                    AR15 = RegistryDataText(G4.GetValue(AR14))
                                                     If AR15.ToLower.Contains(TX) Then
                                                         DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR13, AR14, AR15)
                                                     End If
@@ -230,7 +228,7 @@ Partial Public Class PanelMainCleaner
                                                             If AR18.ToLower.Contains(TX) Then
                                                                 DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR17, AR18, "")
                                                             End If
-                                                            AR19 = G5.GetValue(AR18).ToString
+                                                            AR19 = RegistryDataText(G5.GetValue(AR18))
                                                             If AR19.ToLower.Contains(TX) Then
                                                                 DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR17, AR18, AR19)
                                                             End If
@@ -256,7 +254,7 @@ Partial Public Class PanelMainCleaner
                                                                     If AR22.ToLower.Contains(TX) Then
                                                                         DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR21, AR22, "")
                                                                     End If
-                                                                    AR23 = G6.GetValue(AR22).ToString
+                                                                    AR23 = RegistryDataText(G6.GetValue(AR22))
                                                                     If AR23.ToLower.Contains(TX) Then
                                                                         DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR21, AR22, AR23)
                                                                     End If
@@ -282,7 +280,7 @@ Partial Public Class PanelMainCleaner
                                                                             If AR26.ToLower.Contains(TX) Then
                                                                                 DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR25, AR26, "")
                                                                             End If
-                                                                            AR27 = G7.GetValue(AR26).ToString
+                                                                            AR27 = RegistryDataText(G7.GetValue(AR26))
                                                                             If AR27.ToLower.Contains(TX) Then
                                                                                 DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR25, AR26, AR27)
                                                                             End If
@@ -308,7 +306,7 @@ Partial Public Class PanelMainCleaner
                                                                                     If AR32.ToLower.Contains(TX) Then
                                                                                         DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR31, AR32, "")
                                                                                     End If
-                                                                                    AR33 = G8.GetValue(AR32).ToString
+                                                                                    AR33 = RegistryDataText(G8.GetValue(AR32))
                                                                                     If AR33.ToLower.Contains(TX) Then
                                                                                         DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR31, AR32, AR33)
                                                                                     End If
@@ -338,7 +336,7 @@ Partial Public Class PanelMainCleaner
                                                                                             If AR34.ToLower.Contains(TX) Then
                                                                                                 DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR30, AR34, "")
                                                                                             End If
-                                                                                            AR35 = G9.GetValue(AR34).ToString
+                                                                                            AR35 = RegistryDataText(G9.GetValue(AR34))
                                                                                             If AR35.ToLower.Contains(TX) Then
                                                                                                 DGVmCleaner.Invoke(New CurRegClbck(AddressOf AddRegistryRow), CurReturnShortHiveCurr(clase.Name) + "\" + AR30, AR34, AR35)
                                                                                             End If
@@ -442,5 +440,15 @@ Partial Public Class PanelMainCleaner
         Catch ex As Exception
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A value's data as searched and listed: multi-string lines joined by spaces, binary bytes as
+    ''' hex pairs, any other data through ToString.
+    ''' </summary>
+    Private Shared Function RegistryDataText(ByVal data As Object) As String
+        If TypeOf data Is String() Then Return String.Join(" ", CType(data, String()))
+        If TypeOf data Is Byte() Then Return BitConverter.ToString(CType(data, Byte())).Replace("-", " ")
+        Return data.ToString
+    End Function
 End Class
 End Namespace

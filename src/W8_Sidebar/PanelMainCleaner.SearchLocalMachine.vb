@@ -45,11 +45,10 @@ Partial Public Class PanelMainCleaner
                                 DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & subKeyName, subValueName, String.Empty})
                             End If
                             ' GetValue returns an object. Binary and multi-string values are
-                            ' arrays whose ToString is the type name, so their contents are not
-                            ' searched. DWORD and QWORD values are matched as decimal text, e.g.
-                            ' 16 as "16". A value deleted after GetValueNames comes back as
-                            ' Nothing, and ToString then throws into the Catch below.
-                            Dim CurSubValue As String = CurSubKey.GetValue(subValueName).ToString
+                            ' searched as their contents' text. DWORD and QWORD values are matched
+                            ' as decimal text, e.g. 16 as "16". A value deleted after GetValueNames
+                            ' comes back as Nothing, and ToString then throws into the Catch below.
+                            Dim CurSubValue As String = RegistryDataText(CurSubKey.GetValue(subValueName))
                             If CurSubValue.ToLower.Contains(TextToSearch) Then
                                 DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & subKeyName, subValueName, CurSubValue})
                             End If
@@ -82,7 +81,7 @@ Partial Public Class PanelMainCleaner
                                     If subValueName.ToLower.Contains(TextToSearch) Then
                                         DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & XCurSubKey, subValueName, String.Empty})
                                     End If
-                                    Dim CurSubValue As String = CurSubSubKey.GetValue(subValueName).ToString
+                                    Dim CurSubValue As String = RegistryDataText(CurSubSubKey.GetValue(subValueName))
                                     If CurSubValue.ToLower.Contains(TextToSearch) Then
                                         DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & XCurSubKey, subValueName, CurSubValue})
                                     End If
@@ -105,7 +104,7 @@ Partial Public Class PanelMainCleaner
                                             If subValueName.ToLower.Contains(TextToSearch) Then
                                                 DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & BCurSubKey, subValueName, String.Empty})
                                             End If
-                                            Dim CurSubValue As String = BCurSubSubSubKey.GetValue(subValueName).ToString
+                                            Dim CurSubValue As String = RegistryDataText(BCurSubSubSubKey.GetValue(subValueName))
                                             If CurSubValue.ToLower.Contains(TextToSearch) Then
                                                 DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & BCurSubKey, subValueName, CurSubValue})
                                             End If
@@ -128,7 +127,7 @@ Partial Public Class PanelMainCleaner
                                                     If subValueName.ToLower.Contains(TextToSearch) Then
                                                         DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & CCurSubKey, subValueName, String.Empty})
                                                     End If
-                                                    Dim CurSubValue As String = DCurSubSubSubSubKey.GetValue(subValueName).ToString
+                                                    Dim CurSubValue As String = RegistryDataText(DCurSubSubSubSubKey.GetValue(subValueName))
                                                     If CurSubValue.ToLower.Contains(TextToSearch) Then
                                                         DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & CCurSubKey, subValueName, CurSubValue})
                                                     End If
@@ -151,7 +150,7 @@ Partial Public Class PanelMainCleaner
                                                             If subValueName.ToLower.Contains(TextToSearch) Then
                                                                 DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & DCurSubKey, subValueName, String.Empty})
                                                             End If
-                                                            Dim CurSubValue As String = ECurSubSubSubSubSubKey.GetValue(subValueName).ToString
+                                                            Dim CurSubValue As String = RegistryDataText(ECurSubSubSubSubSubKey.GetValue(subValueName))
                                                             If CurSubValue.ToLower.Contains(TextToSearch) Then
                                                                 DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & DCurSubKey, subValueName, CurSubValue})
                                                             End If
@@ -174,7 +173,7 @@ Partial Public Class PanelMainCleaner
                                                                     If subValueName.ToLower.Contains(TextToSearch) Then
                                                                         DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & ECurSubKey, subValueName, String.Empty})
                                                                     End If
-                                                                    Dim CurSubValue As String = GCurSubSubSubSubSubSubKey.GetValue(subValueName).ToString
+                                                                    Dim CurSubValue As String = RegistryDataText(GCurSubSubSubSubSubSubKey.GetValue(subValueName))
                                                                     If CurSubValue.ToLower.Contains(TextToSearch) Then
                                                                         DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & ECurSubKey, subValueName, CurSubValue})
                                                                     End If
@@ -197,7 +196,7 @@ Partial Public Class PanelMainCleaner
                                                                             If subValueName.ToLower.Contains(TextToSearch) Then
                                                                                 DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & FCurSubKey, subValueName, String.Empty})
                                                                             End If
-                                                                            Dim CurSubValue As String = FCurSubSubSubSubSubSubSubKey.GetValue(subValueName).ToString
+                                                                            Dim CurSubValue As String = RegistryDataText(FCurSubSubSubSubSubSubSubKey.GetValue(subValueName))
                                                                             If CurSubValue.ToLower.Contains(TextToSearch) Then
                                                                                 DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & FCurSubKey, subValueName, CurSubValue})
                                                                             End If
@@ -220,7 +219,7 @@ Partial Public Class PanelMainCleaner
                                                                                     If subValueName.ToLower.Contains(TextToSearch) Then
                                                                                         DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & GCurSubKey, subValueName, String.Empty})
                                                                                     End If
-                                                                                    Dim CurSubValue As String = HCurSubSubSubSubSubSubSubSubKey.GetValue(subValueName).ToString
+                                                                                    Dim CurSubValue As String = RegistryDataText(HCurSubSubSubSubSubSubSubSubKey.GetValue(subValueName))
                                                                                     If CurSubValue.ToLower.Contains(TextToSearch) Then
                                                                                         DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & GCurSubKey, subValueName, CurSubValue})
                                                                                     End If
@@ -246,7 +245,7 @@ Partial Public Class PanelMainCleaner
                                                                                             If subValueName.ToLower.Contains(TextToSearch) Then
                                                                                                 DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & HCurSubKey, subValueName, String.Empty})
                                                                                             End If
-                                                                                            Dim CurSubValue As String = ICurSubSubSubSubSubSubSubSubSubKey.GetValue(subValueName).ToString
+                                                                                            Dim CurSubValue As String = RegistryDataText(ICurSubSubSubSubSubSubSubSubSubKey.GetValue(subValueName))
                                                                                             If CurSubValue.ToLower.Contains(TextToSearch) Then
                                                                                                 DGVmCleaner.Invoke(DirectCast(AddressOf Add, LCMRegClbck), New Object() {LMReturnShortHiveLM(clase.Name) & "\" & HCurSubKey, subValueName, CurSubValue})
                                                                                             End If

@@ -46,10 +46,10 @@ Partial Public Class PanelMainCleaner
                             ' first with empty data and then with the data. A key whose name
                             ' matches can also be followed by rows for its own values.
                             If entrada0.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & entrada, entrada0, ""})
-                            ' ToString decides what data is searched. A DWORD of 255 becomes "255"
-                            ' and matches "25". Multi-string and binary data become their array
-                            ' type name, so their contents are never compared.
-                            Dim sx As String = clsid.GetValue(entrada0).ToString
+                            ' RegistryDataText decides what data is searched. A DWORD of 255
+                            ' becomes "255" and matches "25". Multi-string and binary data are
+                            ' compared by their contents.
+                            Dim sx As String = RegistryDataText(clsid.GetValue(entrada0))
 
                             If sx.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & entrada, entrada0, sx})
 
@@ -79,7 +79,7 @@ Partial Public Class PanelMainCleaner
                                 For Each entrada3 In clsid1.GetValueNames
 
                                     If entrada3.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv2, entrada3, ""})
-                                    Dim s3 As String = clsid1.GetValue(entrada3).ToString
+                                    Dim s3 As String = RegistryDataText(clsid1.GetValue(entrada3))
 
                                     If s3.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv2, entrada3, s3})
 
@@ -102,7 +102,7 @@ Partial Public Class PanelMainCleaner
 
                                             If entrada4.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv3, entrada4, ""})
 
-                                            Dim s4 As String = clsid2.GetValue(entrada4).ToString
+                                            Dim s4 As String = RegistryDataText(clsid2.GetValue(entrada4))
 
                                             If s4.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv3, entrada4, s4})
 
@@ -126,7 +126,7 @@ Partial Public Class PanelMainCleaner
 
                                                     If entrada5.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv4, entrada5, ""})
 
-                                                    Dim s5 As String = clsid3.GetValue(entrada5).ToString
+                                                    Dim s5 As String = RegistryDataText(clsid3.GetValue(entrada5))
 
                                                     If s5.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv4, entrada5, s5})
 
@@ -149,7 +149,7 @@ Partial Public Class PanelMainCleaner
 
                                                             If entrada6.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv5, entrada6, ""})
 
-                                                            Dim s6 As String = clsid4.GetValue(entrada6).ToString
+                                                            Dim s6 As String = RegistryDataText(clsid4.GetValue(entrada6))
 
                                                             If s6.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv5, entrada6, s6})
 
@@ -172,7 +172,7 @@ Partial Public Class PanelMainCleaner
 
                                                                     If entrada7.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv6, entrada7, ""})
 
-                                                                    Dim s7 As String = clsid5.GetValue(entrada7).ToString
+                                                                    Dim s7 As String = RegistryDataText(clsid5.GetValue(entrada7))
 
                                                                     If s7.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv6, entrada7, s7})
 
@@ -195,7 +195,7 @@ Partial Public Class PanelMainCleaner
 
                                                                             If entrada8.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv7, entrada8, ""})
 
-                                                                            Dim s8 As String = clsid6.GetValue(entrada8).ToString
+                                                                            Dim s8 As String = RegistryDataText(clsid6.GetValue(entrada8))
 
                                                                             If s8.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv7, entrada8, s8})
 
@@ -218,7 +218,7 @@ Partial Public Class PanelMainCleaner
 
                                                                                     If entrada9.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv8, entrada9, ""})
 
-                                                                                    Dim s9 As String = clsid8.GetValue(entrada9).ToString
+                                                                                    Dim s9 As String = RegistryDataText(clsid8.GetValue(entrada9))
 
                                                                                     If s9.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv8, entrada9, s9})
 
@@ -244,7 +244,7 @@ Partial Public Class PanelMainCleaner
 
                                                                                             If entrada10.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv9, entrada10, ""})
 
-                                                                                            Dim s10 As String = clsid9.GetValue(entrada10).ToString
+                                                                                            Dim s10 As String = RegistryDataText(clsid9.GetValue(entrada10))
 
                                                                                             If s10.ToLower.Contains(filas) Then Me.DGVmCleaner.Invoke(New USERegClbck(AddressOf AddRegistryRow), New Object() {UsReturnShortHiveUs(clase.Name) & "\" & serv9, entrada10, s10})
 

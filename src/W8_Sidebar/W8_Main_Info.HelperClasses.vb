@@ -277,11 +277,11 @@ Partial Public Class W8_Main_Info
                 For Each proc As Process In processList
                     If proc.ProcessName = "WmiPrvSE" Or proc.ProcessName = "WmiPrvSE.exe" Then
                         Try
-                            proc.Dispose()
+                            proc.Kill()
                         Catch ex As Exception
                         End Try
                         Try
-                            proc.Kill()
+                            proc.Dispose()
                         Catch ex As Exception
                         End Try
                     End If

@@ -76,11 +76,11 @@ Partial Public Class W8_Main_Info
             For Each proc In ProcessArr
                 If proc.ProcessName = "WmiPrvSE" Then
                     Try
-                        proc.Dispose()
+                        proc.Kill()
                     Catch
                     End Try
                     Try
-                        proc.Kill()
+                        proc.Dispose()
                     Catch
                     End Try
                 End If

@@ -194,13 +194,13 @@ Public Class mGetClipboardSize
 
     Protected Class NativeMethods
         <DllImport("user32", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
-        Friend Shared Function IsClipboardFormatAvailable(ByVal uFormat As Long) As Long
+        Friend Shared Function IsClipboardFormatAvailable(ByVal uFormat As Integer) As Integer
         End Function
         <DllImport("user32", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
-        Friend Shared Function OpenClipboard(ByVal hWndNewOwner As Long) As Long
+        Friend Shared Function OpenClipboard(ByVal hWndNewOwner As IntPtr) As Integer
         End Function
         <DllImport("user32", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
-        Friend Shared Function GetClipboardData(ByVal uFormat As Long) As Long
+        Friend Shared Function GetClipboardData(ByVal uFormat As Integer) As IntPtr
         End Function
         <DllImport("user32", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
         Friend Shared Sub CloseClipboard()
@@ -210,10 +210,10 @@ Public Class mGetClipboardSize
         ''' VBByRefStr lets the API write the name into the passed string buffer.
         ''' </summary>
         <DllImport("shell32.dll", EntryPoint:="DragQueryFileA", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
-        Friend Shared Function DragQueryFile(ByVal hDrop As Long, ByVal iFile As Long, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpszFile As String, ByVal cch As Long) As Long
+        Friend Shared Function DragQueryFile(ByVal hDrop As IntPtr, ByVal iFile As Integer, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpszFile As String, ByVal cch As Integer) As Integer
         End Function
         <DllImport("kernel32", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
-        Friend Shared Function lstrlenW(ByVal lpString As Long) As Long
+        Friend Shared Function lstrlenW(ByVal lpString As IntPtr) As Integer
         End Function
     End Class
 End Class
